@@ -208,9 +208,9 @@ Friend Class frmControlIV
 			lngElapsedTime = GetMSTime() - lngKeyTime
 			' Only more than 2000 ms counts as long. For example, a press at 10000 ms released at
 			' 12500 ms gives 2500 and a long hold, while exactly 2000 stays short.
-			eHold = IIf((lngElapsedTime > 2000), HOLD_TYPE_CODES.HOLD_LONG, HOLD_TYPE_CODES.HOLD_SHORT)
+			eHold = IIf((lngElapsedTime > 2000), CODE_LONG, CODE_PRESS)
 		Else
-			eHold = HOLD_TYPE_CODES.HOLD_SHORT
+			eHold = CODE_PRESS
 		End If
 		AddCmdCode(intCode, eHold)
 		' Focus goes back to txtHold after each press so the clicked button does not keep focus.

@@ -1,4 +1,5 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Friend Class frmIDLimits
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Friend Class frmIDLimits
+	Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
 	<System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
 		MyBase.New()

@@ -568,9 +568,6 @@ Friend Class frmIDTracker
             'Initialize Communications
             intCommTimeout = 1000
 
-            'Date Zero
-            DATE_ZERO = Date.FromOADate(0)
-
             intMaxSystemKey = -1
 
             For intRow = 0 To 6

@@ -332,6 +332,8 @@ Partial Friend Class frmSystemEdit
         SetModified()
 	End Sub
 	
+    Private u As Boolean
+
     Private Sub grdChannels_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grdChannels.CellValueChanged
         Dim intRow, intCol As Integer
         Dim frq As UInteger

@@ -394,7 +394,7 @@ Module modRecord
 				Exit Function
 			End If
             'unmute the recording device
-			If intRadioClass = eRadioClass.Uniden Then
+			If intRadioClass = UNIDEN_IV Then
                 SetRecordLevel(True)
             End If
 
@@ -538,7 +538,7 @@ Module modRecord
 			'==========================================================
             blnRecording = True
 
-            frmIDTracker.SetRecordIndicator(eRecIndicator.ON)
+            frmIDTracker.SetRecordIndicator(RECORD_ON)
 
             SetRecord()
 
@@ -593,7 +593,7 @@ RS_ERROR:
 			' later step fails.
 			blnRecording = False
             lngWAVLengthNew = 0
-            frmIDTracker.SetRecordIndicator(eRecIndicator.OFF)
+            frmIDTracker.SetRecordIndicator(RECORD_OFF)
 
             If blnRecDebug Then frmDebug.MsgWrite("Record Stop: " & strCurrAudioName, "")
             lngStatus = mciSendCommand(udtWavIn.wDeviceID, MCI_STOP, MCI_WAIT, 0)

@@ -85,7 +85,7 @@ Module modUnidenIII
         If Not blnTracking Then Exit Sub
 
         ' exit if wrong scanner
-        If intRadioType = UNIDEN_BCT8 Then Exit Sub
+        If intRadioType = BCT8 Then Exit Sub
 
         strCmd = "LT"
 
@@ -113,7 +113,7 @@ Module modUnidenIII
     End If
 
     ' send keypress to toggle backlight
-    If intRadioType = UNIDEN_BC250D Then
+    If intRadioType = BC250D Then
         strCmd = "KEY08"
         Else
             ' toggle backlight
@@ -426,8 +426,8 @@ TRACK_START:
                 ' get current display
                 Call GetDisplay(strLine1, strLine2, strLine3, strLine4)
 
-                If intRadioType = UNIDEN_BC250D Or intRadioType = UNIDEN_BC296D _
-                Or intRadioType = UNIDEN_BC785D Or intRadioType = UNIDEN_BC796D Then
+                If intRadioType = BC250D Or intRadioType = BC296D _
+                Or intRadioType = BC785D Or intRadioType = BC796D Then
                     frmControlIII.txtDisplay.Text = strLine1 & vbCrLf & strLine2 & vbCrLf & strLine3 & vbCrLf & strLine4
                 Else
                     strStatus = FreqFormat(uintFrequency) & " " & Trim(strLine1)
@@ -746,7 +746,7 @@ PROC_ERR:
 
         ' add the built-in service systems
         Select Case intRadioType
-            Case UNIDEN_BC780XLT
+            Case BC780XLT
                 strServices = "Public Safety,Railroad,News,Air,TV Broadcast,CB Radio,Ham Radio,FRS,Marine,Special"
             Case Else
                 strServices = ""
@@ -867,30 +867,30 @@ End Function
             ' parse out radio type
             If Mid(strReply, 4, 8) = "BC780XLT" Or _
             Mid(strReply, 4, 9) = "UBC780XLT" Then
-                intRadioType = UNIDEN_BC780XLT
+                intRadioType = BC780XLT
                 strRadioType = "BC780XLT"
                 ElseIf Mid(strReply, 4, 6) = "BC250D" Or _
                 Mid(strReply, 4, 10) = "UBC3300XLT" Then
-                intRadioType = UNIDEN_BC250D
+                intRadioType = BC250D
             strRadioType = "BC250D"
             ElseIf Mid(strReply, 4, 6) = "BC785D" Or _
             Mid(strReply, 4, 7) = "UB343ZH" Or _
             InStr(1, strReply, "UBC785XLT") > 0 Then
-                intRadioType = UNIDEN_BC785D
+                intRadioType = BC785D
             strRadioType = "BC785D"
             ElseIf Mid(strReply, 4, 6) = "BC296D" Then
-                intRadioType = UNIDEN_BC296D
+                intRadioType = BC296D
             strRadioType = "BC296D"
             ElseIf Mid(strReply, 4, 6) = "BC796D" Then
-                intRadioType = UNIDEN_BC796D
+                intRadioType = BC796D
             strRadioType = "BC796D"
             ElseIf Mid(strReply, 4, 6) = "BC898T" Then
-                intRadioType = UNIDEN_BC898T
+                intRadioType = BC898T
             strRadioType = "BC898T"
 
             ElseIf Mid(strReply, 4, 4) = "BCT8" Or _
             Mid(strReply, 4, 5) = "UBCT8" Then
-                intRadioType = UNIDEN_BCT8
+                intRadioType = BCT8
             strRadioType = "BCT8"
             End If
 
@@ -907,19 +907,19 @@ End Function
         If intRadioEmul <> 0 Then
             GetScannerTypeIII = intRadioEmul
             Select Case GetScannerTypeIII
-                Case UNIDEN_BC780XLT
+                Case BC780XLT
                 strRadioType = strRadioType & " (BC780XLT)"
-                Case UNIDEN_BC250D
+                Case BC250D
                 strRadioType = strRadioType & " (BC250D)"
-                Case UNIDEN_BC785D
+                Case BC785D
                 strRadioType = strRadioType & " (BC785D)"
-                Case UNIDEN_BC296D
+                Case BC296D
                 strRadioType = strRadioType & " (BC296D)"
-                Case UNIDEN_BC796D
+                Case BC796D
                 strRadioType = strRadioType & " (BC796D)"
-                Case UNIDEN_BC898T
+                Case BC898T
                 strRadioType = strRadioType & " (BC898T)"
-                Case UNIDEN_BCT8
+                Case BCT8
                 strRadioType = strRadioType & " (BCT8)"
                 Case Else
             End Select
@@ -954,14 +954,14 @@ End Function
         intLocalMode = CInt(Val(strReply))
 
         ' convert mode to generic mode
-        If intRadioType = UNIDEN_BC780XLT Then
+        If intRadioType = BC780XLT Then
             Select Case intLocalMode
                 Case 6, 7
                     intMode = PROGRAM_MODE
                     Case Else
                         intMode = intLocalMode
             End Select
-        ElseIf intRadioType = UNIDEN_BCT8 Then
+        ElseIf intRadioType = BCT8 Then
             Select Case intLocalMode
                 Case 10, 24, 25
                     intMode = PROGRAM_MODE
@@ -994,9 +994,9 @@ End Function
                 Case Else
                     intMode = intLocalMode
             End Select
-        ElseIf intRadioType = UNIDEN_BC250D Or intRadioType = UNIDEN_BC296D _
-        Or intRadioType = UNIDEN_BC785D _
-        Or intRadioType = UNIDEN_BC796D Or intRadioType = UNIDEN_BC898T Then
+        ElseIf intRadioType = BC250D Or intRadioType = BC296D _
+        Or intRadioType = BC785D _
+        Or intRadioType = BC796D Or intRadioType = BC898T Then
             Select Case intLocalMode
                 Case 6, 7, 8
                     intMode = PROGRAM_MODE
@@ -1282,12 +1282,12 @@ PROC_ERR:
 
         ' The BCT8 and BC898T get no LCD reads. Four-line models read LCD1-LCD4. The rest fill
         ' three lines from CTC, LINE1 and LINE2.
-        If intRadioType = UNIDEN_BCT8 Or intRadioType = UNIDEN_BC898T Then
+        If intRadioType = BCT8 Or intRadioType = BC898T Then
             ' Do nothing.
 
-        ElseIf intRadioType = UNIDEN_BC250D Or _
-        intRadioType = UNIDEN_BC296D Or _
-        intRadioType = UNIDEN_BC785D Or intRadioType = UNIDEN_BC796D Then
+        ElseIf intRadioType = BC250D Or _
+        intRadioType = BC296D Or _
+        intRadioType = BC785D Or intRadioType = BC796D Then
 
             If BCSendIII("LCD1", strReply) Then strLine1 = ParseLCD(strReply)
             If BCSendIII("LCD2", strReply) Then strLine2 = ParseLCD(strReply)
