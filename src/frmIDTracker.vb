@@ -485,6 +485,10 @@ Friend Class frmIDTracker
                     strIniFile = strAppDataPath & "IDTrackIII.ini"
                     strUserDataPath = strAppDataPath & "Data\"
                 End If
+            Else
+                ' /INI= makes the INI's folder hold the data, help and import files.
+                strAppDataPath = NormalizePath(IO.Path.GetDirectoryName(IO.Path.GetFullPath(strIniFile)))
+                strUserDataPath = strAppDataPath & "Data\"
             End If
 
             strAudioPath = strUserDataPath & "Audio\"
