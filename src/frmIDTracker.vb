@@ -276,7 +276,7 @@ Friend Class frmIDTracker
         ElseIf intRadioClass = 1 Then
             'Send key codes
             'If user defined, return key that corresponds to the first system
-            intKey = 0
+            intKey = -1
             For intIndex = 0 To intSystems - 1
                 With udtSystems(intIndex)
                     For intItem = 0 To .intSites - 1

@@ -46,6 +46,7 @@ Public Class frmSysAnalysis
                             End If
                         End If
                         Call Sleep(intSleep)
+                        Call DoEvents()
                     Loop Until (blnStopping = True)
                 End If
             End If

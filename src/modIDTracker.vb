@@ -3119,7 +3119,7 @@ CloseFile:
           'Setup program variable for tracking
           If ((intRadioMode = 0) And blnLoadSystems) Then
             ' A mode of 0 means the scanner type could not be determined.
-            blnSystemsLoaded = LoadUnidenIVSystems()
+            blnSystemsLoaded = LoadUnidenIIISystems()
             ScannerError()
             Return False
           End If
@@ -3185,7 +3185,7 @@ CloseFile:
     If intRadioClass = UNIDEN_IV Then
       If BCSendIV("GLG", strResp) Then
         intParams = ParseLine(strResp, strSegs, ",")
-        If (intParams >= 2) Then
+        If (intParams >= 3) Then
           ' Resume is sent only when field index 2 of the GLG reply is not empty.
           If Not String.IsNullOrEmpty(strSegs(2)) Then ResumeScan = True
         End If

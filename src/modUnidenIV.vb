@@ -500,11 +500,11 @@ ErrHandler:
 
                     ' Only the last carriage-return-separated line becomes the response, so any
                     ' earlier lines in the buffer are dropped.
-                    intLength = ParseLine(strDataIn, strParse, vbCr, False, False)
+                    intError = ParseLine(strDataIn, strParse, vbCr, False, False)
 
-                    If intLength > 0 Then
+                    If intError > 0 Then
 
-                        strResponse = strParse(intLength - 1)
+                        strResponse = strParse(intError - 1)
 
                     End If
 
@@ -1273,8 +1273,6 @@ TimeOut:
 
                                 intSignalLevel = CInt(Val(strParse(20)) * 20)
                                 If blnDebug Then frmDebug.Signal(intSignalLevel)
-
-                                intSignalLevel = intSignalLevel * 20
 
                             End If
 

@@ -54,13 +54,15 @@ Module modUtility
 #Region "Byte Array functions"
 
     ''' <summary>
-    ''' Both declarations use kernel32 RtlMoveMemory, which copies raw bytes. Declare strings are
-    ''' marshaled as ANSI by default, so each byte maps to one character.
+    ''' Both copy raw bytes, each byte one character (code page 1252), so every value 0-255 and an
+    ''' embedded null pass unchanged.
     ''' </summary>
-    Private Declare Sub BytesToString Lib "kernel32" Alias "RtlMoveMemory" (ByVal strText As String, ByRef bytArray As BYTE_BUFFER, _
-                                                                            ByVal intSize As Integer)
-    Private Declare Sub StringToBytes Lib "kernel32" Alias "RtlMoveMemory" (ByRef bytArray As BYTE_BUFFER, ByVal strText As String, _
-                                                                            ByVal intSize As Integer)
+    Private Sub BytesToString(ByRef strText As String, ByRef bytArray As BYTE_BUFFER, ByVal intSize As Integer)
+        strText = System.Text.Encoding.GetEncoding(1252).GetString(bytArray.bytData, 0, intSize)
+    End Sub
+    Private Sub StringToBytes(ByRef bytArray As BYTE_BUFFER, ByVal strText As String, ByVal intSize As Integer)
+        System.Text.Encoding.GetEncoding(1252).GetBytes(strText, 0, intSize, bytArray.bytData, 0)
+    End Sub
 
     ''' <summary>
     ''' Fixed 256-byte buffer with no padding, so it can be handed to RtlMoveMemory as a flat block.
