@@ -394,7 +394,7 @@ Friend Class frmDebug
 			strMsg = strMsg & vbCr & vbCr & "Stack Trace: " & vbCr & objException.StackTrace
 		End If
 		
-		Replace(strMsg, vbLf, "")
+		strMsg = Replace(strMsg, vbLf, "")
 
 		intLines = ParseLine(strMsg, strTextLines, vbCr, False, False)
 		For intLine = 0 To intLines - 1

@@ -128,8 +128,9 @@ Friend Class frmError ' Error Display Screen
     Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOk.Click
         With Me
             .Cursor = [Default] ' Cursor to Default
-            ' Hiding ends ShowDialog in Display without disposing the form.
-            .Hide() ' Hide the Form
+            ' The dialog result hides the form and ends ShowDialog in Display without disposing it;
+            ' under Mono a modal form that is only hidden leaves the other windows disabled.
+            .DialogResult = System.Windows.Forms.DialogResult.OK ' Hide the Form
         End With
     End Sub
 

@@ -554,8 +554,8 @@ Friend Class frmSpectrum
 		mnuSignalHold.Checked = blnSignalHold
 		
 		intLineWidth = ReadIniValue(strIniFile, iSecSpectrum, iVarLineWidth, 1)
-		' Negative stored widths become 1 and widths above 5 become 5.
-		If intLineWidth < 0 Then intLineWidth = 1
+		' Stored widths below 1 become 1 and widths above 5 become 5.
+		If intLineWidth < 1 Then intLineWidth = 1
         If intLineWidth > 5 Then intLineWidth = 5
 		
 		' Set while this window is open; FormClosing clears it.

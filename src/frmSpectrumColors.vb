@@ -9,7 +9,7 @@ Friend Class frmSpectrumColors
 
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
         'Close the window, restoring the original spectrum colors
-        Me.Hide()
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
 
     Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
@@ -33,7 +33,9 @@ Friend Class frmSpectrumColors
                 End With
             Next intLoopIndex
         End With
-        Me.Hide()
+        ' The dialog result, not Hide, ends ShowDialog: under Mono a modal form that is only hidden
+        ' leaves the other windows disabled.
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub frmSpectrumColors_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load

@@ -591,10 +591,13 @@ Module modIDTracker
   End Sub
 
   ''' <summary>
-  ''' The request is ignored for indexes at or above intSystems.
+  ''' The request is ignored for indexes at or above intSystems. While tracking it is queued for
+  ''' the tracking loop; otherwise the system editor opens at once.
   ''' </summary>
   Public Sub SetSystemEdit(ByVal intSystem As Integer, ByVal intID As UInteger, ByVal intSquelchCode As Integer)
-    If (intSystem < intSystems) Then
+    If (intSystem < intSystems) And Not blnTracking Then
+      SystemEdit(intSystem, intID, intSquelchCode)
+    ElseIf (intSystem < intSystems) Then
       intSysEditIndex = intSystem
       intSysEditID = intID
       intSysEditSquelch = intSquelchCode
@@ -754,7 +757,7 @@ Module modIDTracker
     ' Dir with no argument continues the previous pattern search, so each match is returned once.
     strFile = Dir(NormalizePath(My.Application.Info.DirectoryPath) & "*.tmp", FileAttribute.Normal)
     Do While (Not String.IsNullOrEmpty(strFile))
-      Kill(strFile)
+      Kill(NormalizePath(My.Application.Info.DirectoryPath) & strFile)
       strFile = Dir()
     Loop
     On Error GoTo 0
@@ -879,7 +882,6 @@ err_Exit:
       blnTracking = False
       With frmIDTracker
         .mnuTrack.Text = "Track"
-        .mnuSystem.Text = msgReady
         .mnuSystems.Enabled = True
         .mnuSettings.Enabled = True
         .SetActive(False)
@@ -893,6 +895,7 @@ err_Exit:
           .lblFrequency.Text = ""
           .lblDescription.Text = msgHelp
         End If
+        .mnuSystem.Text = msgReady
       End With
       ClearIndicators()
       ' A shutdown requested during tracking only set blnTrackStop. It is completed here now that
@@ -963,8 +966,8 @@ err_Exit:
     'Base data path
     strUserDataPath = ReadIniString(strIniFile, iSecData, iVarDataPath, strUserDataPath, 260)
     If (Not String.IsNullOrEmpty(strUserDataPath)) Then
-      strAudioPath = strUserDataPath & "Audio\"
       strUserDataPath = NormalizePath(strUserDataPath)
+      strAudioPath = strUserDataPath & "Audio\"
       ReDim strDataPaths(intDataPaths)
       strDataPaths(intDataPaths) = strUserDataPath
       intDataPaths = 1
@@ -3625,7 +3628,7 @@ CloseFile:
     If Not (String.IsNullOrEmpty(strCmdCodes)) Then _
        strCmdCodes = strCmdCodes & ";"
     If (intCommand >= 0) And (intCommand <= 255) And _
-       (intCommand >= 0) And (intCommand <= 255) Then
+       (intParameter >= 0) And (intParameter <= 255) Then
       ' Chr makes each value one character, giving the two-character layout GetCmdCode reads.
       strCmdCodes = strCmdCodes & Strings.Chr(intCommand) & Strings.Chr(intParameter)
     End If
