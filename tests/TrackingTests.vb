@@ -1,0 +1,95 @@
+Imports System.IO
+Imports System.Diagnostics
+
+''' <summary>
+''' Tracking a scanner of each radio class: the program, started with AutoStart and logging on,
+''' tracks the stand-in scanner (stubs/scanner) over a socat pty pair and writes the call to the
+''' system's log. Then the byte/string copies that every GRE frame passes through.
+''' </summary>
+Public Class TrackingTests
+
+    Private Shared ReadOnly strRoot As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(TrackingTests).Assembly.Location), "..", "..", ".."))
+
+    <Theory>
+    <InlineData("BCD996XT", "BCD996XT", "State P25", 8, "10101", "Troop A Dispatch", _
+        "TIMING|3|1|SYSTEM|P25|State P25|1|SITE|Capitol|1|769.40625|GROUP|Highway Patrol|1|TG|10101|Troop A Dispatch|770.00625|7001")>
+    <InlineData("BC250D", "BC250D", "Metro Trunk", 4, "01616", "", _
+        "TIMING|3|1|SYSTEM|MOT2|Metro Trunk|2|TG|1616|PD Dispatch|851.2625")>
+    <InlineData("PSR500", "PSR500/600, PRO-106/197", "Metro 800", 4, "00016", "Fire Dispatch", _
+        "idle,1|list,1,Metro Fire|system,Metro 800,MOT,851.0125 851.2625|tg,16,1,Fire Dispatch|call,Metro 800,16,3,0")>
+    Public Sub TrackingLogsTheStandInsCall(ByVal strModel As String, ByVal strRadio As String, ByVal strSystem As String, ByVal intType As Integer, _
+                                           ByVal strID As String, ByVal strDescription As String, ByVal strData As String)
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "idt-track-" & Guid.NewGuid.ToString)
+        Dim strLog As String = Path.Combine(strDir, "calls.log")
+        Dim objProcesses As New List(Of Process)
+        Directory.CreateDirectory(Path.Combine(strDir, "Data"))
+        ' Uniden data files are one field a line split by "|"; the GRE one, one item a line.
+        If strModel = "PSR500" Then
+            File.WriteAllText(Path.Combine(strDir, "scanner.txt"), Replace(strData, "|", vbLf) & vbLf)
+        Else
+            File.WriteAllText(Path.Combine(strDir, "scanner.txt"), Join(SplitData(strData), vbLf) & vbLf)
+        End If
+        File.WriteAllText(Path.Combine(strDir, "IDTrackIII.ini"), "[Comm]" & vbLf & "Radio=" & strRadio & vbLf & "Port=3" & vbLf & _
+                          "Baud=115200" & vbLf & "FlowControl=0" & vbLf & "[Data]" & vbLf & "AutoStart=1" & vbLf & "LogOn=1" & vbLf)
+        File.WriteAllText(Path.Combine(strDir, "Data", strSystem & ".sys"), "$SystemName=" & strSystem & vbLf & "$SystemType=" & intType & vbLf & "$LogMode=7" & vbLf & "$LogFile=" & strLog & vbLf)
+        Try
+            objProcesses.Add(Start("socat", "pty,raw,echo=0,link=" & strDir & "/scanner pty,raw,echo=0,link=" & strDir & "/COM3", strDir))
+            WaitFor(Function() File.Exists(Path.Combine(strDir, "COM3")), 10)
+            objProcesses.Add(Start("mono", Path.Combine(strRoot, "stubs", "scanner", "bin", "Debug", "Scanner.exe") & " " & strModel & " " & _
+                                   strDir & "/scanner " & strDir & "/scanner.txt " & strDir & "/scanner.log", strDir))
+            Dim objProgram As Process = Start("mono", """" & GetType(frmIDTracker).Assembly.Location & """ /INI=" & strDir & "/IDTrackIII.ini", strDir)
+            objProcesses.Add(objProgram)
+            WaitFor(Function() File.Exists(strLog) AndAlso File.ReadAllText(strLog).Contains(strID), 90)
+            Dim strText As String = If(File.Exists(strLog), File.ReadAllText(strLog), "")
+            Assert.Contains(strSystem & vbTab & strID, strText)
+            Assert.Contains(strDescription, strText)
+            Assert.False(objProgram.HasExited)
+        Finally
+            For Each objProcess As Process In objProcesses
+                If Not objProcess.HasExited Then objProcess.Kill()
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ByteCopiesCarryEveryByteValue()
+        Dim bytData(255) As Byte
+        For intIndex As Integer = 0 To 255
+            bytData(intIndex) = CByte(intIndex)
+        Next
+        ' A GRE status request with its NUL and a checksum above &H7F goes out unchanged.
+        Assert.Equal(New Byte() {&H2, &H0, &H83, &H3}, StringToByteArray(Chr(2) & Chr(0) & Chr(&H83) & Chr(3)))
+        Assert.Equal(bytData, StringToByteArray(ByteArrayToString(bytData)))
+        Assert.Equal(Chr(&H90) & Chr(0) & Chr(&HFF), ByteArrayToString(bytData, &H90, 1) & ByteArrayToString(bytData, 0, 1) & ByteArrayToString(bytData, 255, 1))
+    End Sub
+
+    ' Uniden data lines: each keyword starts a line.
+    Private Shared Function SplitData(ByVal strData As String) As String()
+        Dim objLines As New List(Of String)
+        For Each strField As String In Split(strData, "|")
+            If Array.IndexOf(New String() {"TIMING", "SYSTEM", "SITE", "GROUP", "TG", "CHANNEL"}, strField) >= 0 Then
+                objLines.Add(strField)
+            Else
+                objLines(objLines.Count - 1) &= "|" & strField
+            End If
+        Next
+        Return objLines.ToArray
+    End Function
+
+    Private Shared Function Start(ByVal strFile As String, ByVal strArgs As String, ByVal strDir As String) As Process
+        Dim objStart As New ProcessStartInfo(strFile, strArgs)
+        objStart.UseShellExecute = False
+        objStart.WorkingDirectory = strDir
+        objStart.EnvironmentVariables("MONO_IOMAP") = "all"
+        objStart.EnvironmentVariables("LD_PRELOAD") = Path.Combine(strRoot, "stubs", "native", "libptyshim.so")
+        Return Process.Start(objStart)
+    End Function
+
+    Private Shared Sub WaitFor(ByVal objDone As Func(Of Boolean), ByVal intSeconds As Integer)
+        Dim dtmEnd As Date = Now.AddSeconds(intSeconds)
+        Do Until objDone() Or Now > dtmEnd
+            Threading.Thread.Sleep(250)
+        Loop
+    End Sub
+
+End Class
