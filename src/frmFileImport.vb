@@ -330,9 +330,6 @@ Friend Class frmFileImport
         'Restore the form position
         FormRestorePosition(Me, False)
 
-        'Initialize and set items to proper values
-        strImportPath = NormalizePath(My.Application.Info.DirectoryPath)
-
         'Initialize a default configuration
         udtConfig.strName = ""
         udtConfig.intFileType = DELIMITED
@@ -1032,7 +1029,7 @@ Friend Class frmFileImport
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.Click
@@ -1084,7 +1081,7 @@ Friend Class frmFileImport
             Next i
 
             'Make sure both settings are specified
-            If intID = -1 And intDescription = -1 Then
+            If intID = -1 Or intDescription = -1 Then
                 MsgBox("ID/Frequency and Description columns have not been specified." & vbNewLine & vbNewLine & _
                     "Right-click on column headings to define columns.", MsgBoxStyle.OkOnly, strAppTitle)
                 ' Exit Try jumps to SetWorking(False) with the dialog still open and
@@ -1125,9 +1122,9 @@ Friend Class frmFileImport
                             objChannel.strComments = .Cells.Item(intComment).Value
                         End If
                         If intIdentified >= 0 AndAlso (.Cells.Item(intIdentified).Value IsNot Nothing) Then
-                            ' Identified sets bit value 2 and Priority sets bit value 4. Both are
-                            ' ORed into the flags cleared by ClearChannel.
-                            objChannel.intFlags = objChannel.intFlags Or IIf(CnvBool(.Cells.Item(intIdentified).Value), 2, 0)
+                            ' Identified gives flags 2 in place of the unidentified 1 set by
+                            ' ClearChannel, and Priority ORs in bit value 4.
+                            objChannel.intFlags = IIf(CnvBool(.Cells.Item(intIdentified).Value), 2, 1)
                         End If
                         If intPriority >= 0 AndAlso (.Cells.Item(intPriority).Value IsNot Nothing) Then
                             objChannel.intFlags = objChannel.intFlags Or IIf(CnvBool(.Cells.Item(intPriority).Value), 4, 0)
@@ -1166,8 +1163,8 @@ Friend Class frmFileImport
                 'Set user response
                 intUserResponse = vbOK
 
-                'Hide this form
-                Me.Hide()
+                'Hide this form; setting DialogResult ends ShowDialog and enables the owner again
+                Me.DialogResult = DialogResult.OK
 
             End If
 

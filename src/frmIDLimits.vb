@@ -14,7 +14,7 @@ Friend Class frmIDLimits
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         intUserResponse = vbCancel
-        Hide()
+        DialogResult = DialogResult.Cancel
     End Sub
 	
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
@@ -30,7 +30,7 @@ Friend Class frmIDLimits
             MsgBox("Invalid limit range!", vbOKOnly, Me.Text)
         Else
             intUserResponse = vbOK
-            Hide()
+            DialogResult = DialogResult.OK
         End If
 
     End Sub
@@ -47,7 +47,7 @@ Friend Class frmIDLimits
         intUserResponse = vbCancel
 
         'Center the form on the system edit form
-        CenterFormOnForm(Me, frmSystemEdit)
+        CenterFormOnForm(frmSystemEdit, Me)
 
         'Initialise the combobox
         With cboMode
@@ -67,8 +67,9 @@ Friend Class frmIDLimits
         End If
         chkEnabled.Checked = blnEnabled
 
-        ' Buttons call Hide rather than Close, so the controls can still be read after ShowDialog
-        ' returns. Closing the window any other way leaves the response at cancel.
+        ' Buttons set DialogResult, which hides rather than disposes, so the controls can still be
+        ' read after ShowDialog returns. Closing the window any other way leaves the response at
+        ' cancel.
         Me.ShowDialog()
         frmIDTracker.Refresh()
 

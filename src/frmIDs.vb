@@ -60,6 +60,8 @@ Friend Class frmIDs
                 ' Rows were added after Load set the sort, so the current sort is applied again
                 ' here.
                 ApplySort()
+                ' Rows read from the file get their Tag from the system, ID and squelch text.
+                SyncIDList()
             End If
 
         Catch ex As Exception

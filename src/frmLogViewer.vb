@@ -91,8 +91,8 @@ Public Class frmLogViewer
         ' whatever it showed before.
         If intSystem >= 0 And intSystem < intSystems Then
             strFile = udtSystems(intSystem).strLogFile
-            ' With intID = 0 the filter is left unchanged, so a filter from an earlier call still
-            ' applies.
+            ' With intID = 0 the whole log is shown; a filter from an earlier call is dropped.
+            intFilter = 0
             If intID > 0 Then
                 intFilter = MAP_ID
 
@@ -116,7 +116,8 @@ Public Class frmLogViewer
 
     Public Sub Display(ByVal strLog As String)
 
-        ' The current filter is kept, and the loaded log is shown through it.
+        ' A filter from an earlier call is dropped, so the whole log is shown.
+        intFilter = 0
         If LoadLog(strLog) Then
             DisplayLog()
         End If
@@ -352,12 +353,6 @@ Public Class frmLogViewer
         ' values, e.g. 0 - (4 * 2) = -8.
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub
         With Me
-            If .Width = frmIDTracker.Width Then
-                blnListLocked = True
-            Else
-                blnListLocked = False
-            End If
-
             ' The grid keeps its left margin on both sides, and a bottom margin equal to that left
             ' margin. With Left = 4, Top = 44 and a 542 x 253 client area, this gives 534 x 205.
             grdLog.Width = .ClientRectangle.Width - (grdLog.Left * 2)

@@ -117,9 +117,8 @@ Partial Friend Class frmSettings
             fraSystemControl.Enabled = True
         ElseIf intClass = 1 Then 'icom standard
             chkRecordLevel.Enabled = True
-            ' The record level handler has no Handles clause, so it is called directly to bring
-            ' the label, text box and button in line with the box's current state after the
-            ' baseline disabled them.
+            ' The record level handler is called directly to bring the label, text box and
+            ' button in line with the box's current state after the baseline disabled them.
             chkRecordLevel_CheckStateChanged(sender, e)
             fraBankMapping.Enabled = False ' Aug 7, 2015 - Users request to hide banks which are not applicable for certain types of scanner !!
             fraSystemControl.Enabled = True
@@ -136,7 +135,7 @@ Partial Friend Class frmSettings
     ''' Keeps the record level label, text box and button enabled exactly when chkRecordLevel is
     ''' checked.
     ''' </summary>
-    Private Sub chkRecordLevel_CheckStateChanged(sender As Object, e As EventArgs)
+    Private Sub chkRecordLevel_CheckStateChanged(sender As Object, e As EventArgs) Handles chkRecordLevel.CheckStateChanged
         'show record level options if necessary
         If GetCheckedState(chkRecordLevel) Then
             lblRecordLevel.Enabled = True
@@ -223,9 +222,9 @@ Partial Friend Class frmSettings
 
     End Sub
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
-        ' Hides rather than closes, so the form instance and its control values stay alive for the
-        ' next show.
-        Me.Hide()
+        ' Setting DialogResult hides the dialog rather than disposing it, so the form instance and its
+        ' control values stay alive for the next show.
+        Me.DialogResult = DialogResult.Cancel
     End Sub
     ''' <summary>
     ''' Only the two sample boxes change here: lime on black for the normal sample and yellow on

@@ -74,7 +74,7 @@ Partial Friend Class frmSettings
     ' 10/12/06  Allow for possible failure of ConnectScanner
     '--------------------------------------------------------------------------------
     '
-    Private Sub cmdUseCurrent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdUseCurrent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUseCurrent.Click
         Const SUB_NAME As String = "cmdUseCurrent_Click"
         Dim intVol As Integer
         Dim intCount As Integer

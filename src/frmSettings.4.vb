@@ -65,18 +65,19 @@ Partial Class frmSettings
             If intSaveDataInterval < 0 Then intSaveDataInterval = 0
 
 
-            ' Populate variables
-            intRadioType = DirectCast(cboRadio.SelectedItem, ListItem).Data
-            intPort = DirectCast(cboPort.SelectedItem, ListItem).Data
-            intBaud = DirectCast(cboBaud.SelectedItem, ListItem).Data
-            intListTime = DirectCast(cboListTime.SelectedItem, ListItem).Data
-            intEDACSDisplay = DirectCast(cboEDACS.SelectedItem, ListItem).Data
-            intSysControlRows = DirectCast(cboSysControlRows.SelectedItem, ListItem).Data
-            intIndicatorRows = DirectCast(cboIndicatorRows.SelectedItem, ListItem).Data
+            ' Populate variables; a combo with no selection, such as an empty port list, keeps
+            ' the current value.
+            If cboRadio.SelectedIndex >= 0 Then intRadioType = DirectCast(cboRadio.SelectedItem, ListItem).Data
+            If cboPort.SelectedIndex >= 0 Then intPort = DirectCast(cboPort.SelectedItem, ListItem).Data
+            If cboBaud.SelectedIndex >= 0 Then intBaud = DirectCast(cboBaud.SelectedItem, ListItem).Data
+            If cboListTime.SelectedIndex >= 0 Then intListTime = DirectCast(cboListTime.SelectedItem, ListItem).Data
+            If cboEDACS.SelectedIndex >= 0 Then intEDACSDisplay = DirectCast(cboEDACS.SelectedItem, ListItem).Data
+            If cboSysControlRows.SelectedIndex >= 0 Then intSysControlRows = DirectCast(cboSysControlRows.SelectedItem, ListItem).Data
+            If cboIndicatorRows.SelectedIndex >= 0 Then intIndicatorRows = DirectCast(cboIndicatorRows.SelectedItem, ListItem).Data
 
-            intSampleRate = DirectCast(cboSampleRate.SelectedItem, ListItem).Data
-            intWavIn = DirectCast(cboRecord.SelectedItem, ListItem).Data
-            intWavOut = DirectCast(cboPlayback.SelectedItem, ListItem).Data
+            If cboSampleRate.SelectedIndex >= 0 Then intSampleRate = DirectCast(cboSampleRate.SelectedItem, ListItem).Data
+            If cboRecord.SelectedIndex >= 0 Then intWavIn = DirectCast(cboRecord.SelectedItem, ListItem).Data
+            If cboPlayback.SelectedIndex >= 0 Then intWavOut = DirectCast(cboPlayback.SelectedItem, ListItem).Data
 
             ' Flow Control
             blnFlowControl = GetCheckedState(chkFlowControl)
@@ -245,9 +246,9 @@ Partial Class frmSettings
             ' Set On Top mode
             frmIDTracker.SetOnTopMode()
 
-            ' The form is hidden, not closed, so its controls keep their state for the next
-            ' showing.
-            Me.Hide()
+            ' Setting DialogResult hides the form without disposing it, so its controls keep their
+            ' state for the next showing.
+            Me.DialogResult = DialogResult.OK
 
         End If
 

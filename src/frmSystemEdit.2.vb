@@ -151,7 +151,7 @@ Partial Friend Class frmSystemEdit
             strSiteName = udtSite.strName
 
             ' Add frequencies.
-            For lngColumn = 1 To udtSite.intFrequencies - 1
+            For lngColumn = 0 To udtSite.intFrequencies - 1
                 ' GridAddRow takes tab-separated fields, here the site name and the frequency.
                 Call GridAddRow(grdFrequencies, strSiteName & vbTab & FormatFrequency(udtSite.udtFrequencies(lngColumn).intFrequency, False))
             Next
@@ -239,7 +239,7 @@ Partial Friend Class frmSystemEdit
 
         If SaveCheck() = True Then
             ' Hide the dialog box.
-            Me.Hide()
+            Me.DialogResult = DialogResult.Cancel
         End If
 
     End Sub

@@ -143,8 +143,8 @@ Partial Friend Class frmSystemEdit
                 Exit Sub
             End If
         End If
-        ' Hiding does not raise FormClosing, so SaveCheck does not prompt again here.
-        Me.Hide()
+        ' The record is saved by now, so the SaveCheck in FormClosing does not prompt again.
+        Me.DialogResult = DialogResult.OK
 
     End Sub
 
@@ -211,14 +211,13 @@ Partial Friend Class frmSystemEdit
 
             'reset to 0
             Dim i As Integer
-            ' Hit counts are zeroed in the working record. The grid is then emptied rather than
-            ' refilled.
+            ' Hit counts are zeroed in the working record, and the channels are shown again.
             For i = 0 To udtEditSys.intChannels - 1
                 udtEditSys.udtChannels(i).intHits = 0
             Next i
 
-            'clear grid
-            grdChannels.Rows.Clear()
+            'redisplay grid
+            DisplayChannels()
 
         Catch excErr As Exception
 
@@ -236,7 +235,7 @@ Partial Friend Class frmSystemEdit
         'handle special key combinations
         Dim intAsc As Short = CShort(Asc(eventArgs.KeyChar))
         ' Code 18 is Ctrl+R.
-        If intAsc = 18 Then frmRRImportII.Display()     'ctrl + r - RR Import II
+        If intAsc = 18 Then cmdRRImport_Click(Me, EventArgs.Empty) : intAsc = 0     'ctrl + r - RR Import II
         eventArgs.KeyChar = Chr(intAsc)
         ' A key code of 0 is marked handled so it goes no further.
         If intAsc = 0 Then eventArgs.Handled = True

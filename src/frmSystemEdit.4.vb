@@ -152,14 +152,14 @@ Partial Friend Class frmSystemEdit
         End If
         udtEditSys.blnModified = True
 
-        ' Refreshes the main ID list for this system only; cell 0 holds the system index. Rows
+        ' Refreshes the main ID list for this system only; the row Tag holds the system index. Rows
         ' whose cell 1 contains a dot are site headers and are skipped. Rows with no matching
         ' channel keep their old text.
         For Each row In frmIDs.grdIDs.Rows
             rowThis = row
-            If Val(rowThis.Cells(0).Value) = intEditSystem Then ' the edit system
+            ParseSystemIndex(rowThis.Tag, intSysType, lngID, intSquelch)
+            If intSysType = intEditSystem Then ' the edit system
                 intIndex = -1
-                ParseSystemIndex(rowThis.Tag, intSysType, lngID, intSquelch)
                 If InStr(1, rowThis.Cells(1).Value, ".") < 1 Then ' not a site header
                     For intThisRecord = 0 To udtEditSys.intChannels - 1
                         ' Matches on both ID and squelch code, the same key used when carrying
@@ -353,8 +353,9 @@ Partial Friend Class frmSystemEdit
         SetModified()
 
         ' For system types 0 to 2, column 0 holds a frequency in MHz. Otherwise it holds an ID.
-        ' The text is parsed and rewritten in the standard format.
-        If intCol = 0 Then ' a new frequency
+        ' The text is parsed and rewritten in the standard format. A row the grid still marks new
+        ' reads as empty here, so its typed text is kept and converted when the system is saved.
+        If intCol = 0 And Not grdChannels.Rows(intRow).IsNewRow Then ' a new frequency
             If intSystemType <= 2 Then
                 ' convert value to string
                 dblFrequency = Val(grdChannels.Rows(intRow).Cells(intCol).Value)

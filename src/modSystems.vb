@@ -444,7 +444,7 @@ Module modSystems
                                     strID = FormatID(intType, .intID)
                                 End If
                                 strSquelch = CodeToSquelch(.intSquelch)
-                                PrintLine(intFile, strID & ",," &
+                                PrintLine(intFile, strID & "," &
                                           strSquelch & "," &
                                           Format(.dtmTime, "") & "," &
                                           vbQuote & .strComment & vbQuote)
@@ -657,22 +657,19 @@ Module modSystems
     End Sub
 
     ''' <summary>
-    ''' Deletes the system's recordings and data files under its current name and removes its array
-    ''' entry, in the same steps as DeleteSystem.
+    ''' Asks for a new name, renames the system's recordings and data files to it and writes the
+    ''' system file again under that name. The system keeps its index.
     ''' </summary>
     Public Sub RenameSystem(ByRef intSystem As Integer)
         Dim intRet As Integer
         Dim intPos As Integer
-        Dim strAudioFile As String
-        Dim strLockoutFile As String
-        Dim strSiteFile As String
-        Dim strUnitIDFile As String
-        Dim strRadioIDFile As String
-        Dim strSystemFile As String
         Dim strFChar As String
         Dim strFixName As String
+        Dim strNewFix As String
         Dim strName As String
+        Dim strNewName As String
         Dim strFile As String
+        Dim strExt As String
         Dim filSys As FileInfo
         Dim filAudio As DirectoryInfo
         Dim strStep As String
@@ -685,68 +682,53 @@ Module modSystems
             strName = udtSystems(intSystem).strSystemName
             strFixName = FixSystemName(strName)
 
-            strSystemFile = strUserDataPath & strFixName & ".sys"
+            strNewName = Trim(InputBox("New name for system " & strName & ":", strAppTitle, strName))
+            If String.IsNullOrEmpty(strNewName) Or (strNewName = strName) Then Exit Sub
 
-            strSiteFile = strUserDataPath & strFixName & ".sit"
-            strUnitIDFile = strUserDataPath & strFixName & ".uid"
-            strRadioIDFile = strUserDataPath & strFixName & ".rid"
-            strLockoutFile = strUserDataPath & strFixName & ".lo"
+            ' A name whose files would be those of another system is refused.
+            intRet = SysToIndexFix(strNewName)
+            If (intRet >= 0) And (intRet <> intSystem) Then
+                MsgBox("System " & udtSystems(intRet).strSystemName & " already exists.", MsgBoxStyle.Exclamation, strAppTitle)
+                Exit Sub
+            End If
+            strNewFix = FixSystemName(strNewName)
 
-            strStep = "Delete Audio File"
-
-            strFile = strLockoutFile
+            strStep = "Rename Audio File"
 
             filAudio = FileIO.FileSystem.GetDirectoryInfo(strAudioPath)
 
             ' Every audio file whose prefix before the first hyphen equals the fixed name,
-            ' ignoring case, is deleted.
+            ' ignoring case, takes the new prefix.
             For Each filSys In filAudio.GetFiles
                 strFChar = filSys.Name
                 intPos = InStr(1, strFChar, "-", vbBinaryCompare)
                 If (intPos > 0) AndAlso
                    (StrComp(strFixName, Left(strFChar, intPos - 1), vbTextCompare) = 0) Then
 
-                    strAudioFile = NormalizePath(strAudioPath) & strFChar
-                    strFile = strAudioFile
-                    Kill(strFile)
+                    strFile = NormalizePath(strAudioPath) & strFChar
+                    Rename(strFile, NormalizePath(strAudioPath) & strNewFix & Mid(strFChar, intPos))
 
                 End If
             Next filSys
 
-            strStep = "Delete Lockout File"
+            strStep = "Rename System Files"
 
-            strFile = strLockoutFile
-            If FileExists(strFile) Then Kill(strFile)
+            For Each strExt In New String() {".lo", ".uid", ".rid", ".sit", ".sys"}
+                strFile = strUserDataPath & strFixName & strExt
+                If FileExists(strFile) Then Rename(strFile, strUserDataPath & strNewFix & strExt)
+            Next strExt
 
-            strStep = "Delete Unit ID File"
-            strFile = strUnitIDFile
-            If FileExists(strFile) Then Kill(strFile)
+            With udtSystems(intSystem)
+                .strSystemName = strNewName
+                .strSystemFile = strNewFix & ".sys"
+            End With
 
-            strStep = "Delete Radio ID File"
-            strFile = strRadioIDFile
-            If FileExists(strFile) Then Kill(strFile)
+            ' The system file holds the name, so it is written again.
+            strStep = "Save System File"
+            strFile = strUserDataPath & strNewFix & ".sys"
+            SaveSystemFile(intSystem)
 
-            strStep = "Delete Site File"
-            strFile = strSiteFile
-            If FileExists(strFile) Then Kill(strFile)
-
-            strStep = "Delete System File"
-            strFile = strSystemFile
-            If FileExists(strFile) Then Kill(strFile)
-
-            ' Later entries shift down one place, so indices held for them drop by one.
-            For intRet = intSystem To intSystems - 2
-                CopySystem(udtSystems(intRet + 1), udtSystems(intRet))
-            Next intRet
-
-            intSystems = intSystems - 1
-
-            If intSystems = 0 Then
-                udtSystems = Nothing
-                Exit Sub
-            End If
-
-            ReDim Preserve udtSystems(intSystems - 1)
+            frmIDTracker.AddSystemMenus()
 
         Catch ex As Exception
 
@@ -785,7 +767,7 @@ Module modSystems
                         End If
                     Next intPos
                 End With
-                If intSite > 0 Then
+                If intSite >= 0 Then
                     Exit For
                 End If
             Next intSys
@@ -901,6 +883,69 @@ Module modSystems
                 End If
                 strStep = "Determine System Type (Close)"
                 FileClose(intFile)
+            End If
+
+            strStep = "Open Site File"
+
+            If FileExists(strSiteFile) Then
+
+                intFile = FreeFile()
+                FileOpen(intFile, strSiteFile, OpenMode.Input)
+
+                strStep = "Read Site File"
+
+                Do While Not EOF(intFile)
+
+                    strINILine = LineInput(intFile)
+                    strINILine = Trim(strINILine)
+
+                    intPos = ParseLine(strINILine, strParse, ",", False, False)
+                    If intPos >= 2 Then
+
+                        strM = strParse(0)
+                        ' Each site file line adds one frequency, given in MHz, to the named site.
+                        ' A new name creates a site with quick key -1. Lines with an empty name or
+                        ' a zero frequency are skipped.
+                        intFreqID = CUInt(Val(strParse(1)) * 1000000)
+
+                        If (Not String.IsNullOrEmpty(strM) And (intFreqID > 0)) Then
+
+                            intLimitHi = -1
+                            For intsTime = 0 To udtSystem.intSites - 1
+                                If StrComp(strM, udtSystem.udtSites(intsTime).strName, vbTextCompare) = 0 Then
+                                    intLimitHi = intsTime
+                                    Exit For
+                                End If
+                            Next intsTime
+
+                            If intLimitHi = -1 Then
+                                ReDim Preserve udtSystem.udtSites(udtSystem.intSites)
+                                intLimitHi = udtSystem.intSites
+                                udtSystem.udtSites(intLimitHi).strName = strM
+                                udtSystem.udtSites(intLimitHi).intQuickKey = -1
+                                udtSystem.intSites = udtSystem.intSites + 1
+                            End If
+
+                            With udtSystem.udtSites(intLimitHi)
+                                ReDim Preserve .udtFrequencies(.intFrequencies)
+                                With .udtFrequencies(.intFrequencies)
+                                    .intType = CStr(2)
+                                    .intFrequency = intFreqID
+                                End With
+                                .intFrequencies = .intFrequencies + 1
+                                ' Frequencies are re-sorted after every add, so the list stays in
+                                ' SortFrequencies order.
+                                SortFrequencies(.intFrequencies, .udtFrequencies)
+                            End With
+
+                        End If
+
+                    End If
+
+                Loop
+
+                FileClose(intFile)
+
             End If
 
             strStep = "Open System File"
@@ -1151,8 +1196,8 @@ Module modSystems
 
                                 intPos = ParseLine(strSitesList, strSites, ",", False, False)
                                 For intsTime = 0 To intPos - 1
-                                    For intLimitHi = 0 To udtSystems(intSystem).intSites - 1
-                                        If StrComp(strSites(intsTime), udtSystems(intSystem).udtSites(intLimitHi).strName, vbTextCompare) = 0 Then
+                                    For intLimitHi = 0 To udtSystem.intSites - 1
+                                        If StrComp(strSites(intsTime), udtSystem.udtSites(intLimitHi).strName, vbTextCompare) = 0 Then
                                             ' Sets bit intLimitHi for each listed site whose name
                                             ' matches, ignoring case. Names with no matching site
                                             ' are dropped without notice.
@@ -1199,69 +1244,6 @@ Module modSystems
                 End If
             Next intsTime
 
-            strStep = "Open Site File"
-
-            If FileExists(strSiteFile) Then
-
-                intFile = FreeFile()
-                FileOpen(intFile, strSiteFile, OpenMode.Input)
-
-                strStep = "Read Site File"
-
-                Do While Not EOF(intFile)
-
-                    strINILine = LineInput(intFile)
-                    strINILine = Trim(strINILine)
-
-                    intPos = ParseLine(strINILine, strParse, ",", False, False)
-                    If intPos >= 2 Then
-
-                        strM = strParse(0)
-                        ' Each site file line adds one frequency, given in MHz, to the named site.
-                        ' A new name creates a site with quick key -1. Lines with an empty name or
-                        ' a zero frequency are skipped.
-                        intFreqID = CUInt(Val(strParse(1)) * 1000000)
-
-                        If (Not String.IsNullOrEmpty(strM) And (intFreqID > 0)) Then
-
-                            intLimitHi = -1
-                            For intsTime = 0 To udtSystem.intSites - 1
-                                If StrComp(strM, udtSystem.udtSites(intsTime).strName, vbTextCompare) = 0 Then
-                                    intLimitHi = intsTime
-                                    Exit For
-                                End If
-                            Next intsTime
-
-                            If intLimitHi = -1 Then
-                                ReDim Preserve udtSystem.udtSites(udtSystem.intSites)
-                                intLimitHi = udtSystem.intSites
-                                udtSystem.udtSites(intLimitHi).strName = strM
-                                udtSystem.udtSites(intLimitHi).intQuickKey = -1
-                                udtSystem.intSites = udtSystem.intSites + 1
-                            End If
-
-                            With udtSystem.udtSites(intLimitHi)
-                                ReDim Preserve .udtFrequencies(.intFrequencies)
-                                With .udtFrequencies(.intFrequencies)
-                                    .intType = CStr(2)
-                                    .intFrequency = intFreqID
-                                End With
-                                .intFrequencies = .intFrequencies + 1
-                                ' Frequencies are re-sorted after every add, so the list stays in
-                                ' SortFrequencies order.
-                                SortFrequencies(.intFrequencies, .udtFrequencies)
-                            End With
-
-                        End If
-
-                    End If
-
-                Loop
-
-                FileClose(intFile)
-
-            End If
-
             strStep = "Open Unit ID File"
 
             ' A .rid file is read only when no .uid file exists. Saving always writes .uid, and
@@ -1285,7 +1267,7 @@ Module modSystems
 
                     intPos = ParseLine(strINILine, strParse, ",", False, False)
 
-                    If intPos >= 3 Then
+                    If intPos >= 2 Then
 
                         intFreqID = CUInt(Val(strParse(0)))
                         strM = strParse(1)
@@ -1456,6 +1438,9 @@ Leave_Sub:
                 Array.Sort(udtSystems, objSysInf)
             End If
 
+            ' ID List rows take the system indices as sorted.
+            SyncIDList()
+
             frmIDTracker.AddSystemMenus()
 
             intRet = 0
@@ -1505,7 +1490,7 @@ Leave_Sub:
             End If
         Next intPos
 
-        If (intFound = 0) Then
+        If (intFound = -1) Then
             strFile = FixSystemName(strSystemName) & ".sys"
             For intPos = 0 To intSystems - 1
                 If StrComp(strFile, udtSystems(intPos).strSystemFile, vbTextCompare) = 0 Then
