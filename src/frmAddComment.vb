@@ -187,7 +187,9 @@ Friend Class frmAddComment
     End Sub
 
     ''' <summary>
-    ''' Hiding the form ends ShowDialog and keeps the text boxes readable in Display.
+    ''' The dialog result, not Hide, ends ShowDialog (under Mono a modal form that is only hidden
+    ''' leaves the other windows disabled); the form is hidden, not disposed, so the text boxes stay
+    ''' readable in Display.
     ''' </summary>
     Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
 
@@ -195,7 +197,7 @@ Friend Class frmAddComment
         intUserResponse = 1
 
         ' Hide Form
-        Me.Hide()
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
 
     End Sub
 
@@ -205,7 +207,7 @@ Friend Class frmAddComment
         intUserResponse = 2
 
         ' Hide Form
-        Me.Hide()
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
 
     End Sub
 End Class

@@ -101,8 +101,6 @@ Partial Friend Class frmPlayer
                 ' reopen fails.
                 If intWAVSize <> FileLen(strCurrWAVFile) Then
                     If PlaybackClose() Then
-                        intLoadedID = 0
-                        intLoadedSystem = 0
                         blnWAVLoaded = False
                         If PlaybackOpen(strCurrWAVFile) Then
                             blnWAVLoaded = True
@@ -310,7 +308,7 @@ Partial Friend Class frmPlayer
 
         ' Both a loaded system and a loaded ID are required. The file is offered for deletion only
         ' after SoftLockout succeeds.
-        If intLoadedID > 0 And intLoadedSystem > 0 Then
+        If intLoadedID > 0 And intLoadedSystem >= 0 Then
 
             If SoftLockout(intLoadedSystem, intLoadedID, "User Lockout", 0) Then
                 intResponse = MsgBox("ID / Freqency locked out." & vbCrLf & vbCrLf & "Delete audio file?", MsgBoxStyle.YesNo, strAppTitle)

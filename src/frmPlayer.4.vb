@@ -367,7 +367,7 @@ Partial Friend Class frmPlayer
             End If
 
             ' A file covering every ID in a system has no channel to identify.
-            If (intLoadedID = 0) And (intChannel = 0) Then
+            If (intLoadedID = 0) And (intChannel < 0) Then
                 lblDescription.Text = "All IDs/Frequencies in System"
                 lblComments.Text = ""
                 cmdIdentify.Enabled = False
@@ -437,7 +437,7 @@ LoadWAV_Error:
 
             ' enable lockout button
             ' must be one selected
-            If (intLoadedSystem > 0) And (intLoadedID > 0) And (grdWavFiles.SelectedRows.Count = 1) AndAlso _
+            If (intLoadedSystem >= 0) And (intLoadedID > 0) And (grdWavFiles.SelectedRows.Count = 1) AndAlso _
                 (Not udtSystems(intLoadedSystem).blnScannerLockout) Then
                 cmdLockout.Enabled = True
             End If
@@ -739,7 +739,7 @@ L1:
                 FileOpen(intFileNum, strIDXFile, OpenMode.Input)
 
                 ' index size
-                intIndexSize = CInt(FileLen(strIDXFile))
+                If Not blnSearchMode Then intIndexSize = CInt(FileLen(strIDXFile))
                 intNextBeg = 0   ' start at beginning
 
                 Do While Not EOF(intFileNum)
@@ -802,7 +802,7 @@ L1:
 
         Finally
             ' reset segment
-            iFileClose(intFileNum)
+            If intFileNum > 0 Then iFileClose(intFileNum)
             ' Search mode fills another array, so the visible segment count caption is left alone.
             If (Not blnSearchMode) Then
                 fraSegments.Text = "Audio Segments  (" & intSeg.ToString() & ")"

@@ -71,7 +71,7 @@ Dim udtID() As UNIT_ID
 
             ' Segments taken from the reloaded file keep their own comment and played flag exactly
             ' as read.
-            For i = intCurrSegments + 1 To intLoadCount
+            For i = intCurrSegments To intLoadCount - 1
                 PrintLine(intFile, _
                     Format(udtSegments(i).dtmTime, strLogTimeFmt) & " " & _
                          Format((udtSegments(i).intEnd - udtSegments(i).intBeg) / 1000, "000.000") & _
@@ -602,7 +602,7 @@ Private Sub grdWavFiles_DoubleClick(ByVal sender As System.Object, ByVal e As Sy
         RewindWAV()
         PlayWAV()
 
-    ElseIf intFile > 0 Then
+    ElseIf intFile >= 0 Then
         PlayWAV()
     End If
 

@@ -747,9 +747,9 @@ Partial Class frmPlayer
                                 .dtmTimeStamp = dtmTimeStamp
                                 .dblLength = dblLength
                                 .blnPlayed = blnPlayed
-                                ' The description is looked up only for a channel above zero.
-                                ' Otherwise it stays empty.
-                                If .intChannel > 0 Then
+                                ' The description is looked up only for a known channel (zero or
+                                ' above). Otherwise it stays empty.
+                                If .intChannel >= 0 Then
                                     .strDescription = udtSystems(.intSystem).udtChannels(.intChannel).strDescription
                                 End If
                                 intSearchItems = intSearchItems + 1

@@ -763,7 +763,7 @@ Module modIDTracker
     On Error GoTo 0
     If (IsFormLoaded("frmSysControl")) Then frmSysControl.Close()
     If (IsFormLoaded("frmSpectrum")) Then frmSpectrum.Close()
-    If (IsFormLoaded("frmPlayBack")) Then frmPlayer.Close()
+    If (IsFormLoaded("frmPlayer")) Then frmPlayer.Close()
     If (IsFormLoaded("frmLogViewer")) Then frmLogViewer.Close()
     If (IsFormLoaded("frmDebug")) Then frmDebug.Close()
     If (IsFormLoaded("frmIDTracker")) Then frmIDTracker.Close()
@@ -1035,8 +1035,8 @@ err_Exit:
     intSaveDataInterval = ReadIniValue(strIniFile, iSecData, iVarSaveDataTime, 30)
 
     'alert sound settings
-    strSound1 = ReadIniString(strIniFile, iSecData, iVarSound1, strAppPath & "Alert.wav", 256)
-    strSound2 = ReadIniString(strIniFile, iSecData, iVarSound2, strAppPath & "Priority.wav", 256)
+    strSound1 = ReadIniString(strIniFile, iSecData, iVarSound1, strAppDataPath & "Alert.wav", 256)
+    strSound2 = ReadIniString(strIniFile, iSecData, iVarSound2, strAppDataPath & "Priority.wav", 256)
     blnAutoStart = ReadIniBoolean(strIniFile, iSecData, iVarAutoStart, False)
     blnResumeOnLoad = ReadIniBoolean(strIniFile, iSecData, iVarResumeOnLoad, False)
     blnCloseCallFix = ReadIniBoolean(strIniFile, iSecData, iVarCloseCallFix, False)
@@ -1109,7 +1109,7 @@ err_Exit:
     'Load Playback column widths
     If Not LoadColumnSettings(iVarPlaybackColumns, PB_COLUMNS, intPBColumns) Then
       For intIndex = 0 To (PB_COLUMNS - 1)
-        intPBColumns(intIndex) = Choose(intIndex + 1, 90, 45, 40, 40, 110, 100, 0)
+        intPBColumns(intIndex) = Choose(intIndex + 1, 90, 45, 40, 40, 110, 100, 50)
       Next intIndex
     End If
     If Not LoadColumnSettings(iVarPlaybackDisplay, PB_COLUMNS, intPBDisplay) Then

@@ -136,9 +136,9 @@ Module modRecord
 	Private Declare Function mixerSetControlDetails Lib "winmm.dll" (ByVal hmxobj As Integer, ByRef pmxcd As MIXERCONTROLDETAILS, ByVal fdwDetails As Integer) As Integer
 	Private Declare Function mixerOpen Lib "winmm.dll" (ByRef phmx As Integer, ByVal uMxId As Integer, ByVal dwCallback As IntPtr, ByVal dwInstance As IntPtr, ByVal fdwOpen As Integer) As Integer
 	Private Declare Function mixerClose Lib "winmm.dll" (ByVal hmx As Integer) As Integer
-	Private Declare Sub CopyPtrFromStruct Lib "kernel32" Alias "RtlMoveMemory" (ByVal ptr As Integer, ByRef struct As MIXERCONTROLDETAILS_UNSIGNED, ByVal cb As Integer)
-	Private Declare Sub CopyStructFromPtr Lib "kernel32" Alias "RtlMoveMemory" (ByRef struct As MIXERCONTROL, ByVal ptr As Integer, ByVal cb As Integer)
-	Private Declare Sub CopyStructFromPtr Lib "kernel32" Alias "RtlMoveMemory" (ByRef [struct] As Integer, ByVal ptr As Integer, ByVal cb As Integer)
+	Private Declare Sub CopyPtrFromStruct Lib "kernel32" Alias "RtlMoveMemory" (ByVal ptr As IntPtr, ByRef struct As MIXERCONTROLDETAILS_UNSIGNED, ByVal cb As Integer)
+	Private Declare Sub CopyStructFromPtr Lib "kernel32" Alias "RtlMoveMemory" (ByRef struct As MIXERCONTROL, ByVal ptr As IntPtr, ByVal cb As Integer)
+	Private Declare Sub CopyStructFromPtr Lib "kernel32" Alias "RtlMoveMemory" (ByRef [struct] As Integer, ByVal ptr As IntPtr, ByVal cb As Integer)
 	Private Declare Function mciSendCommand Lib "winmm.dll" Alias "mciSendCommandA" (ByVal wDeviceID As Integer, ByVal uMessage As Integer, ByVal dwParam1 As Integer, ByVal dwParam2 As Integer) As Integer
     Private Declare Function mciSendCommand Lib "winmm.dll" Alias "mciSendCommandA" (ByVal wDeviceID As Integer, ByVal uMessage As Integer, ByVal dwParam1 As Integer, ByRef PlayParams As MCI_PLAY_PARMS) As Integer
     Private Declare Function mciSendCommand Lib "winmm.dll" Alias "mciSendCommandA" (ByVal wDeviceID As Integer, ByVal uMessage As Integer, ByVal dwParam1 As Integer, ByRef SaveParams As MCI_SAVE_PARMS) As Integer
@@ -283,7 +283,7 @@ Module modRecord
 		Dim cChannels As Integer
 		Dim item As Integer
 		Dim cbDetails As Integer
-		Dim paDetails As Integer
+		Dim paDetails As IntPtr
 	End Structure
 	
 	Private Structure MIXERCONTROLDETAILS_UNSIGNED
@@ -296,7 +296,7 @@ Module modRecord
 		Dim dwControl As Integer
 		Dim cControls As Integer
 		Dim cbmxctrl As Integer
-		Dim pamxctrl As Integer
+		Dim pamxctrl As IntPtr
 	End Structure
 	
 	Private Structure WAVEINCAPS
@@ -440,6 +440,7 @@ Module modRecord
             ' audio is added to what is already there.
             udtWavIn.lpstrElementName = IIf(blnWavNew, "", strWAVFile)
 			udtWavIn.lpstrAlias = "Record"
+			udtWavIn.wDeviceID = 0
 			
 			lngStatus = mciSendCommand(0, MCI_OPEN, MCI_OPEN_TYPE Or MCI_OPEN_ELEMENT Or MCI_OPEN_ALIAS Or MCI_WAIT, udtWavIn)
 			
@@ -456,8 +457,7 @@ Module modRecord
 
             If lngStatus <> 0 Then
                 frmDebug.MsgWrite("Set Record Device Error: " & MCIErrorMessage(lngStatus), "RecordStart")
-                RecordStart = False
-                Exit Function
+                GoTo RS_ERROR
             End If
 
 			'==========================================================
@@ -546,6 +546,7 @@ Module modRecord
 			'==========================================================
         Catch ex As Exception
             frmDebug.DisplayError("Record Start Error", "", ex, strModule, "RecordStart", False)
+            If Not blnRecording And udtWavIn.wDeviceID <> 0 Then mciSendCommand(udtWavIn.wDeviceID, MCI_CLOSE, 0, 0)
             RecordStart = False
         Finally
 
@@ -670,7 +671,7 @@ RS_ERROR:
                         frmDebug.MsgWrite("WAV Close Error: " & MCIErrorMessage(lngStatus), "RecordStop")
                     End If
                 End If
-                FileClose(lngFileNumber)
+                If lngFileNumber > 0 Then FileClose(lngFileNumber)
 
                 ' Try to stop a runaway recording.
                 If intMaxRecordTime > 0 Then
@@ -719,7 +720,7 @@ RS_ERROR:
 			
 			' The mixer reads the value through a pointer, so the value is copied into unmanaged
 			' memory first. With cChannels = 1, one value applies to all channels of the line.
-			Dim lngPtr As Integer = CInt(System.Runtime.InteropServices.Marshal.AllocHGlobal(System.Runtime.InteropServices.Marshal.SizeOf(udtDetailsValue)))
+			Dim lngPtr As IntPtr = System.Runtime.InteropServices.Marshal.AllocHGlobal(System.Runtime.InteropServices.Marshal.SizeOf(udtDetailsValue))
             udtDetails.paDetails = lngPtr
             udtDetails.cChannels = 1
 
@@ -733,7 +734,7 @@ RS_ERROR:
             Dim lngStatus As Integer = mixerSetControlDetails(hndMixerOut, udtDetails, MIXER_SETCONTROLDETAILSF_VALUE)
 			
             'Free the allocated memory.
-			System.Runtime.InteropServices.Marshal.FreeHGlobal(CType(lngPtr, System.IntPtr))
+			System.Runtime.InteropServices.Marshal.FreeHGlobal(lngPtr)
 
 			blnBusy = False
 
@@ -771,7 +772,7 @@ RS_ERROR:
             udtDetails.cbStruct = System.Runtime.InteropServices.Marshal.SizeOf(udtDetails)
             udtDetails.cbDetails = System.Runtime.InteropServices.Marshal.SizeOf(udtDetailsValue)
 			
-            Dim m_ptrDetails As Integer = CInt(System.Runtime.InteropServices.Marshal.AllocHGlobal(System.Runtime.InteropServices.Marshal.SizeOf(udtDetailsValue)))
+            Dim m_ptrDetails As IntPtr = System.Runtime.InteropServices.Marshal.AllocHGlobal(System.Runtime.InteropServices.Marshal.SizeOf(udtDetailsValue))
             udtDetails.paDetails = m_ptrDetails
             udtDetails.cChannels = 1
 
@@ -787,7 +788,7 @@ RS_ERROR:
                 GetVolume = True
             End If
 			
-			System.Runtime.InteropServices.Marshal.FreeHGlobal(CType(m_ptrDetails, System.IntPtr))
+			System.Runtime.InteropServices.Marshal.FreeHGlobal(m_ptrDetails)
 
         Catch ex As Exception
             frmDebug.DisplayError("Get Volume Error", "", ex, strModule, "GetVolume", False)
@@ -1203,6 +1204,7 @@ RS_ERROR:
 
             If lngStatus <> 0 Then
                 frmError.Display(strAppTitle, "Set Playback Device Error.", "Filename: " & strFilename & vbCrLf & MCIErrorMessage(lngStatus), strModule, "PlaybackOpen", Nothing)
+                mciSendCommand(udtWavOut.wDeviceID, MCI_CLOSE, MCI_WAIT, 0)
                 Return False
             End If
 
@@ -1214,6 +1216,7 @@ RS_ERROR:
 
             If lngStatus <> 0 Then
                 frmError.Display(strAppTitle, "Set Playback Format Error.", "Filename: " & strFilename & vbCrLf & MCIErrorMessage(lngStatus), strModule, "PlaybackOpen", Nothing)
+                mciSendCommand(udtWavOut.wDeviceID, MCI_CLOSE, MCI_WAIT, 0)
                 Return False
             End If
 
@@ -1314,7 +1317,7 @@ RS_ERROR:
         Catch ex As Exception
             frmError.Display(strAppTitle, "Error getting audio file date." & vbCrLf & "Path: " & strPath & vbCrLf & "Name: " & strAudioName, ex, strModule, "GetAudioFileDate", Nothing)
         Finally
-            iFileClose(intFileNumber)
+            If intFileNumber > 0 Then iFileClose(intFileNumber)
         End Try
 
         Return dtmReturn
@@ -1354,7 +1357,7 @@ RS_ERROR:
     ''' that line, and copies it into udtMxCtrl. Returns False when either lookup fails.
     ''' </summary>
     Private Function GetMixerControl(ByVal hMixer As Integer, ByVal intComponentType As Integer, ByVal intCtrlType As Integer, ByRef udtMxCtrl As MIXERCONTROL) As Boolean
-        Dim lngPtr As Integer
+        Dim lngPtr As IntPtr
         Dim lngReturn As Integer
         Dim udtMxLine As MIXERLINE
         Dim udtMxLineCtrl As MIXERLINECONTROLS
@@ -1378,7 +1381,7 @@ RS_ERROR:
         udtMxLineCtrl.cbmxctrl = System.Runtime.InteropServices.Marshal.SizeOf(udtMixerOut)
 
         'Allocate Memory
-        lngPtr = CInt(System.Runtime.InteropServices.Marshal.AllocHGlobal(System.Runtime.InteropServices.Marshal.SizeOf(udtMixerOut)))
+        lngPtr = System.Runtime.InteropServices.Marshal.AllocHGlobal(System.Runtime.InteropServices.Marshal.SizeOf(udtMixerOut))
 
         udtMxLineCtrl.pamxctrl = lngPtr
 
@@ -1394,7 +1397,7 @@ RS_ERROR:
             GetMixerControl = False
         End If
 
-        System.Runtime.InteropServices.Marshal.FreeHGlobal(CType(lngPtr, System.IntPtr))
+        System.Runtime.InteropServices.Marshal.FreeHGlobal(lngPtr)
 
     End Function
 
