@@ -352,7 +352,6 @@ Partial Class frmIDTracker
         Me.mnuSystemAnalyzer.Name = "mnuSystemAnalyzer"
         Me.mnuSystemAnalyzer.Size = New System.Drawing.Size(154, 22)
         Me.mnuSystemAnalyzer.Text = "System Analyzer"
-        Me.mnuSystemAnalyzer.Visible = False
         '
         'mnuAbout
         '
