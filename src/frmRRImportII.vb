@@ -926,7 +926,6 @@ GetOut:
 			strXMLAgencyInfo = strAppPath & "AgencyInfo.xml"
 			
 			'  Remove the existing data file
-			strImportFile = strAppPath & "IDImport.csv"
 			If FileExists(strImportFile) Then
 				Kill(strImportFile)
 			End If
@@ -1265,7 +1264,7 @@ GetOut:
 	Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
 		
 		'  Quit
-		Me.Hide()
+		Me.Close()
 		
 	End Sub
 	
@@ -1350,7 +1349,7 @@ GetOut:
 			intUserResponse = 1
 			SetBusy(Me, False)
 			
-			Me.Hide()
+			Me.Close()
 		End If
 		
 		DisplayImportStatus("Ready")

@@ -127,6 +127,7 @@ Partial Friend Class frmSystemEdit
             udtFileImport.intChannels = 0
             udtFileImport.udtChannels = Nothing
 
+            If blnModified AndAlso Not SaveSystem() Then Exit Sub
             If frmFileImport.Display() <> 1 Then Exit Sub
 
             If udtFileImport.intImportMode = 0 Then
@@ -189,6 +190,7 @@ Partial Friend Class frmSystemEdit
 
         ' Only IDs flagged blnSelected are passed on, together with their subcategory name. Any
         ' nonzero total from AddImportEntry marks the system modified.
+        If blnModified AndAlso Not SaveSystem() Then Exit Sub
         If frmRRImportII.Display() <> 1 Then Exit Sub
 
         If udtRRImport.intImportMode = 0 Then
