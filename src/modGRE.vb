@@ -775,6 +775,7 @@ ErrHandler:
 
         'Delay making sure bytes are dumped
         Sleep(1000) 'PL
+        CommFlush(intPortID)
 
         strBuffer = "E"
         intB = CommWrite(intPortID, strBuffer)
@@ -964,9 +965,9 @@ ErrHandler:
         strErrStep = "Get File Size"
         lngFilelen = FileLen(strImageFile)
         ' The size is checked before any reading, so a short or truncated download gets a message
-        ' instead of an error partway through.
-        If lngFilelen < EEPROM_FS_DataSize Then
-            MsgBox("Invalid image size.  Expected: " & EEPROM_FS_DataSize & "  Actual: " & lngFilelen, MsgBoxStyle.OkOnly, strAppTitle)
+        ' instead of an error partway through: the block area ends at &H1800 + &HE780.
+        If lngFilelen < EEPROM_FS_DataOffset + EEPROM_FS_DataSize Then
+            MsgBox("Invalid image size.  Expected: " & EEPROM_FS_DataOffset + EEPROM_FS_DataSize & "  Actual: " & lngFilelen, MsgBoxStyle.OkOnly, strAppTitle)
             Exit Function
         End If
         ReDim scanbytes(lngFilelen - 1)
@@ -1161,12 +1162,12 @@ ErrHandler:
         DisplayStatus("Checking Scanner Image ...")
         If FileExists(strImageFile) Then
             lngSize = FileLen(strImageFile)
-            ' A file shorter than EEPROM_FS_DataSize is treated like a missing one and downloaded
-            ' again.
-            If lngSize < EEPROM_FS_DataSize Then
+            ' A file that ends before the block area does is treated like a missing one and
+            ' downloaded again.
+            If lngSize < EEPROM_FS_DataOffset + EEPROM_FS_DataSize Then
                 blnLoadImage = True
                 frmDebug.MsgWrite("Invalid image size.  Expected: " &
-                    EEPROM_FS_DataSize & "  Actual: " & lngSize, "")
+                    EEPROM_FS_DataOffset + EEPROM_FS_DataSize & "  Actual: " & lngSize, "")
             End If
         Else
             blnLoadImage = True
@@ -1594,8 +1595,9 @@ ErrHandler:
             End If
         End If
 
-        ' intLastID is overwritten on every poll, including with 0.
-        intLastID = CInt(intID)
+        ' intLastID keeps the last ID heard, so the PAUSED path still reports a held object after
+        ' idle polls.
+        If intID > 0 Then intLastID = CInt(intID)
         udtStatus.intID = intID
         udtStatus.intSystem = intSys
 
