@@ -415,7 +415,6 @@ Partial Class frmSettings
         Me.cmdRename.Text = "Rename"
         Me.tipGlobalSettings.SetToolTip(Me.cmdRename, "Rename System")
         Me.cmdRename.UseVisualStyleBackColor = False
-        Me.cmdRename.Visible = False
         '
         'cmdDeleteSystem
         '

@@ -2616,9 +2616,10 @@ CloseFile:
       'Auto save data files every x minutes
       If ((intSaveDataInterval <> 0) And (dtmSaveDataInterval < dtmCheckTime)) Then
         ' Data is saved automatically every intSaveDataInterval minutes, and 0 turns this off. The
-        ' saves overwrite the status text, so it is restored afterwards.
+        ' saves overwrite the status text, so it is restored afterwards. The ID list is saved
+        ' only when its window is loaded; otherwise the empty grid would replace IDList.dat.
         strStatus = frmIDTracker.mnuSystem.Text
-        SaveIDList(False)
+        If IsFormLoaded("frmIDs") Then SaveIDList(False)
         SaveSystems()
         DisplayStatus(strStatus)
         dtmSaveDataInterval = DateAdd(DateInterval.Minute, intSaveDataInterval, Now)
