@@ -1,0 +1,191 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' Systems saved to their .sys, .sit, .uid and .lo files and loaded back, the ID List file, a CSV
+''' import, the settings in the INI and the Log Viewer reading a system's log; then the look-up
+''' rules these rest on.
+''' </summary>
+Public Class SystemsTests
+    Implements IDisposable
+
+    Private ReadOnly strFolder As String
+    Private ReadOnly objForms As IDTrackerIII.My.MyProject.MyForms = IDTrackerIII.My.MyProject.Forms
+
+    Public Sub New()
+        strFolder = Path.Combine(Path.GetTempPath(), "idt-sys-" & Guid.NewGuid.ToString) & "/"
+        Directory.CreateDirectory(strFolder)
+        strIniFile = strFolder & "IDTrackIII.ini"
+        FormsInitialize(strIniFile)
+        strUserDataPath = strFolder
+        SetFormats()
+        InitTimers()
+        intDataPaths = 0
+        LoadSettings()
+        strUserDataPath = strFolder
+        strAudioPath = strFolder
+        strIDListFile = strFolder & "IDList.dat"
+        intSystems = 1
+        ReDim udtSystems(0)
+        ClearSystem(udtSystems(0))
+        udtSystems(0).strSystemName = "Metro Trunk"
+        udtSystems(0).strSystemFile = "Metro Trunk.sys"
+        udtSystems(0).intSystemType = SYS_TYPE2
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each objForm As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
+            If Not TypeOf objForm Is frmIDTracker Then objForm.Dispose()
+        Next
+        IDTrackerIII.My.MyProject.Forms.frmIDs = Nothing
+        IDTrackerIII.My.MyProject.Forms.frmFileImport = Nothing
+        IDTrackerIII.My.MyProject.Forms.frmLogViewer = Nothing
+        IDTrackerIII.My.MyProject.Forms.frmSettings = Nothing
+        intSystems = 0
+        udtSystems = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub SystemSavedAndLoadedBackHoldsTheSameData()
+        With udtSystems(0)
+            .intAlerts = 4
+            .blnIDLimits = True
+            .intIDLimits = 1
+            ReDim .udtIDLimits(0)
+            .udtIDLimits(0) = New LIMIT With {.strName = "Police", .intLo = 1600, .intHi = 1700, .blnEnabled = True}
+            .intSites = 2
+            ReDim .udtSites(1)
+            .udtSites(0) = New SITE With {.strName = "North", .intFrequencies = 1, .udtFrequencies = {New FREQUENCY With {.intFrequency = 851012500UI}}}
+            .udtSites(1) = New SITE With {.strName = "South", .intFrequencies = 2, .udtFrequencies = {New FREQUENCY With {.intFrequency = 852012500UI}, New FREQUENCY With {.intFrequency = 852537500UI}}}
+            .intChannels = 1
+            ReDim .udtChannels(0)
+            ClearChannel(.udtChannels(0))
+            .udtChannels(0).intID = 1616
+            .udtChannels(0).intFlags = 6
+            .udtChannels(0).intSites = 2
+            .udtChannels(0).strDescription = "PD Dispatch"
+            .intLockouts = 1
+            .udtLockouts = {New LOCKOUT_ID With {.intID = 1648, .dtmTime = Now, .strComment = "Tac"}}
+            .intUIDs = 2
+            .udtUIDs = {New UNIT_ID With {.intID = 1234, .strDescription = "Car 1", .intTGCount = 1, .intTalkGroups = {1616}},
+                        New UNIT_ID With {.intID = 2201, .strDescription = "Truck"}}
+        End With
+        SaveSystemFile(0)
+
+        Dim udtBack As New SYSTEM_STRUCT
+        ClearSystem(udtBack)
+        udtBack.strSystemName = "Metro Trunk"
+        udtBack.intSystemType = -1
+        LoadSystemFile(0, udtBack)
+
+        Assert.Equal(SYS_TYPE2, udtBack.intSystemType)
+        Assert.Equal(4, udtBack.intAlerts)
+        Assert.Equal("Police", udtBack.udtIDLimits(0).strName)
+        Assert.Equal(1700, udtBack.udtIDLimits(0).intHi)
+        Assert.Equal(2, udtBack.intSites)
+        Assert.Equal(2, udtBack.udtSites(1).intFrequencies)
+        Assert.Equal(1616UI, udtBack.udtChannels(0).intID)
+        Assert.Equal(6, udtBack.udtChannels(0).intFlags)
+        Assert.Equal(2, udtBack.udtChannels(0).intSites)
+        Assert.Equal(1, udtBack.intLockouts)
+        Assert.Equal(1648UI, udtBack.udtLockouts(0).intID)
+        Assert.Equal("Tac", udtBack.udtLockouts(0).strComment)
+        Assert.Equal(2, udtBack.intUIDs)
+        Assert.Equal({1616}, udtBack.udtUIDs(0).intTalkGroups)
+        Assert.Equal("Truck", udtBack.udtUIDs(1).strDescription)
+        Assert.Equal(0, udtBack.udtUIDs(1).intTGCount)
+    End Sub
+
+    <Fact>
+    Public Sub IdListSavedAndLoadedBackMatchesNewCalls()
+        blnDisplayList = False
+        Dim intRow As Integer = GridAddRow(objForms.frmIDs.grdIDs, "Metro Trunk" & vbTab & "01616" & vbTab & "" & vbTab & "PD Dispatch" & vbTab & "26/12/15 02:40:08" & vbTab & "3" & vbTab & "57")
+        objForms.frmIDs.grdIDs.Rows(intRow).Cells(5).Value = 3
+        SaveIDList(False)
+        IDTrackerIII.My.MyProject.Forms.frmIDs = Nothing
+
+        objForms.frmIDs.Show()
+        Assert.Equal(1, objForms.frmIDs.grdIDs.Rows.Count)
+        Assert.Equal("PD Dispatch", objForms.frmIDs.grdIDs.Rows(0).Cells(3).Value)
+        ' LogID finds an existing row for a call by this Tag.
+        Assert.Equal(FormatSystemIndex(0, 1616UI, 0), objForms.frmIDs.grdIDs.Rows(0).Tag)
+    End Sub
+
+    <Fact>
+    Public Sub CsvRowsImportWithTheirIdentifiedFlag()
+        Dim objForm As frmFileImport = objForms.frmFileImport
+        Dim objType As Type = GetType(frmFileImport)
+        udtFileImport.intSystemType = SYS_TYPE2
+        objForm.Show()
+        objType.GetField("strLines", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(objForm, New String() {"2001,Fire Dispatch,yes", "2002,Fire Tac,no", "2003,EMS,yes"})
+        objType.GetField("intLines", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(objForm, 3)
+        objType.GetMethod("DisplayData", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objForm, Nothing)
+        Dim objAssign As MethodInfo = objType.GetMethod("AssignColumn", BindingFlags.NonPublic Or BindingFlags.Instance)
+        objAssign.Invoke(objForm, New Object() {0, 1})
+        objAssign.Invoke(objForm, New Object() {1, 3})
+        objAssign.Invoke(objForm, New Object() {2, 5})
+        objForm.cmdOK.PerformClick()
+
+        Assert.Equal(3, udtFileImport.intChannels)
+        Assert.Equal(2001UI, udtFileImport.udtChannels(0).intID)
+        Assert.Equal("EMS", udtFileImport.udtChannels(2).strDescription)
+        ' Identified replaces the unidentified flag 1; it is not added to it.
+        Assert.Equal({2, 1, 2}, udtFileImport.udtChannels.Select(Function(c) c.intFlags).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsSaveWithNoSerialPortAndReadBack()
+        intPort = 3
+        objForms.frmSettings.Show()
+        Assert.Equal(-1, objForms.frmSettings.cboPort.SelectedIndex)
+        objForms.frmSettings.txtSaveDataInterval.Text = "7"
+        GetType(frmSettings).GetMethod("cmdSave_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objForms.frmSettings, New Object() {Nothing, EventArgs.Empty})
+
+        intSaveDataInterval = 0
+        intPort = 0
+        LoadSettings()
+        Assert.Equal(7, intSaveDataInterval)
+        Assert.Equal(3, intPort)
+    End Sub
+
+    <Fact>
+    Public Sub LogViewerShowsTheLogAndDropsAnEarlierFilter()
+        udtSystems(0).strLogFile = strFolder & "Metro.log"
+        For Each intID As UInteger In {1616UI, 1648UI}
+            ClearChannel(udtActiveChannel)
+            udtActiveChannel.intID = intID
+            udtActiveChannel.strDescription = "Group " & intID
+            udtActiveChannel.dtmTime = Now
+            WriteLog(0, FormatLogEntry(0, udtActiveChannel))
+        Next
+
+        objForms.frmLogViewer.Display(0, 1648UI)
+        Assert.Equal(1, objForms.frmLogViewer.grdLog.Rows.Count)
+        Assert.Equal("Group 1648", objForms.frmLogViewer.grdLog.Rows(0).Cells(3).Value)
+        objForms.frmLogViewer.Display(udtSystems(0).strLogFile)
+        Assert.Equal(2, objForms.frmLogViewer.grdLog.Rows.Count)
+        objForms.frmLogViewer.Display(0, 1648UI)
+        objForms.frmLogViewer.Display(0, 0UI)
+        Assert.Equal(2, objForms.frmLogViewer.grdLog.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub LookupsFindTheFirstMatchAndFallBackToTheFileName()
+        intSystems = 2
+        ReDim Preserve udtSystems(1)
+        ClearSystem(udtSystems(1))
+        udtSystems(1).strSystemName = "Fire/EMS"
+        udtSystems(1).strSystemFile = "Fire EMS.sys"
+        For intSys As Integer = 0 To 1
+            udtSystems(intSys).intSites = 1
+            udtSystems(intSys).udtSites = {New SITE With {.strName = "Tower"}}
+        Next
+        Dim intSite As Integer
+
+        Assert.Equal(0, GetSiteIndex("Tower", intSite))
+        Assert.Equal(0, intSite)
+        Assert.Equal(1, SysToIndex("Fire EMS"))
+        Assert.Equal(-1, SysToIndex("Nowhere"))
+    End Sub
+
+End Class
