@@ -94,6 +94,9 @@ Friend Class frmControlIII
     Private Sub cmdResume_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdResume.Click
         SendKey(&H74, -1)
     End Sub
+    Private Sub cmdResume_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdResume.MouseDown
+        lngKeyTime = GetMSTime()
+    End Sub
     Private Sub cmdScan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdScan.Click
         SendKey(&H75, -1)
     End Sub
@@ -114,6 +117,9 @@ Friend Class frmControlIII
     End Sub
     Private Sub cmdService_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdService.Click
         SendKey(&H78, -1)
+    End Sub
+    Private Sub cmdService_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdService.MouseDown
+        lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdSoftwareLockout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSoftwareLockout.Click
         'SL or LO

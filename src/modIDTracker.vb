@@ -1346,8 +1346,8 @@ err_Exit:
         Exit Sub
       End If
 
-      'Display purposes
-      strUIDs = intUID.ToString
+      'Display purposes (no unit ID, no text)
+      strUIDs = If(intUID > 0, intUID.ToString, "")
 
       'Decode Squelch Code
       strStep = "Validate Squelch Code"
@@ -3397,11 +3397,11 @@ CloseFile:
     Dim intIndex As Integer
     Dim intPos As Integer = NOT_SET
     With udtSystems(intSystem)
-      ' This search is linear and needs both ID and code to match exactly; unlike SearchChannels
-      ' it does not depend on sort order.
+      ' This search is linear and needs the ID, and the code where the system tracks squelch, to
+      ' match exactly; unlike SearchChannels it does not depend on sort order.
       For intIndex = 0 To (.intChannels - 1)
         If (intID = .udtChannels(intIndex).intID) And _
-           (intSquelchCode = .udtChannels(intIndex).intSquelchCode) Then
+           (intSquelchCode = .udtChannels(intIndex).intSquelchCode Or Not .blnTrackSquelch) Then
           intPos = intIndex
           Exit For
         End If

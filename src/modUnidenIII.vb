@@ -1101,9 +1101,10 @@ PROC_ERR:
     For intRetry = 1 To 2
 
     intIdleCount1 = 0
-    ' The response is reset on every attempt, so an empty or timed-out reply is never mistaken for
-    ' the previous command's answer.
+    ' The response and the text gathered are reset on every attempt, so an empty or timed-out
+    ' reply is never mistaken for the previous command's answer, nor glued to the retry's reply.
     strResponse = Nothing
+    strReply = ""
 
     If blnComDebug Then
         Call frmDebug.MsgWrite("--> " & ExpandControls(strCmd & vbCr), "")

@@ -425,6 +425,8 @@ ErrHandler:
 
                 intIdleCount1 = 0
                 strResponse = vbNullString
+                ' A partial reply gathered on a failed try is not carried into the next one.
+                strDataIn = ""
 
                 If blnComDebug Then frmDebug.MsgWrite("--> " & strCmd & vbCr, "")
 
@@ -1930,6 +1932,9 @@ HardCodedSystems:
             strText = Left(strText, j - 1)
 
         End If
+
+        ' Replace gives Nothing for an empty line, so an empty line stays empty here.
+        If String.IsNullOrEmpty(strText) Then Return ""
 
         For i = 0 To DISPLAY_CODES - 1
 
