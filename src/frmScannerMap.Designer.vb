@@ -59,7 +59,7 @@ Partial Class frmScannerMap
         Me.grdMap.MinimumSize = New System.Drawing.Size(475, 310)
         Me.grdMap.Name = "grdMap"
         Me.grdMap.RowHeadersVisible = False
-        Me.grdMap.RowTemplate.Height = 16
+        Me.grdMap.RowTemplate.Height = 18
         Me.grdMap.Size = New System.Drawing.Size(475, 310)
         Me.grdMap.TabIndex = 0
         '
