@@ -571,7 +571,7 @@ Partial Class frmSystemEdit
         Me.grdUIDs.Location = New System.Drawing.Point(8, 41)
         Me.grdUIDs.Name = "grdUIDs"
         Me.grdUIDs.RowHeadersVisible = False
-        Me.grdUIDs.RowTemplate.Height = 16
+        Me.grdUIDs.RowTemplate.Height = 18
         Me.grdUIDs.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.grdUIDs.ShowCellToolTips = False
         Me.grdUIDs.Size = New System.Drawing.Size(304, 278)
@@ -653,7 +653,7 @@ Partial Class frmSystemEdit
         DataGridViewCellStyle30.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdFrequencies.RowHeadersDefaultCellStyle = DataGridViewCellStyle30
         Me.grdFrequencies.RowHeadersVisible = False
-        Me.grdFrequencies.RowTemplate.Height = 16
+        Me.grdFrequencies.RowTemplate.Height = 18
         Me.grdFrequencies.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.grdFrequencies.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdFrequencies.ShowCellToolTips = False
@@ -829,7 +829,7 @@ Partial Class frmSystemEdit
         Me.grdLockouts.Name = "grdLockouts"
         Me.grdLockouts.ReadOnly = True
         Me.grdLockouts.RowHeadersVisible = False
-        Me.grdLockouts.RowTemplate.Height = 16
+        Me.grdLockouts.RowTemplate.Height = 18
         Me.grdLockouts.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdLockouts.ShowCellToolTips = False
         Me.grdLockouts.Size = New System.Drawing.Size(448, 175)
