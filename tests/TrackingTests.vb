@@ -32,6 +32,8 @@ Public Class TrackingTests
         File.WriteAllText(Path.Combine(strDir, "IDTrackIII.ini"), "[Comm]" & vbLf & "Radio=" & strRadio & vbLf & "Port=3" & vbLf & _
                           "Baud=115200" & vbLf & "FlowControl=0" & vbLf & "[Data]" & vbLf & "AutoStart=1" & vbLf & "LogOn=1" & vbLf)
         File.WriteAllText(Path.Combine(strDir, "Data", strSystem & ".sys"), "$SystemName=" & strSystem & vbLf & "$SystemType=" & intType & vbLf & "$LogMode=7" & vbLf & "$LogFile=" & strLog & vbLf)
+        ' A GRE image that ends inside the block area (&H1800 + &HE780) is downloaded again.
+        If strModel = "PSR500" Then File.WriteAllBytes(Path.Combine(strDir, "Data", "PSR500.bin"), New Byte(61115) {})
         Try
             objProcesses.Add(Start("socat", "pty,raw,echo=0,link=" & strDir & "/scanner pty,raw,echo=0,link=" & strDir & "/COM3", strDir))
             WaitFor(Function() File.Exists(Path.Combine(strDir, "COM3")), 10)
@@ -61,6 +63,36 @@ Public Class TrackingTests
         Assert.Equal(New Byte() {&H2, &H0, &H83, &H3}, StringToByteArray(Chr(2) & Chr(0) & Chr(&H83) & Chr(3)))
         Assert.Equal(bytData, StringToByteArray(ByteArrayToString(bytData)))
         Assert.Equal(Chr(&H90) & Chr(0) & Chr(&HFF), ByteArrayToString(bytData, &H90, 1) & ByteArrayToString(bytData, 0, 1) & ByteArrayToString(bytData, 255, 1))
+    End Sub
+
+    <Fact>
+    Public Sub CallWithoutUnitIDFindsTheToneChannelByFrequency()
+        ' A GRE conventional channel stored with its tone, in a system that does not track squelch.
+        Dim intClass As Integer = intRadioClass
+        InitTimers()
+        intRadioClass = GRE
+        intSystems = 1
+        ReDim udtSystems(0)
+        ClearSystem(udtSystems(0))
+        udtSystems(0).strSystemName = "Conventional"
+        udtSystems(0).intChannels = 1
+        ReDim udtSystems(0).udtChannels(0)
+        ClearChannel(udtSystems(0).udtChannels(0))
+        With udtSystems(0).udtChannels(0)
+            .intID = 154430000UI : .intSquelchCode = SquelchToCode("C100.0") : .strDescription = "County FD Page"
+        End With
+        ClearChannel(udtActiveChannel)
+        intActiveSystem = -1
+        Try
+            SetID(0, 0, 154430000UI, 154430000UI, 0, 0, 5, "", "", "")
+            Assert.Equal("County FD Page", udtActiveChannel.strDescription)
+            Assert.True(String.IsNullOrEmpty(udtActiveChannel.strUIDs))
+            udtSystems(0).blnTrackSquelch = True
+            Assert.Equal(NOT_SET, GetChannelIndex(0, 154430000UI, 0))
+        Finally
+            ClearChannel(udtActiveChannel)
+            intActiveSystem = -1 : intSystems = 0 : udtSystems = Nothing : intRadioClass = intClass
+        End Try
     End Sub
 
     ' Uniden data lines: each keyword starts a line.
