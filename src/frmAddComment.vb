@@ -134,6 +134,8 @@ Friend Class frmAddComment
         If intUIDIndex < 0 Then txtUnitDesc.Text = "" : Exit Sub
         intUnit = CInt(udtUIDs(intUIDIndex).intID)
         txtUnitDesc.Text = udtUIDs(intUIDIndex).strDescription
+        ' An AllSystems recording has no system whose unit IDs could list talkgroups.
+        If intLoadedSystem < 0 Then Exit Sub
 
         ' Find UID
         With udtSystems(intLoadedSystem)

@@ -422,7 +422,7 @@ Partial Class frmPlayer
         Me.grdSearch.Name = "grdSearch"
         Me.grdSearch.ReadOnly = True
         Me.grdSearch.RowHeadersVisible = False
-        Me.grdSearch.RowTemplate.Height = 17
+        Me.grdSearch.RowTemplate.Height = 18
         Me.grdSearch.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdSearch.ShowCellToolTips = False
         Me.grdSearch.Size = New System.Drawing.Size(410, 232)
@@ -630,7 +630,7 @@ Partial Class frmPlayer
         Me.grdIndex.RowHeadersVisible = False
         DataGridViewCellStyle11.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grdIndex.RowsDefaultCellStyle = DataGridViewCellStyle11
-        Me.grdIndex.RowTemplate.Height = 17
+        Me.grdIndex.RowTemplate.Height = 18
         Me.grdIndex.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.grdIndex.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdIndex.ShowCellToolTips = False
@@ -737,7 +737,7 @@ Partial Class frmPlayer
         Me.grdWavFiles.RowHeadersVisible = False
         DataGridViewCellStyle12.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.grdWavFiles.RowsDefaultCellStyle = DataGridViewCellStyle12
-        Me.grdWavFiles.RowTemplate.Height = 17
+        Me.grdWavFiles.RowTemplate.Height = 18
         Me.grdWavFiles.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.grdWavFiles.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdWavFiles.ShowCellToolTips = False

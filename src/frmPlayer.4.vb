@@ -172,7 +172,7 @@ Partial Friend Class frmPlayer
                     If (intSystem < 0) Then
                         udtChannel.strDescription = "All Systems, All IDs"
                     ElseIf (intChannel < 0) Then
-                        If (intID < 0) Then
+                        If (intID = 0) Then
                             udtChannel.strDescription = "All IDs"
                         Else
                             udtChannel.intID = intID

@@ -832,8 +832,13 @@ Cleanup:
             For i = 0 To intSearchItems - 1
                 With udtSearchItems(i)
                     blnPlayed = .blnPlayed
-                    strLine = udtSystems(.intSystem).strSystemName & vbTab & _
-                        FormatID(udtSystems(.intSystem).intSystemType, .intID) & vbTab & _
+                    If .intSystem < 0 Then
+                        strLine = "All Systems" & vbTab & "All"
+                    Else
+                        strLine = udtSystems(.intSystem).strSystemName & vbTab & _
+                            FormatID(udtSystems(.intSystem).intSystemType, .intID)
+                    End If
+                    strLine = strLine & vbTab & _
                         Format(.dtmTimeStamp, strLogTimeFmt) & vbTab & _
                         Format(.dblLength, "0.000") & vbTab & _
                        .strDescription

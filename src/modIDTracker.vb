@@ -3211,6 +3211,8 @@ CloseFile:
   Public Function GetUIDDescription(ByVal intSystem As Integer, ByVal intUID As Integer) As String
     Dim strDescription As String = ""
     Dim intEntry As Integer
+    ' An AllSystems recording (system -1) has no unit IDs of its own.
+    If intSystem < 0 Then Return strDescription
     With udtSystems(intSystem)
       For intEntry = 0 To (.intUIDs - 1)
         If (intUID = .udtUIDs(intEntry).intID) Then
@@ -3416,6 +3418,7 @@ CloseFile:
     Dim intR As Integer
     Dim intPos As Integer
     Dim intTestID As UInteger
+    If intSystem < 0 Then Return intIndex
     With udtSystems(intSystem)
       ' The binary search needs udtUIDs sorted by ID; AddUnitID sorts after appending a new UID.
       intR = .intUIDs
