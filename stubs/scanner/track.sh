@@ -9,7 +9,7 @@ top=$(cd "$(dirname "$0")/../.." && pwd)
 model=$1; data=$(readlink -f "$2"); dir=${3:-$HOME/idt-$1}
 mkdir -p "$dir"
 radio=$model; [ "$model" = PSR500 ] && radio="PSR500/600, PRO-106/197"
-[ -f "$dir/IDTrackIII.ini" ] || printf '[Comm]\r\nRadio=%s\r\nPort=3\r\n[Data]\r\nLogOn=1\r\n' "$radio" > "$dir/IDTrackIII.ini"
+[ -f "$dir/IDTrackIII.ini" ] || printf '[Comm]\r\nRadio=%s\r\nPort=3\r\n[Data]\r\nLogOn=1\r\nResumeOnLoad=1\r\n' "$radio" > "$dir/IDTrackIII.ini"
 socat pty,raw,echo=0,link="$dir/scanner-pty" pty,raw,echo=0,link="$dir/COM3" & socat=$!
 sleep 1
 mono "$top/stubs/scanner/bin/Debug/Scanner.exe" "$model" "$dir/scanner-pty" "$data" "$dir/scanner.log" & scanner=$!
