@@ -168,6 +168,7 @@ Partial Friend Class frmSettings
             ' describing channels the other no longer has.
             .intChannels = 0
             Erase .udtChannels
+            .blnModified = True
         End With
 
         'update list box

@@ -2494,6 +2494,7 @@ CloseFile:
           For intEntry = 0 To (.intChannels - 1)
             .udtChannels(intEntry).intHits = 0
           Next intEntry
+          .blnModified = True
         End With
       Next intSystem
       With frmIDs.grdIDs
