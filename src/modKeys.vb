@@ -86,6 +86,7 @@ Module modKeys
         Dim strHold As String = ""
         Dim strResponse As String = ""
         Dim blnTrackRestart As Boolean
+        Dim blnComDebugUser As Boolean = blnComDebug
         Dim ex As Exception
 
         '   Do not reenter this procedure if it is already running
@@ -96,7 +97,7 @@ Module modKeys
             blnBusy = True
 
             '   Disable communication debug buffer
-            blnComDebug = True
+            blnComDebug = False
 
             '   Go through the user command queue
             ' 2.0.3
@@ -413,8 +414,8 @@ Module modKeys
                     Nothing _
                 )
         Finally
-            '   Enable comm debug buffer
-            blnComDebug = False
+            '   Restore the user's comm debug setting
+            blnComDebug = blnComDebugUser
 
             '   Allow re-entry on next call
             blnBusy = False
