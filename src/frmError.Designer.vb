@@ -138,7 +138,7 @@ Me.lblDetails.Text = "Details"
 '
 Me.AcceptButton = Me.cmdOk
 Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
-Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
 Me.BackColor = System.Drawing.SystemColors.Control
 Me.ClientSize = New System.Drawing.Size(392, 188)
 Me.Controls.Add(Me.cmdCopy)

@@ -97,7 +97,7 @@ Partial Class frmSpectrumColors
         Me.grdSystems.Location = New System.Drawing.Point(4, 4)
         Me.grdSystems.Name = "grdSystems"
         Me.grdSystems.RowHeadersVisible = False
-        Me.grdSystems.RowTemplate.Height = 16
+        Me.grdSystems.RowTemplate.Height = 18
         Me.grdSystems.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.grdSystems.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdSystems.Size = New System.Drawing.Size(252, 224)
