@@ -252,6 +252,8 @@ Partial Friend Class frmPlayer
             End If
         End If
 
+        Call UpdatePosition()
+
     End Sub
 
     Private Sub cmdIdentify_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdIdentify.Click
@@ -389,12 +391,11 @@ Partial Friend Class frmPlayer
         If lngPos >= 0 Then
             lngIndex = -1
             For i = 0 To intCurrSegments - 1
-                ' The range here is (intBeg, intEnd], unlike Next. A position exactly at a
-                ' segment's start matches the segment before it. That lets repeated presses keep
-                ' stepping back.
-                If lngPos > udtCurrSegments(i).intBeg And lngPos <= udtCurrSegments(i).intEnd Then
+                ' The range here is [intBeg, intEnd] and the last match wins, so a position
+                ' exactly at a segment's start matches that segment, and the end of the file the
+                ' last one.
+                If lngPos >= udtCurrSegments(i).intBeg And lngPos <= udtCurrSegments(i).intEnd Then
                     lngIndex = i
-                    Exit For
                 End If
             Next i
             ' Being inside segment 3 seeks to the start of segment 2, not segment 3. Inside the
@@ -457,6 +458,8 @@ Partial Friend Class frmPlayer
                 End If
             End If
         End If
+
+        Call UpdatePosition()
 
     End Sub
 
@@ -859,9 +862,7 @@ Partial Friend Class frmPlayer
         intRepeatEnd = 0
 
         Call RewindWAV()
-        ' Calling the tick directly updates the display at once instead of waiting for the next
-        ' timer interval.
-        Call tmrPlayBack_Tick(tmrPlayBack, New System.EventArgs())
+        Call UpdatePosition()
 
     End Sub
 

@@ -163,15 +163,38 @@ Public Class RecordTests
         Assert.False(objParse.Invoke(IDTrackerIII.My.MyProject.Forms.frmPlayer, {"Unknown Net-01616.wav", 0, 0, 0UI, 0, Date.MinValue}))
     End Sub
 
+    ''' <summary>Writes intSeconds of 8 kHz 8-bit silence as strName.wav.</summary>
+    Private Sub WriteSilence(ByVal strName As String, ByVal intSeconds As Integer)
+        Dim intBytes As Integer = intSeconds * 8000
+        Dim bytHeader() As Byte = {82, 73, 70, 70, 0, 0, 0, 0, 87, 65, 86, 69, 102, 109, 116, 32, 16, 0, 0, 0, 1, 0, 1, 0,
+                                   64, 31, 0, 0, 64, 31, 0, 0, 1, 0, 8, 0, 100, 97, 116, 97}
+        Using objWav As New FileStream(strFolder & strName & ".wav", FileMode.Create)
+            objWav.Write(bytHeader, 0, bytHeader.Length)
+            objWav.Write(BitConverter.GetBytes(intBytes), 0, 4)
+            objWav.Write(Enumerable.Repeat(CByte(128), intBytes).ToArray, 0, intBytes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PreviousFromASegmentStartGoesToTheSegmentBefore()
+        ' Segments at 0, 3.00 and 8.00 s.
+        WriteSilence("Metro Trunk-01616", 12)
+        File.WriteAllLines(strFolder & "Metro Trunk-01616.idx", {"003.000", "005.000", "004.000"}.Select(Function(l, i) Format(New Date(2024, 3, 2, 8, i, 0), strLogTimeFmt) & " " & l))
+        Dim objPlayer As frmPlayer = IDTrackerIII.My.MyProject.Forms.frmPlayer
+        objPlayer.Display()
+        objPlayer.grdWavFiles.ClearSelection()
+        objPlayer.grdWavFiles.Rows(0).Selected = True
+        objPlayer.cmdNextSegment.PerformClick()
+        objPlayer.cmdNextSegment.PerformClick()
+        Assert.Equal("00:08.00", objPlayer.lblPosition.Text)
+        objPlayer.cmdPrevSegment.PerformClick()
+        Assert.Equal("00:03.00", objPlayer.lblPosition.Text)
+    End Sub
+
     <Fact>
     Public Sub AFileThatReachesMaxRecordTimeIsRenamedByItsFirstEntry()
         ' A minute of 8 kHz 8-bit silence already recorded, then one more call.
-        Dim bytHeader() As Byte = {82, 73, 70, 70, 0, 0, 0, 0, 87, 65, 86, 69, 102, 109, 116, 32, 16, 0, 0, 0, 1, 0, 1, 0,
-                                   64, 31, 0, 0, 64, 31, 0, 0, 1, 0, 8, 0, 100, 97, 116, 97, 0, 83, 7, 0}
-        Using objWav As New FileStream(strFolder & "Metro Trunk-01616.wav", FileMode.Create)
-            objWav.Write(bytHeader, 0, bytHeader.Length)
-            objWav.Write(Enumerable.Repeat(CByte(128), 480000).ToArray, 0, 480000)
-        End Using
+        WriteSilence("Metro Trunk-01616", 60)
         File.WriteAllText(strFolder & "Metro Trunk-01616.idx", Format(New Date(2024, 3, 2, 8, 5, 9), strLogTimeFmt) & " 060.000" & vbCrLf)
         intMaxRecordTime = 1
         RecordCall("Metro Trunk-01616", 700, "")
