@@ -308,10 +308,11 @@ Partial Friend Class frmPlayer
         Try
             intIndex = CInt(grdWavFiles.SelectedRows.Item(0).Tag)
 
-            ' Reselecting the loaded row returns -1 without reopening the file.
+            ' Reselecting the loaded row returns -1 without reopening the file; the lockout button is
+            ' checked again below for the rows now selected.
             If (intIndex = intLoadedFile) Then
                 LoadWAV = -1
-                Exit Function
+                GoTo LoadWAV_Error
             End If
 
             cmdLockout.Enabled = False
