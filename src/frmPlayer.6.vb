@@ -460,6 +460,9 @@ Partial Class frmPlayer
 
         Dim intUnitIDFilters() As Integer = Nothing
         Dim intUnitFilters As Integer
+        Dim strEvent As String = ""
+        Dim intItems As Integer
+        Dim udtItems() As UNIT_ID = Nothing
 
         Dim intTGFilters As Integer
         Dim intTG_Low As Integer
@@ -719,10 +722,10 @@ Partial Class frmPlayer
                             ' Several unit IDs are alternatives, and any one of them is enough.
                             ' The unit result is then combined with the time result, and both must
                             ' hold for a segment to be kept.
-                            For j = 0 To intUnitFilters - 1
-                                ' A unit matches when its digits appear anywhere in the comment
-                                ' text, so filter 12 also matches a comment naming 1234.
-                                If InStr(udtIndexItems(intIndexItem).strComment, intUnitIDFilters(j).ToString, CompareMethod.Text) > 0 Then
+                            ParseCommentEx(udtIndexItems(intIndexItem).strComment, strEvent, intItems, udtItems)
+                            For j = 0 To intItems - 1
+                                ' A filter matches one of the segment's own unit IDs.
+                                If intUnitFilters > 0 AndAlso Array.IndexOf(intUnitIDFilters, CInt(udtItems(j).intID)) >= 0 Then
                                     blnUnitFound = True
                                     Exit For
                                 End If
