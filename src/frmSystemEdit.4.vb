@@ -153,14 +153,12 @@ Partial Friend Class frmSystemEdit
         udtEditSys.blnModified = True
 
         ' Refreshes the main ID list for this system only; the row Tag holds the system index. Rows
-        ' whose cell 1 contains a dot are site headers and are skipped. Rows with no matching
-        ' channel keep their old text.
+        ' with no matching channel keep their old text.
         For Each row In frmIDs.grdIDs.Rows
             rowThis = row
             ParseSystemIndex(rowThis.Tag, intSysType, lngID, intSquelch)
             If intSysType = intEditSystem Then ' the edit system
                 intIndex = -1
-                If InStr(1, rowThis.Cells(1).Value, ".") < 1 Then ' not a site header
                     For intThisRecord = 0 To udtEditSys.intChannels - 1
                         ' Matches on both ID and squelch code, the same key used when carrying
                         ' over hits above.
@@ -171,7 +169,6 @@ Partial Friend Class frmSystemEdit
                             Exit For
                         End If
                     Next intThisRecord
-                End If
 
                 If intIndex >= 0 Then
                     ' change the channel description
