@@ -2133,7 +2133,7 @@ HardCodedSystems:
 
                     Case 13
 
-                        strRadioType = strRadioType & " (BCD349XT)"
+                        strRadioType = strRadioType & " (BCD396XT)"
 
                 End Select
 
