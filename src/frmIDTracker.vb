@@ -646,10 +646,10 @@ Friend Class frmIDTracker
 
             'Start tracking if automatic option is on
             strProcess = "Start Tracking"
-            ' With auto-start, tracking begins at once. Otherwise the systems are still loaded so
-            ' other forms can use them, and the display shows a stopped state.
+            ' With auto-start, tracking begins once the window is shown. Otherwise the systems are
+            ' still loaded so other forms can use them, and the display shows a stopped state.
             If blnAutoStart Then
-                Call Track()
+                BeginInvoke(New MethodInvoker(AddressOf Track))
             Else
 
                 'Initialize Systems for use among forms if we're not auto-tracking
