@@ -227,7 +227,7 @@ Module UnidenIII
             Case "MD"
                 Return "MD" & ModelMode(GenericMode()).ToString("00")
             Case "SG"
-                If objWalk.blnActive Then Return "S" & (objItem.intSignal * 255 \ 100).ToString("000") & "  " & ScanData.FormatSteps(objItem.lngFrequency)
+                If objWalk.blnActive And objItem IsNot Nothing Then Return "S" & (objItem.intSignal * 255 \ 100).ToString("000") & "  " & ScanData.FormatSteps(objItem.lngFrequency)
                 Return "S000  " & ScanData.FormatSteps(If(objItem Is Nothing, 0, objItem.lngFrequency))
             Case "CS"
                 Dim intTone As Integer = If(objItem Is Nothing, 0, objItem.intTone)
