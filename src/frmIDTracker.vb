@@ -649,7 +649,7 @@ Friend Class frmIDTracker
             ' With auto-start, tracking begins once the window is shown. Otherwise the systems are
             ' still loaded so other forms can use them, and the display shows a stopped state.
             If blnAutoStart Then
-                BeginInvoke(New MethodInvoker(AddressOf Track))
+                AddHandler Shown, AddressOf Track
             Else
 
                 'Initialize Systems for use among forms if we're not auto-tracking
