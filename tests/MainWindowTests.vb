@@ -56,6 +56,17 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub KeyCommandsLeaveTheComTraceAsTheUserSetIt()
+        blnComDebug = True
+        Try
+            ExecuteUserCmds()
+            Assert.True(blnComDebug)
+        Finally
+            blnComDebug = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub QuickReferenceShowsTheTextForTheRadioClass()
         intRadioClass = GRE
         Dim objReference As New frmReference

@@ -192,6 +192,34 @@ Public Class RecordTests
     End Sub
 
     <Fact>
+    Public Sub UnitSearchMatchesWholeUnitIDsOnly()
+        WriteSilence("Metro Trunk-01616", 3)
+        File.WriteAllLines(strFolder & "Metro Trunk-01616.idx", {"UID:12345", "Tac UID:2201;1234 - Car 1", "UID:220"}.Select(Function(l, i) Format(New Date(2024, 3, 2, 8, i, 0), strLogTimeFmt) & " 001.000 " & l))
+        Dim objPlayer As frmPlayer = IDTrackerIII.My.MyProject.Forms.frmPlayer
+        objPlayer.Display()
+        objPlayer.chkSearchUnitID.Checked = True
+        objPlayer.txtUID.Text = "1234"
+        objPlayer.cmdSearch.PerformClick()
+        Assert.Equal(1, objPlayer.grdSearch.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub LockoutIsOfferedForTheLoadedFileOnceItsRowAloneIsSelected()
+        WriteSilence("Metro Trunk-01616", 3)
+        WriteSilence("Metro Trunk-01648", 3)
+        Dim objPlayer As frmPlayer = IDTrackerIII.My.MyProject.Forms.frmPlayer
+        objPlayer.Display()
+        With objPlayer.grdWavFiles
+            .ClearSelection()
+            .Rows(0).Selected = True
+            ' As Mono does on a click: the new row is selected before the old one is released.
+            .Rows(1).Selected = True
+            .Rows(0).Selected = False
+        End With
+        Assert.True(objPlayer.cmdLockout.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub AFileThatReachesMaxRecordTimeIsRenamedByItsFirstEntry()
         ' A minute of 8 kHz 8-bit silence already recorded, then one more call.
         WriteSilence("Metro Trunk-01616", 60)

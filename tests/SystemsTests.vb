@@ -11,6 +11,8 @@ Public Class SystemsTests
 
     Private ReadOnly strFolder As String
     Private ReadOnly objForms As IDTrackerIII.My.MyProject.MyForms = IDTrackerIII.My.MyProject.Forms
+    Private WithEvents tmrAnswer As New Timer With {.Interval = 200}
+    Private objEdit As Action(Of frmSystemEdit)
 
     Public Sub New()
         strFolder = Path.Combine(Path.GetTempPath(), "idt-sys-" & Guid.NewGuid.ToString) & "/"
@@ -33,7 +35,19 @@ Public Class SystemsTests
         udtSystems(0).intSystemType = SYS_TYPE2
     End Sub
 
+    ''' <summary>Answers the program's modal questions: Yes to a message box, Save in System Edit.</summary>
+    Private Sub tmrAnswer_Tick(sender As Object, e As EventArgs) Handles tmrAnswer.Tick
+        For Each objForm As Form In Application.OpenForms.Cast(Of Form).ToArray
+            If TypeOf objForm Is frmSystemEdit AndAlso objForm.Visible Then
+                objEdit(CType(objForm, frmSystemEdit))
+            ElseIf objForm.Modal And Not TypeOf objForm Is frmSystemEdit Then
+                objForm.DialogResult = DialogResult.Yes
+            End If
+        Next
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        tmrAnswer.Stop()
         For Each objForm As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
             If Not TypeOf objForm Is frmIDTracker Then objForm.Dispose()
         Next
@@ -146,6 +160,45 @@ Public Class SystemsTests
         LoadSettings()
         Assert.Equal(7, intSaveDataInterval)
         Assert.Equal(3, intPort)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsClearIsSavedWithTheSystems()
+        udtSystems(0).intChannels = 1
+        udtSystems(0).udtChannels = {New CHANNEL With {.intID = 1616, .strDescription = "PD Dispatch"}}
+        SaveSystemFile(0)
+        objForms.frmSettings.DisplayTab = 3 ' Systems
+        objForms.frmSettings.Show()
+        objForms.frmSettings.grdSystems.Rows(0).Selected = True
+        tmrAnswer.Start()
+        objForms.frmSettings.cmdClear.PerformClick()
+        tmrAnswer.Stop()
+        SaveSystems()
+        Dim udtBack As New SYSTEM_STRUCT
+        ClearSystem(udtBack)
+        udtBack.strSystemName = "Metro Trunk"
+        LoadSystemFile(0, udtBack)
+        Assert.Equal(0, udtBack.intChannels)
+    End Sub
+
+    <Fact>
+    Public Sub SystemEditSaveRenamesAConventionalChannelInTheIdList()
+        With udtSystems(0)
+            .intSystemType = 0
+            .intChannels = 1
+            .udtChannels = {New CHANNEL With {.intID = 154430000UI, .strDescription = "Fire Dispatch"}}
+        End With
+        blnDisplayList = False
+        Dim intRow As Integer = GridAddRow(objForms.frmIDs.grdIDs, "Metro Trunk" & vbTab & FormatFrequency(154430000UI, False) & vbTab & "" & vbTab & "Fire Dispatch")
+        objForms.frmIDs.grdIDs.Rows(intRow).Tag = FormatSystemIndex(0, 154430000UI, 0)
+        objEdit = Sub(objForm)
+                      objForm.grdChannels.Rows(0).Cells(1).Value = "County Fire Dispatch"
+                      objForm.cmdSave.PerformClick()
+                  End Sub
+        tmrAnswer.Start()
+        SystemEdit(0)
+        tmrAnswer.Stop()
+        Assert.Equal("County Fire Dispatch", objForms.frmIDs.grdIDs.Rows(intRow).Cells(3).Value)
     End Sub
 
     <Fact>
