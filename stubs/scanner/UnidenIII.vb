@@ -216,7 +216,7 @@ Module UnidenIII
                     If intBank < 0 Or intBank > 9 Then Return "ERR"
                     Return "TB " & BankLetter(intBank) & " " & TypeCode(BankSystem(intBank, False))
                 End If
-                If objItem Is Nothing OrElse objItem.objSystem.strType = "SEARCH" Or objItem.objSystem.strType = "SERVICE" Then Return "TB"
+                If objItem Is Nothing OrElse objItem.objSystem.strType = "SEARCH" OrElse objItem.objSystem.strType = "SERVICE" Then Return "TB"
                 Return "TB " & BankLetter(BankIndex(objItem.objSystem)) & " " & TypeCode(objItem.objSystem)
             Case "TA"
                 If strField.Length < 3 Then Return "ERR"
@@ -227,7 +227,7 @@ Module UnidenIII
             Case "MD"
                 Return "MD" & ModelMode(GenericMode()).ToString("00")
             Case "SG"
-                If objWalk.blnActive And objItem IsNot Nothing Then Return "S" & (objItem.intSignal * 255 \ 100).ToString("000") & "  " & ScanData.FormatSteps(objItem.lngFrequency)
+                If objWalk.blnActive Then Return "S" & (objItem.intSignal * 255 \ 100).ToString("000") & "  " & ScanData.FormatSteps(objItem.lngFrequency)
                 Return "S000  " & ScanData.FormatSteps(If(objItem Is Nothing, 0, objItem.lngFrequency))
             Case "CS"
                 Dim intTone As Integer = If(objItem Is Nothing, 0, objItem.intTone)
