@@ -3,8 +3,9 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Systems saved to their .sys, .sit, .uid and .lo files and loaded back, the ID List file, a CSV
-''' import, the settings in the INI and the Log Viewer reading a system's log; then the look-up
-''' rules these rest on.
+''' import, the settings in the INI, Settings' Clear, the main window's right-click menu and
+''' auto-save reaching those files, System Edit's refresh of the ID List, and the Log Viewer reading
+''' a system's log; then the look-up rules these rest on.
 ''' </summary>
 Public Class SystemsTests
     Implements IDisposable
@@ -35,17 +36,6 @@ Public Class SystemsTests
         udtSystems(0).intSystemType = SYS_TYPE2
     End Sub
 
-    ''' <summary>Answers the program's modal questions: Yes to a message box, Save in System Edit.</summary>
-    Private Sub tmrAnswer_Tick(sender As Object, e As EventArgs) Handles tmrAnswer.Tick
-        For Each objForm As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If TypeOf objForm Is frmSystemEdit AndAlso objForm.Visible Then
-                objEdit(CType(objForm, frmSystemEdit))
-            ElseIf objForm.Modal And Not TypeOf objForm Is frmSystemEdit Then
-                objForm.DialogResult = DialogResult.Yes
-            End If
-        Next
-    End Sub
-
     Public Sub Dispose() Implements IDisposable.Dispose
         tmrAnswer.Stop()
         For Each objForm As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
@@ -57,6 +47,23 @@ Public Class SystemsTests
         IDTrackerIII.My.MyProject.Forms.frmSettings = Nothing
         intSystems = 0
         udtSystems = Nothing
+    End Sub
+
+    ''' <summary>Answers the program's modal questions: Yes to a message box, Save in System Edit.</summary>
+    Private Sub tmrAnswer_Tick(sender As Object, e As EventArgs) Handles tmrAnswer.Tick
+        For Each objForm As Form In Application.OpenForms.Cast(Of Form).ToArray
+            If TypeOf objForm Is frmSystemEdit AndAlso objForm.Visible Then
+                objEdit(CType(objForm, frmSystemEdit))
+            ElseIf objForm.Modal And Not TypeOf objForm Is frmSystemEdit Then
+                objForm.DialogResult = DialogResult.Yes
+            End If
+        Next
+    End Sub
+
+    ''' <summary>A row for Metro Trunk's 1616 in the ID List, as a call leaves it.</summary>
+    Private Sub AddListRow(ByVal intHits As Integer)
+        Dim intRow As Integer = GridAddRow(objForms.frmIDs.grdIDs, "Metro Trunk" & vbTab & "01616" & vbTab & "" & vbTab & "PD Dispatch" & vbTab & "26/12/15 02:40:08" & vbTab & intHits & vbTab & "57")
+        objForms.frmIDs.grdIDs.Rows(intRow).Cells(LIST_HITS).Value = intHits
     End Sub
 
     <Fact>
@@ -160,6 +167,69 @@ Public Class SystemsTests
         LoadSettings()
         Assert.Equal(7, intSaveDataInterval)
         Assert.Equal(3, intPort)
+    End Sub
+
+    <Fact>
+    Public Sub RightClickRecordingAndLoggingAreSavedToTheIni()
+        blnGlobalRecordOn = False
+        blnGlobalLoggingOn = False
+        Try
+            objForms.frmIDTracker.mnuRecording.PerformClick()
+            objForms.frmIDTracker.mnuLogging.PerformClick()
+            SaveSettings() ' as Exit does
+            blnGlobalRecordOn = False
+            blnGlobalLoggingOn = False
+            LoadSettings()
+            Assert.True(blnGlobalRecordOn)
+            Assert.True(blnGlobalLoggingOn)
+        Finally
+            SetRecordMode(False)
+            SetLoggingMode(False)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ResetAllCountsZeroesTheHitsThatExitSaves()
+        With udtSystems(0)
+            .intChannels = 1
+            ReDim .udtChannels(0)
+            ClearChannel(.udtChannels(0))
+            .udtChannels(0).intID = 1616
+            .udtChannels(0).intHits = 5
+        End With
+        ' The system as loaded from its file: 5 hits, nothing modified since.
+        SaveSystemFile(0)
+        udtSystems(0).blnModified = False
+        AddListRow(5)
+
+        tmrAnswer.Start()
+        objForms.frmIDTracker.mnuResetAllCounts.PerformClick()
+        tmrAnswer.Stop()
+        ' Exit's saves.
+        SaveSystems()
+        SaveIDList(False)
+
+        Dim udtBack As New SYSTEM_STRUCT
+        ClearSystem(udtBack)
+        udtBack.strSystemName = "Metro Trunk"
+        LoadSystemFile(0, udtBack)
+        Assert.Equal(0, udtBack.udtChannels(0).intHits)
+        Assert.Equal("0", File.ReadAllLines(strIDListFile)(0).Split(","c)(LIST_HITS))
+    End Sub
+
+    <Fact>
+    Public Sub AutoSaveWritesSystemsAndIdListOnceSaveDataTimeHasPassed()
+        udtSystems(0).blnModified = True
+        objForms.frmIDs.Show()
+        AddListRow(3)
+        intSaveDataInterval = 5
+        dtmSaveDataInterval = Now.AddSeconds(-1)
+        ' The reset the tracking loops make between calls.
+        ResetID(0)
+        Assert.True(File.Exists(strFolder & "Metro Trunk.sys"))
+        Assert.Contains("PD Dispatch", File.ReadAllText(strIDListFile))
+        ' The next save is set SaveDataTime ahead.
+        Assert.InRange(dtmSaveDataInterval, Now.AddMinutes(4), Now.AddMinutes(5))
     End Sub
 
     <Fact>
