@@ -4,7 +4,8 @@ Imports System.Diagnostics
 ''' <summary>
 ''' Tracking a scanner of each radio class: the program, started with AutoStart and logging on,
 ''' tracks the stand-in scanner (stubs/scanner) over a socat pty pair and writes the call to the
-''' system's log. Then the byte/string copies that every GRE frame passes through.
+''' system's log. Then the alert sounds on a call, the byte/string copies that every GRE frame
+''' passes through and the channel look-up by frequency.
 ''' </summary>
 Public Class TrackingTests
 
@@ -50,6 +51,48 @@ Public Class TrackingTests
             For Each objProcess As Process In objProcesses
                 If Not objProcess.HasExited Then objProcess.Kill()
             Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewIdPlaysAlertWavAndPriorityIdPlaysPriorityWav()
+        ' No sound card here: what the call leaves is the sound player that Mono's My.Computer.Audio
+        ' keeps for the file it was asked to play.
+        Dim objAudio As Object = IDTrackerIII.My.MyProject.Computer.Audio
+        Dim objPlayer As Reflection.FieldInfo = objAudio.GetType.GetField("m_Player", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "idt-alert-" & Guid.NewGuid.ToString) & "/"
+        Dim intClass As Integer = intRadioClass
+        Directory.CreateDirectory(strDir)
+        InitTimers()
+        SetFormats()
+        strAppDataPath = strDir
+        strUserDataPath = strDir
+        strIniFile = strDir & "IDTrackIII.ini"
+        CreateAudioFiles()
+        LoadSettings()
+        intSystems = 1
+        ReDim udtSystems(0)
+        ClearSystem(udtSystems(0))
+        With udtSystems(0)
+            .strSystemName = "Metro Trunk"
+            .intSystemType = SYS_TYPE2
+            .intAlerts = FLAG_UNIDENTIFIED Or FLAG_PRIORITY
+            .intChannels = 1
+            ReDim .udtChannels(0)
+            ClearChannel(.udtChannels(0))
+            .udtChannels(0).intID = 1648
+            .udtChannels(0).intFlags = FLAG_IDENTIFIED Or FLAG_PRIORITY
+        End With
+        ResetID(0) ' alerts sound on the first pass after a reset
+        Try
+            SetID(0, 0, 1616UI, 851012500UI, 0, 0, 5, "", "", "")
+            Assert.Equal(strDir & "Alert.wav", objPlayer.GetValue(objAudio).SoundLocation)
+            ResetID(0)
+            SetID(0, 0, 1648UI, 851012500UI, 0, 0, 5, "", "", "")
+            Assert.Equal(strDir & "Priority.wav", objPlayer.GetValue(objAudio).SoundLocation)
+        Finally
+            ResetID(0)
+            intSystems = 0 : udtSystems = Nothing : intRadioClass = intClass
         End Try
     End Sub
 
