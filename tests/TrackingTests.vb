@@ -20,37 +20,23 @@ Public Class TrackingTests
         "idle,1|list,1,Metro Fire|system,Metro 800,MOT,851.0125 851.2625|tg,16,1,Fire Dispatch|call,Metro 800,16,3,0")>
     Public Sub TrackingLogsTheStandInsCall(ByVal strModel As String, ByVal strRadio As String, ByVal strSystem As String, ByVal intType As Integer, _
                                            ByVal strID As String, ByVal strDescription As String, ByVal strData As String)
-        Dim strDir As String = Path.Combine(Path.GetTempPath(), "idt-track-" & Guid.NewGuid.ToString)
+        Dim strDir As String = NewFolder()
         Dim strLog As String = Path.Combine(strDir, "calls.log")
         Dim objProcesses As New List(Of Process)
-        Directory.CreateDirectory(Path.Combine(strDir, "Data"))
-        ' Uniden data files are one field a line split by "|"; the GRE one, one item a line.
-        If strModel = "PSR500" Then
-            File.WriteAllText(Path.Combine(strDir, "scanner.txt"), Replace(strData, "|", vbLf) & vbLf)
-        Else
-            File.WriteAllText(Path.Combine(strDir, "scanner.txt"), Join(SplitData(strData), vbLf) & vbLf)
-        End If
-        File.WriteAllText(Path.Combine(strDir, "IDTrackIII.ini"), "[Comm]" & vbLf & "Radio=" & strRadio & vbLf & "Port=3" & vbLf & _
-                          "Baud=115200" & vbLf & "FlowControl=0" & vbLf & "[Data]" & vbLf & "AutoStart=1" & vbLf & "LogOn=1" & vbLf)
         File.WriteAllText(Path.Combine(strDir, "Data", strSystem & ".sys"), "$SystemName=" & strSystem & vbLf & "$SystemType=" & intType & vbLf & "$LogMode=7" & vbLf & "$LogFile=" & strLog & vbLf)
         ' A GRE image that ends inside the block area (&H1800 + &HE780) is downloaded again.
         If strModel = "PSR500" Then File.WriteAllBytes(Path.Combine(strDir, "Data", "PSR500.bin"), New Byte(61115) {})
+        ' Uniden data files are one field a line split by "|"; the GRE one, one item a line.
+        If strModel = "PSR500" Then strData = Replace(strData, "|", vbLf) Else strData = Join(SplitData(strData), vbLf)
         Try
-            objProcesses.Add(Start("socat", "pty,raw,echo=0,link=" & strDir & "/scanner pty,raw,echo=0,link=" & strDir & "/COM3", strDir))
-            WaitFor(Function() File.Exists(Path.Combine(strDir, "COM3")), 10)
-            objProcesses.Add(Start("mono", Path.Combine(strRoot, "stubs", "scanner", "bin", "Debug", "Scanner.exe") & " " & strModel & " " & _
-                                   strDir & "/scanner " & strDir & "/scanner.txt " & strDir & "/scanner.log", strDir))
-            Dim objProgram As Process = Start("mono", """" & GetType(frmIDTracker).Assembly.Location & """ /INI=" & strDir & "/IDTrackIII.ini", strDir)
-            objProcesses.Add(objProgram)
+            Dim objProgram As Process = StartProgram(strDir, strModel, strRadio, strData & vbLf, "[Data]" & vbLf & "AutoStart=1" & vbLf & "LogOn=1" & vbLf, objProcesses)
             WaitFor(Function() File.Exists(strLog) AndAlso File.ReadAllText(strLog).Contains(strID), 90)
             Dim strText As String = If(File.Exists(strLog), File.ReadAllText(strLog), "")
             Assert.Contains(strSystem & vbTab & strID, strText)
             Assert.Contains(strDescription, strText)
             Assert.False(objProgram.HasExited)
         Finally
-            For Each objProcess As Process In objProcesses
-                If Not objProcess.HasExited Then objProcess.Kill()
-            Next
+            StopAll(objProcesses)
         End Try
     End Sub
 
@@ -150,6 +136,37 @@ Public Class TrackingTests
         Next
         Return objLines.ToArray
     End Function
+
+    Private Shared Function NewFolder() As String
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "idt-track-" & Guid.NewGuid.ToString)
+        Directory.CreateDirectory(Path.Combine(strDir, "Data"))
+        Return strDir
+    End Function
+
+    ''' <summary>
+    ''' Starts in strDir a socat pty pair, the stand-in scanner for strModel on one end, playing
+    ''' strData and logging to scanner.log, and the program on the other end as COM3, with an INI
+    ''' for strRadio followed by strIni. Each process goes into objProcesses as it starts.
+    ''' </summary>
+    Private Shared Function StartProgram(ByVal strDir As String, ByVal strModel As String, ByVal strRadio As String, ByVal strData As String, _
+                                         ByVal strIni As String, ByVal objProcesses As List(Of Process)) As Process
+        File.WriteAllText(Path.Combine(strDir, "scanner.txt"), strData)
+        File.WriteAllText(Path.Combine(strDir, "IDTrackIII.ini"), "[Comm]" & vbLf & "Radio=" & strRadio & vbLf & "Port=3" & vbLf & _
+                          "Baud=115200" & vbLf & "FlowControl=0" & vbLf & strIni)
+        objProcesses.Add(Start("socat", "pty,raw,echo=0,link=" & strDir & "/scanner pty,raw,echo=0,link=" & strDir & "/COM3", strDir))
+        WaitFor(Function() File.Exists(Path.Combine(strDir, "COM3")), 10)
+        objProcesses.Add(Start("mono", Path.Combine(strRoot, "stubs", "scanner", "bin", "Debug", "Scanner.exe") & " " & strModel & " " & _
+                               strDir & "/scanner " & strDir & "/scanner.txt " & strDir & "/scanner.log", strDir))
+        Dim objProgram As Process = Start("mono", """" & GetType(frmIDTracker).Assembly.Location & """ /INI=" & strDir & "/IDTrackIII.ini", strDir)
+        objProcesses.Add(objProgram)
+        Return objProgram
+    End Function
+
+    Private Shared Sub StopAll(ByVal objProcesses As List(Of Process))
+        For Each objProcess As Process In objProcesses
+            If Not objProcess.HasExited Then objProcess.Kill()
+        Next
+    End Sub
 
     Private Shared Function Start(ByVal strFile As String, ByVal strArgs As String, ByVal strDir As String) As Process
         Dim objStart As New ProcessStartInfo(strFile, strArgs)
