@@ -4,8 +4,9 @@ Imports System.Diagnostics
 ''' <summary>
 ''' Tracking a scanner of each radio class: the program, started with AutoStart and logging on,
 ''' tracks the stand-in scanner (stubs/scanner) over a socat pty pair and writes the call to the
-''' system's log. Then the alert sounds on a call, the byte/string copies that every GRE frame
-''' passes through and the channel look-up by frequency.
+''' system's log. Then the windows of the running program: Scanner Control and main window keys,
+''' System Control, the System Analyzer and Exit. Then the alert sounds on a call, the byte/string
+''' copies that every GRE frame passes through and the channel look-up by frequency.
 ''' </summary>
 Public Class TrackingTests
 
@@ -35,6 +36,109 @@ Public Class TrackingTests
             Assert.Contains(strSystem & vbTab & strID, strText)
             Assert.Contains(strDescription, strText)
             Assert.False(objProgram.HasExited)
+        Finally
+            StopAll(objProcesses)
+        End Try
+    End Sub
+
+    ' The windows of the running program, driven with xdotool on the test's display. Forms are
+    ' placed through the INI's [Forms] section; click positions are within a window, as laid out
+    ' with the fonts the README names. Without AutoStart the main window is up before tracking,
+    ' which F2 then starts.
+    Private Const CONVENTIONAL As String = "TIMING|60|1" & vbLf & "SYSTEM|CNV|County Fire|1" & vbLf & "CHANNEL|154.4300|Fire Dispatch|0" & vbLf
+    Private Const TRUNKED As String = "TIMING|60|1" & vbLf & "SYSTEM|MOT2|Metro Trunk|." & vbLf & "SITE|North Tower|2|851.0125" & vbLf & "TG|1616|PD Dispatch|851.2625" & vbLf
+    Private Const MAIN_WINDOW As String = "search --name ""^IDTracker III - V"" "
+    Private Const FORMS As String = "[Forms]" & vbLf & "frmIDTracker_POS=600,500" & vbLf & "frmControlIV_POS=100,600" & vbLf & "frmSysControl_POS=100,300" & vbLf & _
+                                    "frmDebug_POS=100,100" & vbLf & "frmSysAnalysis_POS=100,500" & vbLf
+
+    <Fact>
+    Public Sub ScannerControlKeyReachesTheScanner()
+        Dim strDir As String = NewFolder()
+        Dim objProcesses As New List(Of Process)
+        Try
+            StartProgram(strDir, "BCD996XT", "BCD996XT", CONVENTIONAL, "[Data]" & vbLf & "AutoStart=1" & vbLf & "ShowControls=1" & vbLf & FORMS, objProcesses)
+            WaitFor(Function() ReadText(strDir, "scanner.log").Contains("GLG"), 60)
+            Assert.True(Xdo("search --name ""^Func$"" mousemove --window %1 10 8 click 1"), "the control window's Func key")
+            WaitFor(Function() ReadText(strDir, "scanner.log").Contains("KEY,F,P"), 20)
+            Assert.Contains("KEY,F,P", ReadText(strDir, "scanner.log"))
+        Finally
+            StopAll(objProcesses)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowDigitReachesTheScannerAndLSoftLocksTheCallOut()
+        Dim strDir As String = NewFolder()
+        Dim objProcesses As New List(Of Process)
+        Try
+            StartProgram(strDir, "BCD996XT", "BCD996XT", CONVENTIONAL, FORMS, objProcesses)
+            StartTracking()
+            Assert.True(Xdo("key 5"))
+            WaitFor(Function() ReadText(strDir, "scanner.log").Contains("KEY,5,P"), 20)
+            Assert.Contains("KEY,5,P", ReadText(strDir, "scanner.log"))
+            ' L locks the call out and resumes scanning; F2 stops tracking and F2 starts it again,
+            ' which saves the systems.
+            Assert.True(Xdo("key l"))
+            WaitFor(Function() ReadText(strDir, "scanner.log").Contains("KEY,>,P"), 20)
+            Assert.True(Xdo("key F2"))
+            Assert.True(Xdo("search --name "" - Stopped$""", 30), "tracking stopped")
+            Assert.True(Xdo("key F2"))
+            WaitFor(Function() ReadText(strDir, "Data/County Fire.lo").Contains("User Lockout"), 30)
+            Assert.StartsWith("154.43000,", ReadText(strDir, "Data/County Fire.lo"))
+        Finally
+            StopAll(objProcesses)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SystemControlSendsTheSitesQuickKey()
+        Dim strDir As String = NewFolder()
+        Dim objProcesses As New List(Of Process)
+        Try
+            StartProgram(strDir, "BCD996XT", "BCD996XT", TRUNKED, "[Data]" & vbLf & "AutoStart=1" & vbLf & "SystemControl=1" & vbLf & FORMS, objProcesses)
+            WaitFor(Function() ReadText(strDir, "scanner.log").Contains("GLG"), 60)
+            Assert.True(Xdo("search --name ""^2 - Metro Trunk"" mousemove --window %1 10 10 click 1"), "the System Control button of quick key 2")
+            WaitFor(Function() ReadText(strDir, "scanner.log").Contains("KEY,2,P"), 20)
+            Assert.Contains("KEY,2,P", ReadText(strDir, "scanner.log"))
+        Finally
+            StopAll(objProcesses)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SystemAnalyzerWritesControlChannelLinesToTheDebugLog()
+        Dim strDir As String = NewFolder()
+        Dim objProcesses As New List(Of Process)
+        Try
+            StartProgram(strDir, "BCD996XT", "BCD996XT", TRUNKED, FORMS, objProcesses)
+            Assert.True(Xdo("search --name "" - Stopped$""", 60), "the main window is ready")
+            ' F12 opens the debug window; Log to File, the third item of its right-click menu, writes
+            ' its lines to Data/Debug.log.
+            Assert.True(Xdo(MAIN_WINDOW & "mousemove --window %1 100 60 click 1 sleep 0.5 key F12"))
+            Assert.True(Xdo("search --name ""^IDTracker III - Debug$"" sleep 1 mousemove --window %1 200 100 click 3 sleep 1 mousemove --window %1 260 156 click 1"))
+            ' File > System Analyzer, then the analyzer's Start.
+            Assert.True(Xdo(MAIN_WINDOW & "mousemove --window %1 29 15 click 1 sleep 1 mousemove --window %1 110 268 click 1"))
+            Assert.True(Xdo("search --name ""^System Analysis$"" sleep 1 mousemove --window %1 80 15 click 1"), "the System Analyzer")
+            WaitFor(Function() ReadText(strDir, "Data/Debug.log").Contains("CC,North Tower,851.0125"), 30)
+            Assert.Contains("CC,North Tower,851.0125", ReadText(strDir, "Data/Debug.log"))
+        Finally
+            StopAll(objProcesses)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExitSavesTheIniSystemsAndIDListAndEnds()
+        Dim strDir As String = NewFolder()
+        Dim objProcesses As New List(Of Process)
+        Try
+            Dim objProgram As Process = StartProgram(strDir, "BCD996XT", "BCD996XT", CONVENTIONAL, "[Data]" & vbLf & "DisplayList=1" & vbLf & FORMS, objProcesses)
+            StartTracking()
+            ' File > Exit, the menu's last item.
+            Assert.True(Xdo(MAIN_WINDOW & "mousemove --window %1 29 15 click 1 sleep 1 mousemove --window %1 62 319 click 1"))
+            Assert.True(objProgram.WaitForExit(60000), "the program ends")
+            Assert.Contains("SaveDataTime=30", ReadText(strDir, "IDTrackIII.ini"))
+            Assert.Contains(vbLf & "154.43000,", ReadText(strDir, "Data/County Fire.sys"))
+            Assert.Contains("""County Fire"",154.43000,", ReadText(strDir, "Data/IDList.dat"))
         Finally
             StopAll(objProcesses)
         End Try
@@ -167,6 +271,45 @@ Public Class TrackingTests
             If Not objProcess.HasExited Then objProcess.Kill()
         Next
     End Sub
+
+    ' Once the main window is ready, a click on it and F2 start tracking; the call is then shown.
+    Private Shared Sub StartTracking()
+        Assert.True(Xdo("search --name "" - Stopped$""", 60), "the main window is ready")
+        Assert.True(Xdo(MAIN_WINDOW & "mousemove --window %1 100 60 click 1 sleep 0.5 key F2"))
+        Assert.True(Xdo("search --name ""Fire Dispatch""", 60), "the call is shown")
+    End Sub
+
+    ''' <summary>
+    ''' Runs xdotool until it succeeds, for at most intSeconds: a search that finds no window yet, or
+    ''' an X error from a window closing meanwhile, ends a try.
+    ''' </summary>
+    Private Shared Function Xdo(ByVal strArgs As String, Optional ByVal intSeconds As Integer = 30) As Boolean
+        Dim dtmEnd As Date = Now.AddSeconds(intSeconds)
+        Do
+            Dim objStart As New ProcessStartInfo("xdotool", strArgs)
+            objStart.UseShellExecute = False
+            objStart.RedirectStandardOutput = True
+            objStart.RedirectStandardError = True
+            Using objXdo As Process = Process.Start(objStart)
+                If objXdo.WaitForExit(10000) Then
+                    If objXdo.ExitCode = 0 Then Return True
+                Else
+                    objXdo.Kill()
+                End If
+            End Using
+            Threading.Thread.Sleep(250)
+        Loop Until Now > dtmEnd
+        Return False
+    End Function
+
+    ' A file the running processes may still be writing, or "" while there is none.
+    Private Shared Function ReadText(ByVal strDir As String, ByVal strFile As String) As String
+        strFile = Path.Combine(strDir, strFile)
+        If Not File.Exists(strFile) Then Return ""
+        Using objReader As New StreamReader(New FileStream(strFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return objReader.ReadToEnd
+        End Using
+    End Function
 
     Private Shared Function Start(ByVal strFile As String, ByVal strArgs As String, ByVal strDir As String) As Process
         Dim objStart As New ProcessStartInfo(strFile, strArgs)
