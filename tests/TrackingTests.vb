@@ -131,8 +131,9 @@ Public Class TrackingTests
         Dim strDir As String = NewFolder()
         Dim objProcesses As New List(Of Process)
         Try
-            Dim objProgram As Process = StartProgram(strDir, "BCD996XT", "BCD996XT", CONVENTIONAL, "[Data]" & vbLf & "DisplayList=1" & vbLf & FORMS, objProcesses)
-            StartTracking()
+            ' With AutoStart, tracking runs with the main window shown.
+            Dim objProgram As Process = StartProgram(strDir, "BCD996XT", "BCD996XT", CONVENTIONAL, "[Data]" & vbLf & "DisplayList=1" & vbLf & "AutoStart=1" & vbLf & FORMS, objProcesses)
+            Assert.True(Xdo("search --name ""Fire Dispatch""", 60), "the call is shown")
             ' File > Exit, the menu's last item.
             Assert.True(Xdo(MAIN_WINDOW & "mousemove --window %1 29 15 click 1 sleep 1 mousemove --window %1 62 319 click 1"))
             Assert.True(objProgram.WaitForExit(60000), "the program ends")
