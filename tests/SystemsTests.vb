@@ -120,8 +120,7 @@ Public Class SystemsTests
     <Fact>
     Public Sub IdListSavedAndLoadedBackMatchesNewCalls()
         blnDisplayList = False
-        Dim intRow As Integer = GridAddRow(objForms.frmIDs.grdIDs, "Metro Trunk" & vbTab & "01616" & vbTab & "" & vbTab & "PD Dispatch" & vbTab & "26/12/15 02:40:08" & vbTab & "3" & vbTab & "57")
-        objForms.frmIDs.grdIDs.Rows(intRow).Cells(5).Value = 3
+        AddListRow(3)
         SaveIDList(False)
         IDTrackerIII.My.MyProject.Forms.frmIDs = Nothing
 
