@@ -157,6 +157,10 @@ Friend Class frmControlIV
         SendKey(121, -1)      ' use time since mouse down
     End Sub
 
+    Private Sub cmdSoftwareLockout_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdSoftwareLockout.MouseDown
+        lngKeyTime = GetMSTime()
+    End Sub
+
 	Private Sub cmdVFOLeft_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdVFOLeft.Click
 		SendKey(13, -1)		' use time since mouse down
 	End Sub
