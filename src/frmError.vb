@@ -144,6 +144,8 @@ Friend Class frmError ' Error Display Screen
         Dim intTop As Integer ' Top Position
         Dim intMaxWidth As Integer ' Max Screen Width
         Dim intMaxHeight As Integer ' Max Screen Heights
+        Dim intMinLeft As Integer ' Left edge of the Screen
+        Dim intMinTop As Integer ' Top edge of the Screen
 
         ' Nothing is moved before Load has run.
         If Not blnInitialized Then Exit Sub ' Exit unless Initialization Completed
@@ -151,9 +153,11 @@ Friend Class frmError ' Error Display Screen
         blnMoved = False
 
         ' Obtain Screen Size
-        With Screen.PrimaryScreen.Bounds()
-            intMaxWidth = CType(.Width, Integer) ' Width of Screen
-            intMaxHeight = CType(.Height, Integer) ' Height of Screen
+        With Screen.FromControl(Me).Bounds()
+            intMaxWidth = CType(.Right, Integer) ' Right edge of Screen
+            intMaxHeight = CType(.Bottom, Integer) ' Bottom edge of Screen
+            intMinLeft = .Left
+            intMinTop = .Top
         End With
 
         ' Check Dimensions, Move form if required
@@ -173,12 +177,12 @@ Friend Class frmError ' Error Display Screen
         End With
 
         ' Move if Required
-        If intLeft < 0 Then ' Check for illegal Left
-            intLeft = 0
+        If intLeft < intMinLeft Then ' Check for illegal Left
+            intLeft = intMinLeft
             blnMoved = True
         End If
-        If intTop < 0 Then ' Check for illegal Top
-            intTop = 0
+        If intTop < intMinTop Then ' Check for illegal Top
+            intTop = intMinTop
             blnMoved = True
         End If
         If blnMoved Then ' Adjust Position
