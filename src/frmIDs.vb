@@ -375,14 +375,14 @@ Friend Class frmIDs
 
                 ' position menu for the currently selected row and mouse location
                 udtMOUSE.X = .X
-                ' e.X is relative to the clicked cell, so the widths of all columns to its left
-                ' are added. For example, X=10 in column 2 with widths 100 and 50 gives 160.
+                ' e.X is relative to the clicked cell, so the widths of the visible columns to its
+                ' left are added. For example, X=10 in column 2 with widths 100 and 50 gives 160.
                 For intINX = 0 To intCOL - 1
-                    udtMOUSE.X = udtMOUSE.X + grdIDs.Columns(intINX).Width
+                    If grdIDs.Columns(intINX).Visible = True Then udtMOUSE.X = udtMOUSE.X + grdIDs.Columns(intINX).Width
                 Next intINX
 
                 ' Y location below the clicked row
-                udtMOUSE.Y = .Y + (intROW * grdIDs.RowTemplate.Height) + grdIDs.ColumnHeadersHeight
+                udtMOUSE.Y = .Y + ((intROW - grdIDs.FirstDisplayedScrollingRowIndex) * grdIDs.RowTemplate.Height) + grdIDs.ColumnHeadersHeight
 
                 ' set title
                 mnuIDTitle.Text = "ID: " & grdIDs.Rows(intROW).Cells(1).Value
