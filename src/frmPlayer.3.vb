@@ -280,7 +280,7 @@ Partial Friend Class frmPlayer
         lngID = udtFiles(lngFileIndex).intID
         lngSquelchCode = 0
         With udtSystems(lngSystem)
-            If lngChannel = 0 Then
+            If lngChannel >= 0 Then
                 lngID = .udtChannels(lngChannel).intID
                 lngSquelchCode = .udtChannels(lngChannel).intSquelchCode
             End If
