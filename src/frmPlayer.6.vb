@@ -228,7 +228,7 @@ Partial Class frmPlayer
             Next
 
             ' copy to clipboard
-            Clipboard.SetText(udtOutBuf.ToString)
+            If udtOutBuf.Length > 0 Then Clipboard.SetText(udtOutBuf.ToString)
 
         Catch ex As Exception
             ' an error occured ... display error message
@@ -510,6 +510,7 @@ Partial Class frmPlayer
         If blnTimeWindowCheck = False And blnUnitIDCheck = False Then
             If blnRefresh Then
                 grdSearch.Rows.Clear()
+                GoTo Cleanup
             Else
                 MsgBox("Please select Time and/or Unit ID search.", vbOKOnly, strAppTitle)
                 GoTo Cleanup
