@@ -344,7 +344,6 @@ GetOut:
                         .intCID = Val(strID)
                         .strName = strName
 						
-						intGroups = intGroups + 1
 						udtImport.intCATs = udtImport.intCATs + 1
 					End With
 					
@@ -758,7 +757,7 @@ GetOut:
 		Dim intC As Integer
 		Dim objRequest As System.Net.HttpWebRequest
 		Dim objReader As System.IO.StreamReader
-		Dim objWriter As System.IO.Stream
+		Dim objWriter As System.IO.Stream = Nothing
 		Dim objResponse As System.Net.HttpWebResponse
 		Dim strPostData As String
 		Dim strFault As String
@@ -801,8 +800,8 @@ GetOut:
 		strPostData = strPostData & "</tns:" & strCmd & ">"
 		
 		strPostData = strPostData & _
-  "<tns:authInfo id='id1' xsi:type='tns:authInfo'><username xsi:type='xsd:string'>" & strUsername & "</username>" & _
-  "<password xsi:type='xsd:string'>" & strPassword & "</password>" & _
+  "<tns:authInfo id='id1' xsi:type='tns:authInfo'><username xsi:type='xsd:string'>" & System.Security.SecurityElement.Escape(strUsername) & "</username>" & _
+  "<password xsi:type='xsd:string'>" & System.Security.SecurityElement.Escape(strPassword) & "</password>" & _
   "<appKey xsi:type='xsd:string'>YOUR_APP_KEY</appKey></tns:authInfo>"
 		
 		strPostData = strPostData & "</soap:Body></soap:Envelope>"
@@ -835,8 +834,10 @@ GetOut:
 			'  Connect stream to HTTP and post message
 			objWriter = objRequest.GetRequestStream()
 			objWriter.Write(bytPostData, 0, bytPostData.Length)
+			objWriter.Close()
 			
 		Catch ue As Exception
+			If Not objWriter Is Nothing Then objWriter.Close()
 			strErrMsg = ue.Message
 			RequestData = 1
 			Exit Function
@@ -860,6 +861,7 @@ GetOut:
 				
 				objReader = New System.IO.StreamReader(ue.Response.GetResponseStream())
 				strHTML = objReader.ReadToEnd()
+				objReader.Close()
 				
 				strFault = XML_GetItem("faultstring", strHTML)
 				If Not String.IsNullOrEmpty(strFault) Then
@@ -870,6 +872,7 @@ GetOut:
 				
 			End Try
 			
+			If Not ue.Response Is Nothing Then ue.Response.Close()
 			RequestData = 2
 			Exit Function
 			
@@ -1127,6 +1130,7 @@ GetOut:
             '  Clear out the Entities
             cboEntity.Items.Clear()
             SetListCount(lblEntity, 0)
+            txtEntityID.Text = ""
 
             '  Get State Info
             strStID = CType(cboState.Items.Item(cboState.SelectedIndex), ItemDataText).Data
