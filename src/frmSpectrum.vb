@@ -98,8 +98,12 @@ Friend Class frmSpectrum
 		Try
 			objBrush = New System.Drawing.SolidBrush(BackgroundColor)
 			With picImage
+				Dim objOldImage As System.Drawing.Image = .Image
 				.Image = New System.Drawing.Bitmap(.ClientRectangle.Width, .ClientRectangle.Height)
-				Call System.Drawing.Graphics.FromImage(.Image).FillRectangle(objBrush, 0, 0, .ClientRectangle.Width, .ClientRectangle.Height)
+				Using objImageGraphics As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(.Image)
+					objImageGraphics.FillRectangle(objBrush, 0, 0, .ClientRectangle.Width, .ClientRectangle.Height)
+				End Using
+				If Not objOldImage Is Nothing Then objOldImage.Dispose()
 			End With
 		Catch ex As Exception
 		Finally
