@@ -36,14 +36,15 @@ Public Class frmSysAnalysis
                             If blnDebug = True Then Call frmDebug.ToggleRX()
                             strInput = strInput & strBuffer
                             ' Reads arrive in chunks of up to 64 characters, so text builds up
-                            ' until a carriage return. At most one line is written per pass; "AB"
+                            ' until a carriage return. Every complete line is written per pass; "AB"
                             ' & vbCr & "CD" writes "AB" and keeps "CD".
                             intPos = InStr(strInput, vbCr)
-                            If intPos > 0 Then
+                            Do While intPos > 0
                                 strMsg = Strings.Left(strInput, intPos - 1)
                                 strInput = Mid(strInput, intPos + 1)
                                 Call frmDebug.MsgWrite(strMsg, "")
-                            End If
+                                intPos = InStr(strInput, vbCr)
+                            Loop
                         End If
                         Call Sleep(intSleep)
                         Call DoEvents()
