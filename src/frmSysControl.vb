@@ -183,7 +183,7 @@ Public Class frmSysControl
         Dim intWidth As Integer
         Dim intHeight As Integer
         Dim intKey As Integer
-        Dim intSysIndex As Integer
+        Dim intSysIndex As Integer = -1
         Dim strText As String
 
         '//Save text as we need to redraw it
@@ -234,6 +234,7 @@ Public Class frmSysControl
             cmdSysInd.ForeColor = ForegroundColor
         End If
         '//Responsible for typical backcolour/backcolor disappearance
+        If (cmdSysInd.BackgroundImage IsNot Nothing) Then cmdSysInd.BackgroundImage.Dispose()
         cmdSysInd.BackgroundImage = New Drawing.Bitmap(intWidth, intHeight)
         gr = Drawing.Graphics.FromImage(cmdSysInd.BackgroundImage)
         If (blnGradient) Then
@@ -256,6 +257,7 @@ Public Class frmSysControl
         If (blnUndress) Then
             brush = New Drawing.SolidBrush(ActiveColor)
             gr.FillRectangle(brush, intWidth - 8, 0, 8, 8)
+            brush.Dispose()
         End If
         ' The fills stop one pixel short, and this border covers the last row and column.
         gr.DrawRectangle(pn, New Rectangle(0, 0, intWidth - 1, intHeight - 1))
