@@ -162,14 +162,15 @@ Module modDataGrid
 				Next i
 				
 				'  Get rows
-				udtSelection.intSelectCount = .SelectedRows.Count
-				ReDim udtSelection.intSelectedRows(udtSelection.intSelectCount - 1)
+				ReDim udtSelection.intSelectedRows(.SelectedRows.Count - 1)
 				
-				For i = 0 To udtSelection.intSelectCount - 1
+				For i = 0 To .SelectedRows.Count - 1
 					If Not .SelectedRows(i).IsNewRow Then
-						udtSelection.intSelectedRows(i) = .SelectedRows(i).Index
+						udtSelection.intSelectedRows(udtSelection.intSelectCount) = .SelectedRows(i).Index
+						udtSelection.intSelectCount = udtSelection.intSelectCount + 1
 					End If
 				Next 
+				ReDim Preserve udtSelection.intSelectedRows(udtSelection.intSelectCount - 1)
 			Else
 				'  This code assumes that all rows from min row to max row are selected
 				' (which is correct in this application)
