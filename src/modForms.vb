@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Collections.Generic
 
 ''' <summary>
 ''' Standard code for form control, sizing, position, docking and other stuff
@@ -80,6 +81,8 @@ Module modForms
     Private intFormStatus As Integer
     Private udtFormStatus() As FORM_STATUS
 
+    Private colBusyDisabled As New List(Of Control)
+
     Public Function SetBusy(ByRef objForm As Form, ByRef blnState As Boolean) As Boolean
 
         'Set mouse to WAIT, disable controls
@@ -120,7 +123,14 @@ Module modForms
                 blnSet = True
             End If
             If blnSet Then
-                objControl.Enabled = Not blnState
+                If blnState Then
+                    If objControl.Enabled Then
+                        objControl.Enabled = False
+                        colBusyDisabled.Add(objControl)
+                    End If
+                ElseIf colBusyDisabled.Remove(objControl) Then
+                    objControl.Enabled = True
+                End If
             End If
         Next
 
