@@ -89,6 +89,8 @@ Module modGraphics
             ' An adjustment of zero gives an infinite or undefined quotient, which throws an
             ' OverflowException on conversion. An adjustment below 1 raises the channel instead.
             lngRed = 0
+        ElseIf lngRed > 255 Then
+            lngRed = 255
         End If
 
         'divide
@@ -96,6 +98,8 @@ Module modGraphics
         'prevent negative numbers
         If lngGreen < 0 Then
             lngGreen = 0
+        ElseIf lngGreen > 255 Then
+            lngGreen = 255
         End If
 
         'divide
@@ -103,6 +107,8 @@ Module modGraphics
         'prevent negative numbers
         If lngBlue < 0 Then
             lngBlue = 0
+        ElseIf lngBlue > 255 Then
+            lngBlue = 255
         End If
 
         'get the new color
