@@ -123,7 +123,7 @@ Public Function TimerCheck(ByRef intTimerID As Integer) As Boolean
 
         ' get the current time and see if its equal or greater than the
         ' timer's expiration time.
-        If intCurrentTime = 0 Or intCurrentTime >= udtTimers(intTimerID).intExpiration Then
+        If intCurrentTime >= udtTimers(intTimerID).intExpiration Then
             udtTimers(intTimerID).blnActive = False   ' timer has expired, disable it.
             Return True
         End If
