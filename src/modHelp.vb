@@ -58,6 +58,7 @@ Public Sub CreateHelp()
         FileSystem.FileClose(hndFile)
 
     Catch ex As Exception
+        If hndFile <> 0 Then FileSystem.FileClose(hndFile)
         ' Failures are shown to the user, not rethrown, so the file may then be missing or partly
         ' written.
         frmError.Display(strAppTitle, "Error generating help file: " & strHelpFile, ex, strModule, "CreateHelp", Nothing)
