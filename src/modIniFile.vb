@@ -31,7 +31,7 @@ Module modIniFile
 		Dim strBuffer As String
 		Dim strResult As String
 		
-		strBuffer = StrDup(512, vbNullChar)
+		strBuffer = StrDup(lngSize, vbNullChar)
 		lngResult = NativeMethods.GetPrivateProfileString(strSection, strIniName, strDefault, strBuffer, lngSize, strFile)
 		strResult = NullTrim(strBuffer)
 		ReadIniString = strResult
