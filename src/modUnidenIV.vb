@@ -388,6 +388,8 @@ ErrHandler:
 
         End If
 
+        On Error GoTo -1
+        On Error GoTo ErrHandler
         GoTo TrunkTrackStartIV
 
     End Sub
@@ -1679,6 +1681,10 @@ GetGroups:
                                                 .intGroups = .intGroups + 1
 
                                             End With
+
+                                        Else
+
+                                            intGroup = 0
 
                                         End If
 
