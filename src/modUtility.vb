@@ -596,7 +596,7 @@ ListSelectDone:
             End If
             intDays = Val(strDate) 'Day value
             intLen = ParseLine(strTime, strDateTime, ":", True, False) 'Ignore quoted strings
-            ' Up to four colon fields pass this check, but only the last three are used.
+            ' Up to four colon fields pass this check; a fourth leading field is days.
             If intLen > 4 Then
                 Return -1
             End If
@@ -618,6 +618,8 @@ ListSelectDone:
                         intMin = strDateTime(intIndex)
                     Case 3 'Hr
                         intHours = strDateTime(intIndex)
+                    Case 4 'Day
+                        intDays += strDateTime(intIndex)
                 End Select
             Next intIndex
             ' Integer overflow, for example with a large day count, is caught below and returns
@@ -1181,7 +1183,7 @@ ListSelectDone:
             If blnNoTrim Then
                 If intLeast Then
                     strToken = Left(strText, intLeast - 1)
-                    strText = Mid(strText, intLeast + 1)
+                    strText = Mid(strText, intLeast + Math.Max(1, Len(strDelimiter)))
                 Else
                     strToken = strText
                     strText = ""
@@ -1189,7 +1191,7 @@ ListSelectDone:
             Else
                 If intLeast Then
                     strToken = Trim(Left(strText, intLeast - 1))
-                    strText = Mid(strText, intLeast + 1)
+                    strText = Mid(strText, intLeast + Math.Max(1, Len(strDelimiter)))
                 Else
                     strToken = Trim(strText)
                     strText = ""
