@@ -459,6 +459,8 @@ PROC_ERR:
         End If
         ' Each error restarts tracking at TRACK_START, which sends IDN again. After three errors
         ' tracking stops and the debug window is shown.
+        On Error GoTo -1
+        On Error GoTo PROC_ERR
         GoTo TRACK_START
 
 CHECK_SCANNER:
