@@ -181,7 +181,8 @@ Public Class ImportTests
                        objImport.txtUsername.Text = "user"
                        objImport.cmdConnect.PerformClick()
                        intCountries = objImport.cboCountry.Items.Count
-                       objImport.txtPassword.Text = "secret"
+                       ' The request must carry a password that holds an ampersand.
+                       objImport.txtPassword.Text = "salt&pepper"
                        objImport.txtSystemID.Text = "9999"
                        objImport.cmdGetSystem.PerformClick()
                        objImport.cmdImport.PerformClick()

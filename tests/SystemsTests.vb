@@ -131,14 +131,20 @@ Public Class SystemsTests
         Assert.Equal(FormatSystemIndex(0, 1616UI, 0), objForms.frmIDs.grdIDs.Rows(0).Tag)
     End Sub
 
-    <Fact>
-    Public Sub CsvRowsImportWithTheirIdentifiedFlag()
+    <Theory>
+    <InlineData("")>
+    <InlineData("::")>
+    Public Sub CsvRowsImportWithTheirIdentifiedFlag(ByVal strOther As String)
         Dim objForm As frmFileImport = objForms.frmFileImport
         Dim objType As Type = GetType(frmFileImport)
         udtFileImport.intSystemType = SYS_TYPE2
         objForm.Show()
-        objType.GetField("strLines", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(objForm, New String() {"2001,Fire Dispatch,yes", "2002,Fire Tac,no", "2003,EMS,yes"})
+        Dim strDelimiter As String = IIf(strOther = "", ",", strOther)
+        objType.GetField("strLines", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(objForm, Split("2001,Fire Dispatch,yes|2002,Fire Tac,no|2003,EMS,yes".Replace(",", strDelimiter), "|"))
         objType.GetField("intLines", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(objForm, 3)
+        ' A delimiter typed into Other may be longer than one character.
+        objForm.txtOther.Text = strOther
+        objForm.chkOther.Checked = strOther <> ""
         objType.GetMethod("DisplayData", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objForm, Nothing)
         Dim objAssign As MethodInfo = objType.GetMethod("AssignColumn", BindingFlags.NonPublic Or BindingFlags.Instance)
         objAssign.Invoke(objForm, New Object() {0, 1})
