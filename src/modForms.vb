@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Collections.Generic
 
 ''' <summary>
 ''' Standard code for form control, sizing, position, docking and other stuff
