@@ -18,7 +18,7 @@ Friend Class frmControlG
     ''' </summary>
     Private Sub SendKey(ByRef intCode As Integer)
         If Not blnTracking Then Exit Sub
-        AddCmdCode(intCode, 1)
+        AddCmdCode(intCode, CODE_PRESS)
         txtHold.Focus()
     End Sub
 
@@ -133,144 +133,144 @@ Friend Class frmControlG
     End Sub
 	
 	Private Sub cmdATT_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdATT.Click
-		Call SendKey(100)
+		Call SendKey(CODE_ATT)
 	End Sub
 	
 	Private Sub cmdDown_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDown.Click
-		Call SendKey(16)
+		Call SendKey(CODE_DOWN)
 	End Sub
 	
 	Private Sub cmdENT_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdENT.Click
-		Call SendKey(12)
+		Call SendKey(CODE_ENTER)
 	End Sub
 	
 	Private Sub cmdF1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdF1.Click
-		Call SendKey(17)
+		Call SendKey(CODE_F1)
 	End Sub
 	
 	Private Sub cmdF2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdF2.Click
-		Call SendKey(18)
+		Call SendKey(CODE_F2)
 	End Sub
 	
 	Private Sub cmdF3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdF3.Click
-		Call SendKey(19)
+		Call SendKey(CODE_F3)
 	End Sub
 	
 	Private Sub cmdFAV_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFAV.Click
-		Call SendKey(103)
+		Call SendKey(CODE_FAV)
 	End Sub
 	
 	Private Sub cmdFUNC_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFUNC.Click
-		Call SendKey(104)
+		Call SendKey(CODE_FUNC)
 	End Sub
 	
 	Private Sub cmdLeft_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLeft.Click
-		Call SendKey(13)
+		Call SendKey(CODE_LEFT)
 	End Sub
 	
 	Private Sub cmdLight_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLight.Click
-		Call SendKey(107)
+		Call SendKey(CODE_LIGHT)
 	End Sub
 	
 	Private Sub cmdMAN_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMAN.Click
-		Call SendKey(110)
+		Call SendKey(CODE_MANUAL)
 	End Sub
 	
 	Private Sub cmdPGM_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPGM.Click
-		Call SendKey(114)
+		Call SendKey(CODE_PROGRAM)
 	End Sub
 	
 	Private Sub cmdPSE_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPSE.Click
-		Call SendKey(106)
+		Call SendKey(CODE_HOLD)
 	End Sub
 	
 	Private Sub cmdLockout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLockout.Click
-		Call SendKey(109)
+		Call SendKey(CODE_LOCKOUT)
 	End Sub
 	
 	Private Sub cmdPRI_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPRI.Click
-		Call SendKey(113)
+		Call SendKey(CODE_PRIORITY)
 	End Sub
 	
 	Private Sub cmdRight_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRight.Click
-		Call SendKey(14)
+		Call SendKey(CODE_RIGHT)
 	End Sub
 	
 	Private Sub cmdScan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSCAN.Click
-		Call SendKey(117)
+		Call SendKey(CODE_SCAN)
 	End Sub
 	
 	Private Sub cmdSEL_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSEL.Click
-		Call SendKey(119)
+		Call SendKey(CODE_SELECT)
 	End Sub
 	
 	Private Sub cmdSoftwareLockout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSoftwareLockout.Click
-		Call SendKey(121)
+		Call SendKey(CODE_SOFTLO)
 	End Sub
 	
 	Private Sub cmdSRCH_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSRCH.Click
-		Call SendKey(118)
+		Call SendKey(CODE_SEARCH)
 	End Sub
 	
 	Private Sub cmdTUNE_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdTUNE.Click
-		Call SendKey(124)
+		Call SendKey(CODE_TUNE)
 	End Sub
 	
 	Private Sub cmdUp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdUp.Click
-		Call SendKey(15)
+		Call SendKey(CODE_UP)
 	End Sub
 	
 	Private Sub cmdWX_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdWX.Click
-		Call SendKey(126)
+		Call SendKey(CODE_WX)
 	End Sub
 	
 	Private Sub cmdClear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClear.Click
-		Call SendKey(101)
+		Call SendKey(CODE_CLEAR)
 	End Sub
 	
 	Private Sub cmdKeyPad1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad1.Click
-		Call SendKey(1)
+		Call SendKey(CODE_1)
 	End Sub
 	
 	Private Sub cmdKeyPad2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad2.Click
-		Call SendKey(2)
+		Call SendKey(CODE_2)
 	End Sub
 	
 	Private Sub cmdKeyPad3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad3.Click
-		Call SendKey(3)
+		Call SendKey(CODE_3)
 	End Sub
 	
 	Private Sub cmdKeyPad4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad4.Click
-		Call SendKey(4)
+		Call SendKey(CODE_4)
 	End Sub
 	
 	Private Sub cmdKeyPad5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad5.Click
-		Call SendKey(5)
+		Call SendKey(CODE_5)
 	End Sub
 	
 	Private Sub cmdKeyPad6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad6.Click
-		Call SendKey(6)
+		Call SendKey(CODE_6)
 	End Sub
 	
 	Private Sub cmdKeyPad7_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad7.Click
-		Call SendKey(7)
+		Call SendKey(CODE_7)
 	End Sub
 	
 	Private Sub cmdKeyPad8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad8.Click
-		Call SendKey(8)
+		Call SendKey(CODE_8)
 	End Sub
 	
 	Private Sub cmdKeyPad9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad9.Click
-		Call SendKey(9)
+		Call SendKey(CODE_9)
 	End Sub
 	
 	Private Sub cmdKeyPad0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad0.Click
 		' The 0 key sends 10, not 0. Digits 1 to 9 send their own value, and the period and ENT
 		' keys follow as 11 and 12.
-		Call SendKey(10)
+		Call SendKey(CODE_0)
 	End Sub
 	
 	Private Sub cmdPeriod_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPeriod.Click
-		Call SendKey(11)
+		Call SendKey(CODE_POINT)
 	End Sub
 End Class

@@ -34,9 +34,9 @@ Friend Class frmControlIII
             ' A press counts as long only when more than 2000 ms passed since the last MouseDown.
             ' Pressed at 10000 and clicked at 12500 gives 2500 and sends 2; exactly 2000 still
             ' sends 1.
-            intParam = IIf(lngDiff > 2000, 2S, 1S)
+            intParam = IIf(lngDiff > 2000, CODE_LONG, CODE_PRESS)
         Else
-            intParam = 1
+            intParam = CODE_PRESS
         End If
         AddCmdCode(intCode, intParam)
         ' Moving focus off the button keeps Enter or Space from clicking the last button again
@@ -45,100 +45,100 @@ Friend Class frmControlIII
     End Sub
 
     Private Sub cmdDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDown.Click
-        SendKey(16, -1)
+        SendKey(CODE_DOWN, -1)
     End Sub
     Private Sub cmdDown_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdDown.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdHold_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdHold.Click
-        SendKey(&H6A, -1)
+        SendKey(CODE_HOLD, -1)
     End Sub
     Private Sub cmdHold_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdHold.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdLight_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLight.Click
         ' Light has no MouseDown handler and is never timed, so it always sends 1.
-        SendKey(&H6B, 0)
+        SendKey(CODE_LIGHT, 0)
     End Sub
     Private Sub cmdLimit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLimit.Click
-        SendKey(&H6C, -1)
+        SendKey(CODE_LIMIT, -1)
     End Sub
     Private Sub cmdLimit_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdLimit.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdLockout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLockout.Click
-        SendKey(&H6D, -1)
+        SendKey(CODE_LOCKOUT, -1)
     End Sub
     Private Sub cmdLockout_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdLockout.MouseDown
         'SL or LO
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdManual_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdManual.Click
-        SendKey(&H6E, -1)
+        SendKey(CODE_MANUAL, -1)
     End Sub
     Private Sub cmdManual_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdManual.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdMenu.Click
-        SendKey(&H6F, -1)
+        SendKey(CODE_MENU, -1)
     End Sub
     Private Sub cmdMenu_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdMenu.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdPriority_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPriority.Click
-        SendKey(&H71, -1)
+        SendKey(CODE_PRIORITY, -1)
     End Sub
     Private Sub cmdPriority_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdPriority.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdResume_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdResume.Click
-        SendKey(&H74, -1)
+        SendKey(CODE_RESUME, -1)
     End Sub
     Private Sub cmdResume_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdResume.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdScan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdScan.Click
-        SendKey(&H75, -1)
+        SendKey(CODE_SCAN, -1)
     End Sub
     Private Sub cmdScan_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdScan.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
-        SendKey(&H76, -1)
+        SendKey(CODE_SEARCH, -1)
     End Sub
     Private Sub cmdSearch_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdSearch.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSelect.Click
-        SendKey(&H77, -1)
+        SendKey(CODE_SELECT, -1)
     End Sub
     Private Sub cmdSelect_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdSelect.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdService_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdService.Click
-        SendKey(&H78, -1)
+        SendKey(CODE_SERVICE, -1)
     End Sub
     Private Sub cmdService_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdService.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdSoftwareLockout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSoftwareLockout.Click
         'SL or LO
-        SendKey(&H79, 0)
+        SendKey(CODE_SOFTLO, 0)
     End Sub
     Private Sub cmdTrunk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdTrunk.Click
-        SendKey(&H7B, -1)
+        SendKey(CODE_TRUNK, -1)
     End Sub
     Private Sub cmdTrunk_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdTrunk.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdUp.Click
-        SendKey(15, -1)
+        SendKey(CODE_UP, -1)
     End Sub
     Private Sub cmdUp_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdUp.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdWeather_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdWeather.Click
-        SendKey(&H7E, -1)
+        SendKey(CODE_WX, -1)
     End Sub
     Private Sub cmdWeather_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdWeather.MouseDown
         lngKeyTime = GetMSTime()
@@ -225,73 +225,73 @@ Friend Class frmControlIII
     End Sub
     Private Sub cmdKeyPad0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPad0.Click
         'Not an error
-        SendKey(10, -1)
+        SendKey(CODE_0, -1)
     End Sub
     Private Sub cmdKeyPad0_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad0.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdKeyPad1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPad1.Click
-        SendKey((1), -1)
+        SendKey((CODE_1), -1)
     End Sub
     Private Sub cmdKeyPad1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad1.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdKeyPad2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPad2.Click
-        SendKey((2), -1)
+        SendKey((CODE_2), -1)
     End Sub
     Private Sub cmdKeyPad2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad2.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdKeyPad3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPad3.Click
-        SendKey((3), -1)
+        SendKey((CODE_3), -1)
     End Sub
     Private Sub cmdKeyPad3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad3.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdKeyPad4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPad4.Click
-        SendKey((4), -1)
+        SendKey((CODE_4), -1)
     End Sub
     Private Sub cmdKeyPad4_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad4.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdKeyPad5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPad5.Click
-        SendKey((5), -1)
+        SendKey((CODE_5), -1)
     End Sub
     Private Sub cmdKeyPad5_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad5.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdKeyPad6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPad6.Click
-        SendKey((6), -1)
+        SendKey((CODE_6), -1)
     End Sub
     Private Sub cmdKeyPad6_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad6.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdKeyPad7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPad7.Click
-        SendKey((7), -1)
+        SendKey((CODE_7), -1)
     End Sub
     Private Sub cmdKeyPad7_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad7.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdKeyPad8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPad8.Click
-        SendKey((8), -1)
+        SendKey((CODE_8), -1)
     End Sub
     Private Sub cmdKeyPad8_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad8.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdKeyPad9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPad9.Click
-        SendKey((9), -1)
+        SendKey((CODE_9), -1)
     End Sub
     Private Sub cmdKeyPad9_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad9.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdKeyPadPeriod_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPadPeriod.Click
-        SendKey((11), -1)
+        SendKey((CODE_POINT), -1)
     End Sub
     Private Sub cmdKeyPadPeriod_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPadPeriod.MouseDown
         lngKeyTime = GetMSTime()
     End Sub
     Private Sub cmdKeyPadEnter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdKeyPadEnter.Click
-        SendKey((12), -1)
+        SendKey((CODE_ENTER), -1)
     End Sub
     Private Sub cmdKeyPadenter_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPadEnter.MouseDown
         lngKeyTime = GetMSTime()

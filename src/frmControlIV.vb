@@ -84,7 +84,7 @@ Friend Class frmControlIV
     End Sub
 
 	Private Sub cmdFunction_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFunction.Click
-		SendKey(104, -1)  ' use time since mouse down
+		SendKey(CODE_FUNC, -1)  ' use time since mouse down
 	End Sub
 	
 	Private Sub cmdFunction_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdFunction.MouseDown
@@ -92,7 +92,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdGPS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdGPS.Click
-        SendKey(105, -1)  ' use time since mouse down
+        SendKey(CODE_GPS, -1)  ' use time since mouse down
 	End Sub
 	
 	Private Sub cmdGPS_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdGPS.MouseDown
@@ -100,7 +100,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdHold_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdHold.Click
-        SendKey(106, -1)  ' use time since mouse down
+        SendKey(CODE_HOLD, -1)  ' use time since mouse down
 	End Sub
 	
 	Private Sub cmdHold_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdHold.MouseDown
@@ -110,11 +110,11 @@ Friend Class frmControlIV
 	Private Sub cmdLight_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLight.Click
 		' Must be one click only
 		' If clicked more than once when display light is on the 'ITT light key' (LIGHT + VOL UP) is sent
-        SendKey(107, 0)  ' use no hold
+        SendKey(CODE_LIGHT, 0)  ' use no hold
 	End Sub
 	
 	Private Sub cmdLockout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLockout.Click
-        SendKey(109, -1)   ' use time since mouse down
+        SendKey(CODE_LOCKOUT, -1)   ' use time since mouse down
 	End Sub
 	
 	Private Sub cmdLockout_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdLockout.MouseDown
@@ -122,7 +122,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdMenu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMenu.Click
-        SendKey(111, -1)  ' use time since mouse down
+        SendKey(CODE_MENU, -1)  ' use time since mouse down
 	End Sub
 	
 	Private Sub cmdMenu_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdMenu.MouseDown
@@ -134,10 +134,10 @@ Friend Class frmControlIV
         ' key. Any other radio type queues nothing.
         Select Case intRadioType
             Case 12  ' Uniden BCD396XT
-                SendKey(104, 0)
-                SendKey(1, 0)
+                SendKey(CODE_FUNC, 0)
+                SendKey(CODE_1, 0)
             Case 14, 15
-                SendKey(113, -1) ' use time since mouse down
+                SendKey(CODE_PRIORITY, -1) ' use time since mouse down
         End Select
 	End Sub
 	
@@ -146,7 +146,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdScan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdScan.Click
-		SendKey(117, -1)      ' use time since mouse down
+		SendKey(CODE_SCAN, -1)      ' use time since mouse down
 	End Sub
 	
 	Private Sub cmdScan_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdScan.MouseDown
@@ -154,7 +154,7 @@ Friend Class frmControlIV
     End Sub
 
     Private Sub cmdSoftwareLockout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSoftwareLockout.Click
-        SendKey(121, -1)      ' use time since mouse down
+        SendKey(CODE_SOFTLO, -1)      ' use time since mouse down
     End Sub
 
     Private Sub cmdSoftwareLockout_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdSoftwareLockout.MouseDown
@@ -162,7 +162,7 @@ Friend Class frmControlIV
     End Sub
 
 	Private Sub cmdVFOLeft_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdVFOLeft.Click
-		SendKey(13, -1)		' use time since mouse down
+		SendKey(CODE_LEFT, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdVFOLeft_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdVFOLeft.MouseDown
@@ -170,7 +170,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdVFORight_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdVFORight.Click
-		SendKey(14, -1)     ' use time since mouse down
+		SendKey(CODE_RIGHT, -1)     ' use time since mouse down
 	End Sub
 	
 	Private Sub cmdVFORight_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdVFORight.MouseDown
@@ -181,10 +181,10 @@ Friend Class frmControlIV
         ' Same pattern as priority, with key 2 after Function for type 12.
         Select Case intRadioType
             Case 12  ' Uniden BCD396XT
-                SendKey(104, 0)
-                SendKey(2, 0)
+                SendKey(CODE_FUNC, 0)
+                SendKey(CODE_2, 0)
             Case 14, 15
-                SendKey(126, -1)   ' use time since mouse down
+                SendKey(CODE_WX, -1)   ' use time since mouse down
         End Select
 	End Sub
 	
@@ -388,7 +388,7 @@ Friend Class frmControlIV
         ' The scroll bar's top is its minimum, so the value is inverted. With a maximum of 15, a
         ' value of 0 (top) sends level 15 and a value of 15 (bottom) sends level 0.
         iLevel = intMaxVolume - vsbVolume.Value  ' need to invert scroll bar value (so up is more)
-        AddCmdCode(201, iLevel)
+        AddCmdCode(CMD_VOLUME, iLevel)
 
     End Sub
 
@@ -399,7 +399,7 @@ Friend Class frmControlIV
         ' Same inversion as volume. For example, with a maximum of 15, a value of 3 sends level
         ' 12.
         iLevel = intMaxSquelch - vsbSquelch.Value  ' need to invert scroll bar value (so up is more)
-        AddCmdCode(203, iLevel)
+        AddCmdCode(CMD_SQUELCH, iLevel)
 
     End Sub
 
@@ -424,7 +424,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPad0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad0.Click
-		SendKey(10, -1)		' use time since mouse down
+		SendKey(CODE_0, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPad0_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad0.MouseDown
@@ -432,7 +432,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPad1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad1.Click
-		SendKey(1, -1)		' use time since mouse down
+		SendKey(CODE_1, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPad1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad1.MouseDown
@@ -440,7 +440,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPad2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad2.Click
-		SendKey(2, -1)		' use time since mouse down
+		SendKey(CODE_2, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPad2_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad2.MouseDown
@@ -448,7 +448,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPad3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad3.Click
-		SendKey(3, -1)		' use time since mouse down
+		SendKey(CODE_3, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPad3_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad3.MouseDown
@@ -456,7 +456,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPad4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad4.Click
-		SendKey(4, -1)		' use time since mouse down
+		SendKey(CODE_4, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPad4_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad4.MouseDown
@@ -464,7 +464,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPad5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad5.Click
-		SendKey(5, -1)		' use time since mouse down
+		SendKey(CODE_5, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPad5_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad5.MouseDown
@@ -472,7 +472,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPad6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad6.Click
-		SendKey(6, -1)		' use time since mouse down
+		SendKey(CODE_6, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPad6_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad6.MouseDown
@@ -480,7 +480,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPad7_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad7.Click
-		SendKey(7, -1)		' use time since mouse down
+		SendKey(CODE_7, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPad7_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad7.MouseDown
@@ -488,7 +488,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPad8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad8.Click
-		SendKey(8, -1)		' use time since mouse down
+		SendKey(CODE_8, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPad8_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad8.MouseDown
@@ -496,7 +496,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPad9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPad9.Click
-		SendKey(9, -1)		' use time since mouse down
+		SendKey(CODE_9, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPad9_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPad9.MouseDown
@@ -504,7 +504,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPadPeriod_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPadPeriod.Click
-		SendKey(11, -1)		' use time since mouse down
+		SendKey(CODE_POINT, -1)		' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPadPeriod_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPadPeriod.MouseDown
@@ -512,7 +512,7 @@ Friend Class frmControlIV
 	End Sub
 	
 	Private Sub cmdKeyPadEnter_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdKeyPadEnter.Click
-		SendKey(12, -1)	' use time since mouse down
+		SendKey(CODE_ENTER, -1)	' use time since mouse down
 	End Sub
 	
 	Private Sub cmdKeyPadenter_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdKeyPadEnter.MouseDown
