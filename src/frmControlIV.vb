@@ -136,7 +136,7 @@ Friend Class frmControlIV
             Case 12  ' Uniden BCD396XT
                 SendKey(CODE_FUNC, 0)
                 SendKey(CODE_1, 0)
-            Case 14, 15
+            Case BCD996T, BCD996XT
                 SendKey(CODE_PRIORITY, -1) ' use time since mouse down
         End Select
 	End Sub
@@ -183,7 +183,7 @@ Friend Class frmControlIV
             Case 12  ' Uniden BCD396XT
                 SendKey(CODE_FUNC, 0)
                 SendKey(CODE_2, 0)
-            Case 14, 15
+            Case BCD996T, BCD996XT
                 SendKey(CODE_WX, -1)   ' use time since mouse down
         End Select
 	End Sub
@@ -372,7 +372,7 @@ Friend Class frmControlIV
             End If
 
             ' The GPS button is shown only for radio types 8, 9, 14 and 15.
-            If intRadioType = 8 Or intRadioType = 9 Or intRadioType = 14 Or intRadioType = 15 Then
+            If intRadioType = BCT15 Or intRadioType = BCT15X Or intRadioType = BCD996T Or intRadioType = BCD996XT Then
                 cmdGPS.Visible = True
             Else
                 cmdGPS.Visible = False

@@ -231,7 +231,7 @@ Friend Class frmIDTracker
         ' The first mapped system must be a valid index into udtSystems.
         If intKey < 0 Or intKey >= intSystems Then Exit Sub
 
-        If intRadioClass = 2 Then
+        If intRadioClass = GRE Then
             ' For this class, keys 10 and up are sent as the &H68 code followed by the code for
             ' the last digit. A key digit of 0 becomes code 10. For example, key 13 sends &H68
             ' then 3, and key 10 sends &H68 then 10.
@@ -265,7 +265,7 @@ Friend Class frmIDTracker
             End Select
             If blnOverflow Then AddCmdCode(&H68, 1)
             AddCmdCode(intCode, 1)
-        ElseIf intRadioClass = 3 Then
+        ElseIf intRadioClass = UNIDEN_III Then
             ' Key 0 is sent as code 10; keys 1 and up are sent unchanged.
             If intQuickKey = 0 Then
                 intCode = 10
@@ -273,7 +273,7 @@ Friend Class frmIDTracker
                 intCode = intQuickKey
             End If
             AddCmdCode(intCode, 1)
-        ElseIf intRadioClass = 1 Then
+        ElseIf intRadioClass = UNIDEN_IV Then
             'Send key codes
             'If user defined, return key that corresponds to the first system
             intKey = -1
@@ -429,21 +429,21 @@ Friend Class frmIDTracker
                     strModel = UCase(Mid(strParams(intIndex), 7))
                     Select Case strModel
                         Case "BCT15"
-                            intRadioEmul = 8
+                            intRadioEmul = BCT15
                         Case "BCT15X"
-                            intRadioEmul = 9
+                            intRadioEmul = BCT15X
                         Case "BR330T"
-                            intRadioEmul = 10
+                            intRadioEmul = BR330T
                         Case "BCD396T"
-                            intRadioEmul = 12
+                            intRadioEmul = BCD396T
                         Case "BCD996T"
-                            intRadioEmul = 14
+                            intRadioEmul = BCD996T
                         Case "BCD996XT"
-                            intRadioEmul = 15
+                            intRadioEmul = BCD996XT
                         Case "BC346XT"
-                            intRadioEmul = 11
+                            intRadioEmul = BC346XT
                         Case "BCD396XT"
-                            intRadioEmul = 13
+                            intRadioEmul = BCD396XT
                         Case Else
                             blnError = True
                     End Select
@@ -710,21 +710,21 @@ Friend Class frmIDTracker
             ' the main form. It then minimizes and restores with the main form and has no taskbar
             ' button of its own. Otherwise it is an independent window.
             If blnMinimizeControls Then
-                If intRadioClass = 2 Then
+                If intRadioClass = GRE Then
                     With frmControlG
                         .Owner = CType(Me, Form)
                         .ShowInTaskbar = False
                         .MinimizeBox = False
                         .MaximizeBox = False
                     End With
-                ElseIf intRadioClass = 3 Then
+                ElseIf intRadioClass = UNIDEN_III Then
                     With frmControlIII
                         .Owner = CType(Me, Form)
                         .ShowInTaskbar = False
                         .MinimizeBox = False
                         .MaximizeBox = False
                     End With
-                ElseIf intRadioClass = 1 Then
+                ElseIf intRadioClass = UNIDEN_IV Then
                     With frmControlIV
                         .Owner = CType(Me, Form)
                         .ShowInTaskbar = False
@@ -733,21 +733,21 @@ Friend Class frmIDTracker
                     End With
                 End If
             Else
-                If intRadioClass = 2 Then
+                If intRadioClass = GRE Then
                     With frmControlG
                         .Owner = Nothing
                         .ShowInTaskbar = True
                         .MinimizeBox = True
                         .MaximizeBox = True
                     End With
-                ElseIf intRadioClass = 3 Then
+                ElseIf intRadioClass = UNIDEN_III Then
                     With frmControlIII
                         .Owner = Nothing
                         .ShowInTaskbar = True
                         .MinimizeBox = True
                         .MaximizeBox = True
                     End With
-                ElseIf intRadioClass = 1 Then
+                ElseIf intRadioClass = UNIDEN_IV Then
                     With frmControlIV
                         .Owner = Nothing
                         .ShowInTaskbar = True
@@ -763,11 +763,11 @@ Friend Class frmIDTracker
                 ' An independent control window is shown so it stays reachable while the main form
                 ' is minimized.
                 If Not blnMinimizeControls Then
-                    If intRadioClass = 2 Then
+                    If intRadioClass = GRE Then
                         frmControlG.Show()
-                    ElseIf intRadioClass = 3 Then
+                    ElseIf intRadioClass = UNIDEN_III Then
                         frmControlIII.Show()
-                    ElseIf intRadioClass = 1 Then
+                    ElseIf intRadioClass = UNIDEN_IV Then
                         frmControlIV.Show()
                     End If
                 End If
@@ -1256,7 +1256,7 @@ Friend Class frmIDTracker
         blnRecord = False
 
         Try
-            If intRadioClass = 3 Then
+            If intRadioClass = UNIDEN_III Then
                 ' For this class, only indicators 0 to 19 are looked up in udtBanks.
                 If intIndex >= 0 And intIndex <= 19 Then intSystem = udtBanks(intIndex).intSystemIndex
             Else
@@ -1603,7 +1603,7 @@ Friend Class frmIDTracker
         intSysCount = 1
         ReDim intKey(0)
 
-        If intRadioClass = 3 Then
+        If intRadioClass = UNIDEN_III Then
             intKey(0) = udtBanks(intRecordIndex).intSystemIndex
         Else
             'Get System from Key
@@ -2009,7 +2009,7 @@ Friend Class frmIDTracker
     Private Sub mnuScannerMap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuScannerMap.Click
 
         ' The scanner map opens only for radio class 1.
-        If intRadioClass <> 1 Then
+        If intRadioClass <> UNIDEN_IV Then
             MsgBox("Scanner Map is currently for Trunk Tracker IV type scanners.", MsgBoxStyle.OkOnly, strAppTitle)
             Exit Sub
         End If
