@@ -122,7 +122,7 @@ Friend Class frmControlG
             ' does get scaled.
             If blnLoading Or blnReEntry Then Exit Sub
             blnReEntry = True
-            Call ScaleForm(Me, udtFormProps, 1)
+            Call ScaleForm(Me, udtFormProps, SCALE_WIDTH)
         End With
 
         For Ctr = 1 To 10

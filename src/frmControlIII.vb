@@ -206,7 +206,7 @@ Friend Class frmControlIII
         If Me.WindowState = System.Windows.Forms.FormWindowState.Minimized Then Exit Sub
         If blnLoading Or blnResizing Then Exit Sub
         blnResizing = True
-        ScaleForm(Me, udtFormProps, 1)
+        ScaleForm(Me, udtFormProps, SCALE_WIDTH)
         Dim intIdx As Integer
         For intIdx = 1 To 10 : DoEvents() : Next
         blnResizing = False

@@ -314,7 +314,7 @@ Friend Class frmControlIV
 		blnFormResizing = True
 		
 		' Size form
-		ScaleForm(Me, udtFormProps, 1)
+		ScaleForm(Me, udtFormProps, SCALE_WIDTH)
 		
 		' Give form time to finish scaling
 		Dim lngResizeTimer As Integer

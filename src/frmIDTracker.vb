@@ -149,7 +149,7 @@ Friend Class frmIDTracker
             udtFormProps.intHeight = intHeight
         End If
 
-        ScaleForm(Me, udtFormProps, 1)
+        ScaleForm(Me, udtFormProps, SCALE_WIDTH)
 
     End Sub
 
@@ -772,7 +772,7 @@ Friend Class frmIDTracker
                     End If
                 End If
             Else
-                Call ScaleForm(Me, udtFormProps, 1)
+                Call ScaleForm(Me, udtFormProps, SCALE_WIDTH)
                 SetSignal(-1)
 
                 ' The record indicator uses 1 for recording while active, 2 for recording while
