@@ -64,7 +64,7 @@ Friend Class frmIDTracker
         Dim intIndex As Integer
 
         ' Style 0 always shows the fixed application caption.
-        If intTitleBarStyle = 0 Then
+        If intTitleBarStyle = TB_STD Then
             strCaption = strAppCaption
         ElseIf blnIDActive And intTitleBarFields > 0 Then
             ' Fields appear in intTitleBarFormat order: 1 ID, 2 frequency, 3 description, 4 system
@@ -72,29 +72,29 @@ Friend Class frmIDTracker
             ' so separators never double.
             For intIndex = 0 To intTitleBarFields - 1
                 Select Case intTitleBarFormat(intIndex)
-                    Case 1
+                    Case TBF_ID
                         strField = Trim(Me.lblID.Text)
                         If strField.Length > 0 Then
                             If Not String.IsNullOrEmpty(strCaption) Then strCaption = strCaption & " - "
                             strCaption = strCaption & strField
                         End If
-                    Case 2
+                    Case TBF_FREQ
                         If Me.lblFrequency.Text.Length > 0 Then
                             If Not String.IsNullOrEmpty(strCaption) Then strCaption = strCaption & " - "
                             strCaption = strCaption & Me.lblFrequency.Text
                         End If
-                    Case 3
+                    Case TBF_DESCRIPTION
                         strDesc = GetDescription()
                         If strDesc.Length > 0 Then
                             If Not String.IsNullOrEmpty(strCaption) Then strCaption = strCaption & " - "
                             strCaption = strCaption & strDesc
                         End If
-                    Case 4
+                    Case TBF_SYSTEM
                         If intActiveSystem >= 0 Then
                             If Not String.IsNullOrEmpty(strCaption) Then strCaption = strCaption & " - "
                             strCaption = strCaption & udtSystems(intActiveSystem).strSystemName
                         End If
-                    Case 5
+                    Case TBF_TIME
                         If udtActiveChannel.dtmTime <> Date.MinValue Then
                             If Not String.IsNullOrEmpty(strCaption) Then strCaption = strCaption & " - "
                             strCaption = strCaption & Format(udtActiveChannel.dtmTime, "hh:mm:ss")
@@ -261,18 +261,18 @@ Friend Class frmIDTracker
                 Case 9
                     intCode = 9
                 Case 0
-                    intCode = 10
+                    intCode = CODE_0
             End Select
-            If blnOverflow Then AddCmdCode(&H68, 1)
-            AddCmdCode(intCode, 1)
+            If blnOverflow Then AddCmdCode(CODE_FUNC, CODE_PRESS)
+            AddCmdCode(intCode, CODE_PRESS)
         ElseIf intRadioClass = UNIDEN_III Then
             ' Key 0 is sent as code 10; keys 1 and up are sent unchanged.
             If intQuickKey = 0 Then
-                intCode = 10
+                intCode = CODE_0
             Else
                 intCode = intQuickKey
             End If
-            AddCmdCode(intCode, 1)
+            AddCmdCode(intCode, CODE_PRESS)
         ElseIf intRadioClass = UNIDEN_IV Then
             'Send key codes
             'If user defined, return key that corresponds to the first system
@@ -581,13 +581,13 @@ Friend Class frmIDTracker
                     ' Priority / Unidentified is 5. The record items of cmsSystem use the same
                     ' codes.
                     .intMode = CInt(Choose(intRow + 1, _
-                                0, _
-                                7, _
-                                2, _
-                                1, _
-                                4, _
-                                6, _
-                                5))
+                                RECORD_NONE, _
+                                RECORD_ALL, _
+                                RECORD_IDED, _
+                                RECORD_UNID, _
+                                RECORD_PRI, _
+                                RECORD_PRI_ID, _
+                                RECORD_PRI_UNID))
                     .strMode = CStr(Choose(intRow + 1, _
                                 "None", _
                                 "All", _
@@ -857,7 +857,7 @@ Friend Class frmIDTracker
             .lblHits.Text = udtActiveChannel.intHits
 
             'Get unidentified highlight mode for active system
-            If (udtActiveChannel.intFlags And 2) <> 0 Then
+            If (udtActiveChannel.intFlags And FLAG_IDENTIFIED) <> 0 Then
                 ' When bit 2 of intFlags is set, the ID is shown in ForegroundColor; when it is
                 ' clear, UnidentifiedColor is used.
                 blnHighlight = True
@@ -893,7 +893,7 @@ Friend Class frmIDTracker
         End With
 
         'Set new titlebar caption if flagged
-        If intTitleBarStyle = 1 Then
+        If intTitleBarStyle = TB_ID Then
             ' Style 1 refreshes the title on each display update.
             Call SetTitleBar()
         End If
@@ -1275,17 +1275,17 @@ Friend Class frmIDTracker
                 penBorder = New Pen(Color.White)
 
                 'Get color parameters
-                If (intMode And 4) <> 0 Then
+                If (intMode And SYSIND_ACTIVE) <> 0 Then
                     ' Mode bits are tested highest first: 4 gives the active colour, 2 the enabled
                     ' colour, 1 the loaded colour, and none the background. Only the enabled state
                     ' keeps the record mark, and only active and enabled get the gradient.
                     blnActive = True
                     clrInd = ActiveColor
                     blnRecord = False
-                ElseIf (intMode And 2) <> 0 Then
+                ElseIf (intMode And SYSIND_ENABLED) <> 0 Then
                     blnActive = True
                     clrInd = EnabledColor
-                ElseIf (intMode And 1) <> 0 Then
+                ElseIf (intMode And SYSIND_LOADED) <> 0 Then
                     clrInd = LoadedColor
                     blnRecord = False
                 Else
@@ -1560,7 +1560,7 @@ Friend Class frmIDTracker
         'Toggle scanner backlight
         If blnTracking Then
             ' The backlight code is queued only while tracking.
-            AddCmdCode(&H6B, 1)
+            AddCmdCode(CODE_LIGHT, CODE_PRESS)
         End If
 
         With Me
@@ -1716,19 +1716,19 @@ Friend Class frmIDTracker
         mnuRecordPriUnid.Checked = False
 
         Select Case udtSystems(intSystem).intRecordMode
-            Case 0
+            Case RECORD_NONE
                 mnuRecordOff.Checked = True
-            Case 7
+            Case RECORD_ALL
                 mnuRecordAll.Checked = True
-            Case 2
+            Case RECORD_IDED
                 mnuRecordID.Checked = True
-            Case 1
+            Case RECORD_UNID
                 mnuRecordUnid.Checked = True
-            Case 4
+            Case RECORD_PRI
                 mnuRecordPri.Checked = True
-            Case 6
+            Case RECORD_PRI_ID
                 mnuRecordPriInd.Checked = True
-            Case 5
+            Case RECORD_PRI_UNID
                 mnuRecordPriUnid.Checked = True
         End Select
 
@@ -1760,7 +1760,7 @@ Friend Class frmIDTracker
 
         Dim intEdit As Integer = CInt(cmsSystem.Tag)
 
-        SystemRecordMode(intEdit, 0)
+        SystemRecordMode(intEdit, RECORD_NONE)
 
     End Sub
 
@@ -1768,7 +1768,7 @@ Friend Class frmIDTracker
 
         Dim intEdit As Integer = CInt(cmsSystem.Tag)
 
-        SystemRecordMode(intEdit, 7)
+        SystemRecordMode(intEdit, RECORD_ALL)
 
     End Sub
 
@@ -1776,7 +1776,7 @@ Friend Class frmIDTracker
 
         Dim intEdit As Integer = CInt(cmsSystem.Tag)
 
-        SystemRecordMode(intEdit, 2)
+        SystemRecordMode(intEdit, RECORD_IDED)
 
     End Sub
 
@@ -1784,7 +1784,7 @@ Friend Class frmIDTracker
 
         Dim intEdit As Integer = CInt(cmsSystem.Tag)
 
-        SystemRecordMode(intEdit, 1)
+        SystemRecordMode(intEdit, RECORD_UNID)
 
     End Sub
 
@@ -1792,7 +1792,7 @@ Friend Class frmIDTracker
 
         Dim intEdit As Integer = CInt(cmsSystem.Tag)
 
-        SystemRecordMode(intEdit, 4)
+        SystemRecordMode(intEdit, RECORD_PRI)
 
     End Sub
 
@@ -1800,7 +1800,7 @@ Friend Class frmIDTracker
 
         Dim intEdit As Integer = CInt(cmsSystem.Tag)
 
-        SystemRecordMode(intEdit, 6)
+        SystemRecordMode(intEdit, RECORD_PRI_ID)
 
     End Sub
 
@@ -1808,7 +1808,7 @@ Friend Class frmIDTracker
 
         Dim intEdit As Integer = CInt(cmsSystem.Tag)
 
-        SystemRecordMode(intEdit, 5)
+        SystemRecordMode(intEdit, RECORD_PRI_UNID)
 
     End Sub
 
