@@ -1103,7 +1103,7 @@ Friend Class frmFileImport
                     With .Rows.Item(inx)
                         'Set the data temp structure
                         If intID >= 0 AndAlso (.Cells.Item(intID).Value IsNot Nothing) Then
-                            If udtFileImport.intSystemType <= 2 Then
+                            If udtFileImport.intSystemType <= SYS_CUSTOM Then
                                 ' System types up to 2 take the cell as MHz and store hertz.
                                 ' Example: "154.43" becomes 154430000. Val gives 0 for text with
                                 ' no leading number.

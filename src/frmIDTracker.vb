@@ -826,7 +826,7 @@ Friend Class frmIDTracker
         strDate = Format(udtActiveChannel.dtmTime, strTimeFmt)
 
         'Get Frequency String
-        If intSystemType <= 2 Then
+        If intSystemType <= SYS_CUSTOM Then
             ' System types 2 and below are shown as a frequency with its squelch code. Higher
             ' types show a formatted ID plus its ID type.
             With udtActiveChannel

@@ -98,7 +98,7 @@ Public Class frmLogViewer
 
                 ' The filter text must match the ID/Freq column text exactly (ignoring case), so
                 ' it has to be formatted the same way the log stores it.
-                If udtSystems(intSystem).intSystemType <= 2 Then
+                If udtSystems(intSystem).intSystemType <= SYS_CUSTOM Then
                     strFilter = FormatFrequency(intID, False)
                 Else
                     strFilter = FormatID(udtSystems(intSystem).intSystemType, intID)
