@@ -341,8 +341,8 @@ Friend Class frmFileImport
 
         With cboMode
             .Items.Clear()
-            .Items.Add(New ListItem("Add New Only", 0))
-            .Items.Add(New ListItem("Replace Existing", 1))
+            .Items.Add(New ListItem("Add New Only", IMPORT_ADDNEW))
+            .Items.Add(New ListItem("Replace Existing", IMPORT_OVERWRITE))
             .SelectedIndex = 0
         End With
 
@@ -548,7 +548,7 @@ Friend Class frmFileImport
         udtConfig.strName = strName
         ' A missing FileType reads as 0, which ApplySettings treats as delimited.
         udtConfig.intFileType = ReadIniValue(strFile, iSecSettings, iVarFileType, 0)
-        udtConfig.strImportPath = ReadIniString(strFile, iSecSettings, iVarImportPath, strUserDataPath, 260)
+        udtConfig.strImportPath = ReadIniString(strFile, iSecSettings, iVarImportPath, strUserDataPath, MAX_PATH)
         udtConfig.strExtension = ReadIniString(strFile, iSecSettings, iVarExtension, "txt", 64)
         udtConfig.intColumns = ReadIniValue(strFile, iSecSettings, iVarColumns, 0)
         udtConfig.strDelimeters = ""
@@ -774,7 +774,7 @@ Friend Class frmFileImport
                 'Update the configuration data 
                 ReDim Preserve udtConfig.udtColumns(columnCount - 1)
                 For m = udtConfig.intColumns To columnCount - 1
-                    udtConfig.udtColumns(m).intField = 0
+                    udtConfig.udtColumns(m).intField = FIELD_NONE
                     udtConfig.udtColumns(m).intWidth = 0
                 Next
                 udtConfig.intColumns = columnCount
@@ -1107,7 +1107,7 @@ Friend Class frmFileImport
                                 ' System types up to 2 take the cell as MHz and store hertz.
                                 ' Example: "154.43" becomes 154430000. Val gives 0 for text with
                                 ' no leading number.
-                                objChannel.intID = Val(.Cells.Item(intID).Value) * 1000000 'Convert to hertz
+                                objChannel.intID = Val(.Cells.Item(intID).Value) * MHZ 'Convert to hertz
                             Else
                                 objChannel.intID = ConvertID(udtFileImport.intSystemType, .Cells.Item(intID).Value)
                             End If
@@ -1124,10 +1124,10 @@ Friend Class frmFileImport
                         If intIdentified >= 0 AndAlso (.Cells.Item(intIdentified).Value IsNot Nothing) Then
                             ' Identified gives flags 2 in place of the unidentified 1 set by
                             ' ClearChannel, and Priority ORs in bit value 4.
-                            objChannel.intFlags = IIf(CnvBool(.Cells.Item(intIdentified).Value), 2, 1)
+                            objChannel.intFlags = IIf(CnvBool(.Cells.Item(intIdentified).Value), FLAG_IDENTIFIED, FLAG_UNIDENTIFIED)
                         End If
                         If intPriority >= 0 AndAlso (.Cells.Item(intPriority).Value IsNot Nothing) Then
-                            objChannel.intFlags = objChannel.intFlags Or IIf(CnvBool(.Cells.Item(intPriority).Value), 4, 0)
+                            objChannel.intFlags = objChannel.intFlags Or IIf(CnvBool(.Cells.Item(intPriority).Value), FLAG_PRIORITY, 0)
                         End If
                         ' This runs after Identified and Priority and replaces intFlags outright,
                         ' so a Flags column overrides their bits. Example: Identified "true" gives
