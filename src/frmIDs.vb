@@ -47,11 +47,11 @@ Friend Class frmIDs
                             ' Hits is stored as a number so it sorts numerically; as text "10"
                             ' would sort before "9". A non-numeric hits field throws and ends the
                             ' load at that line.
-                            .Rows(intRow).Cells(5).Value = CInt(strData(5))
+                            .Rows(intRow).Cells(LIST_HITS).Value = CInt(strData(5))
                             ' Field 7 is a packed ARGB integer, for example -16777216 gives opaque
                             ' black. Val returns 0 for non-numeric text.
-                            .Rows(intRow).Cells(1).Style.ForeColor = Color.FromArgb(CInt(Val(strData(7))))
-                            .Rows(intRow).Cells(3).Style.ForeColor = IntToColor(CInt(Val(strData(8))))
+                            .Rows(intRow).Cells(LIST_ID).Style.ForeColor = Color.FromArgb(CInt(Val(strData(7))))
+                            .Rows(intRow).Cells(LIST_DESC).Style.ForeColor = IntToColor(CInt(Val(strData(8))))
 
                         End If
                     End While
@@ -100,7 +100,7 @@ Friend Class frmIDs
             .RowsDefaultCellStyle.BackColor = BackgroundColor
 
             ' set column settings
-            For intCOL = 0 To 6
+            For intCOL = 0 To ID_COLUMNS - 1
                 .Columns(intCOL).Width = intIDColumns(intCOL)
                 .Columns(intCOL).CellTemplate.Style.Alignment = intIDAlignment(intCOL)
 
@@ -110,12 +110,12 @@ Friend Class frmIDs
 
             ' Columns from index 7 on are not persisted; they start hidden and are only ever shown
             ' here, in debug mode.
-            For intCOL = 7 To .Columns.Count - 1
+            For intCOL = LIST_DEBUG To .Columns.Count - 1
                 If blnDebugMode = True Then .Columns(intCOL).Visible = True
             Next intCOL
 
             ' sort by time descending
-            .Sort(.Columns(4), System.ComponentModel.ListSortDirection.Descending)
+            .Sort(.Columns(LIST_TIME), System.ComponentModel.ListSortDirection.Descending)
 
         End With
 
@@ -182,7 +182,7 @@ Friend Class frmIDs
 
         With grdIDs
             ' save column settings
-            For intCOL = 0 To 6
+            For intCOL = 0 To ID_COLUMNS - 1
                 intIDColumns(intCOL) = .Columns(intCOL).Width
                 intIDDisplay(intCOL) = IIf(.Columns(intCOL).Visible = True, 1, 0)
                 ' CellTemplate alignment is what SetColumnAlignment keeps current, so it is the
@@ -271,7 +271,7 @@ Friend Class frmIDs
                 ' description.
                 If intEdit >= 0 Then
                     ' set the description
-                    .Rows(intRow).Cells(3).Value = udtSystems(intSYS).udtChannels(intCHN).strDescription
+                    .Rows(intRow).Cells(LIST_DESC).Value = udtSystems(intSYS).udtChannels(intCHN).strDescription
 
                 End If
 
@@ -385,7 +385,7 @@ Friend Class frmIDs
                 udtMOUSE.Y = .Y + ((intROW - grdIDs.FirstDisplayedScrollingRowIndex) * grdIDs.RowTemplate.Height) + grdIDs.ColumnHeadersHeight
 
                 ' set title
-                mnuIDTitle.Text = "ID: " & grdIDs.Rows(intROW).Cells(1).Value
+                mnuIDTitle.Text = "ID: " & grdIDs.Rows(intROW).Cells(LIST_ID).Value
 
                 ' set the context menu's tag to the row
                 cmsID.Tag = intROW
@@ -440,15 +440,15 @@ Friend Class frmIDs
                         ' System (0) and ID (1) have no menu item, so this menu can never hide
                         ' them.
                         Select Case intINX
-                            Case 2
+                            Case LIST_SQUELCH
                                 mnuSquelch.Checked = .Columns(intINX).Visible
-                            Case 3
+                            Case LIST_DESC
                                 mnuDescription.Checked = .Columns(intINX).Visible
-                            Case 4
+                            Case LIST_TIME
                                 mnuTime.Checked = .Columns(intINX).Visible
-                            Case 5
+                            Case LIST_HITS
                                 mnuHits.Checked = .Columns(intINX).Visible
-                            Case 6
+                            Case LIST_SIGNAL
                                 mnuSignal.Checked = .Columns(intINX).Visible
                         End Select
 
