@@ -195,7 +195,6 @@ Friend Class frmDebug
 
 	Public Sub SetLogging(ByRef blnOn As Boolean)
 		Dim strFilename As String
-		Dim objException As System.Exception
 		
 		Try
 			If blnOn Then
@@ -217,8 +216,7 @@ Friend Class frmDebug
 			End If
 
 		Catch excep As Exception
-			objException = excep
-			DebugMessage(objException, Name, "SetLogging")
+			DebugMessage(excep, Name, "SetLogging")
 		End Try
 
 	End Sub

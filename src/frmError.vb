@@ -154,8 +154,8 @@ Friend Class frmError ' Error Display Screen
 
         ' Obtain Screen Size
         With Screen.FromControl(Me).Bounds()
-            intMaxWidth = CType(.Right, Integer) ' Right edge of Screen
-            intMaxHeight = CType(.Bottom, Integer) ' Bottom edge of Screen
+            intMaxWidth = .Right ' Right edge of Screen
+            intMaxHeight = .Bottom ' Bottom edge of Screen
             intMinLeft = .Left
             intMinTop = .Top
         End With
