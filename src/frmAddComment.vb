@@ -17,11 +17,11 @@ Friend Class frmAddComment
     Public Function Display(ByRef strComment As String) As Integer
         ' Purpose: Add comment information to the call history database
 
-        Dim strTemp As String, strUPC As String
+        Dim strTemp As String, strUIDs As String
         Dim X As Integer
 
         ' Init
-        strUPC = "" : strTemp = ""
+        strUIDs = "" : strTemp = ""
         intUIDIndex = -1
         cboUnitIDs.Items.Clear()
         ' Kept False while the list is filled, so setting SelectedIndex below does not copy the
@@ -34,10 +34,10 @@ Friend Class frmAddComment
         Try
 
             ' Break comment into the UNITS and COMMENT field
-            ParseComment(strComment, strTemp, strUPC)
+            ParseComment(strComment, strTemp, strUIDs)
 
             ' Expand userstr
-            Call ExpandUIDs(intLoadedSystem, strUPC, intUIDs, udtUIDs)
+            Call ExpandUIDs(intLoadedSystem, strUIDs, intUIDs, udtUIDs)
 
             ' Init form with current
             lstTalkGroups.Items.Clear()
@@ -76,7 +76,7 @@ Friend Class frmAddComment
             If intUserResponse = 1 Then
 
                 ' Init
-                strUPC = ""
+                strUIDs = ""
 
                 ' Update current comment
                 strComment = Trim(txtComment.Text)
@@ -89,14 +89,14 @@ Friend Class frmAddComment
                     With udtUIDs(X)
                         ' For example, unit 101 "Car 5" and unit 202 with no description give "101
                         ' - Car 5;202".
-                        If X > 0 Then strUPC = strUPC & ";"
-                        strUPC = strUPC & .intID.ToString
-                        If Not String.IsNullOrEmpty(.strDescription) Then strUPC = strUPC & " - " & .strDescription
+                        If X > 0 Then strUIDs = strUIDs & ";"
+                        strUIDs = strUIDs & .intID.ToString
+                        If Not String.IsNullOrEmpty(.strDescription) Then strUIDs = strUIDs & " - " & .strDescription
                     End With
                 Next
 
                 ' Build tag, if any
-                If Not String.IsNullOrEmpty(strUPC) Then strComment = strComment & " UID:" & strUPC
+                If Not String.IsNullOrEmpty(strUIDs) Then strComment = strComment & " UID:" & strUIDs
 
             End If
 

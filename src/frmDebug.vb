@@ -341,7 +341,7 @@ Friend Class frmDebug
 	
 	Public Sub DisplayError(ByRef strMessage As String, Optional ByVal strError As String = "", Optional ByVal objDetails As Object = Nothing, Optional ByRef strModule As String = "", Optional ByRef strRoutine As String = "", Optional ByRef blnForceDisplay As Boolean = False)
 		Dim intLine, intLines As Integer
-		Dim strMsg, strTime As String
+		Dim strMsg, strIndent As String
 		Dim objException, objExceptionNext As System.Exception
 
 		strMsg = ""
@@ -349,7 +349,7 @@ Friend Class frmDebug
 		Dim strTextLines() As String = Nothing
 		
 		' Detail lines are indented by eight spaces under the timestamped heading line.
-		strTime = Space(8)
+		strIndent = Space(8)
 		
 		lstDebug.Items.Add(New ListItem(AppTime() & "  " & strMessage, 0))
 
@@ -396,7 +396,7 @@ Friend Class frmDebug
 
 		intLines = ParseLine(strMsg, strTextLines, vbCr, False, False)
 		For intLine = 0 To intLines - 1
-			lstDebug.Items.Add(New ListItem(strTime & strTextLines(intLine), 0))
+			lstDebug.Items.Add(New ListItem(strIndent & strTextLines(intLine), 0))
 		Next intLine
 		
 		If Not String.IsNullOrEmpty(strModule) Then
@@ -404,7 +404,7 @@ Friend Class frmDebug
 			If Not String.IsNullOrEmpty(strRoutine) Then
 				strMsg = strMsg & "   Routine: " & strRoutine
 			End If
-			lstDebug.Items.Add(New ListItem(strTime & strMsg, 0))
+			lstDebug.Items.Add(New ListItem(strIndent & strMsg, 0))
 		End If
 		
 		' The form is shown only when blnForceDisplay is set. Otherwise the error is added while

@@ -645,7 +645,7 @@ Friend Class frmFileImport
         ' are checked. The delimiters come from the check boxes, not from udtConfig.strDelimeters.
         Dim blnDelimited As Boolean = False    'true if the double space or a custom delimiter is used
 
-        Dim intCount2, intRowIndex, Lines As Integer
+        Dim intTokens, intRowIndex, intLine As Integer
         Dim columnCount As Integer
         Dim strTokens() As String = Nothing
         Dim m As Integer
@@ -699,50 +699,50 @@ Friend Class frmFileImport
 
             End If
 
-            For Lines = 0 To intLines - 1
+            For intLine = 0 To intLines - 1
 
                 If udtConfig.intFileType = DELIMITED Then
                     'Parse the line to tokens using the build delimiter string
                     If blnDelimited Then
-                        intCount2 = ParseLineSD(strLines(Lines), strTokens, strDelimeters, False, False)
+                        intTokens = ParseLineSD(strLines(intLine), strTokens, strDelimeters, False, False)
                     Else
-                        intCount2 = ParseLine(strLines(Lines), strTokens, strDelimeters, False, False)
+                        intTokens = ParseLine(strLines(intLine), strTokens, strDelimeters, False, False)
                     End If
                 Else
                     'Break the line by slices into the file tokens 
                     'Parse the line to the tokens using the width definitions
-                    intCount2 = BreakLine(strLines(Lines), strTokens)
+                    intTokens = BreakLine(strLines(intLine), strTokens)
                 End If
 
                 ' columnCount starts at 0 and only grows to the widest row so far. Shorter rows
                 ' leave their trailing cells empty.
-                If intCount2 > 0 Then
+                If intTokens > 0 Then
 
                     With grdImport
 
                         'If more fields read in than columns found, add
                         'columns and settings
-                        If intCount2 > columnCount Then
+                        If intTokens > columnCount Then
 
                             'Set the number of columns
-                            columnCount = intCount2
+                            columnCount = intTokens
 
                             'The columns defined is beyond the configuration for column count
                             For m = .Columns.Count To columnCount - 1
 
                                 'Add the new column
-                                Dim intRow As Integer = .Columns.Add("col" & m.ToString, "None")
-                                Dim objColumn As DataGridViewColumn = .Columns.Item(intRow)
+                                Dim intColumn As Integer = .Columns.Add("col" & m.ToString, "None")
+                                Dim objColumn As DataGridViewColumn = .Columns.Item(intColumn)
                                 objColumn.Width = 50
                                 objColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 
                                 ' The first udtConfig.intColumns columns take their field and
                                 ' header from the configuration. Later columns start as None.
-                                If intRow < udtConfig.intColumns Then
+                                If intColumn < udtConfig.intColumns Then
                                     'Is within the configuration column size range
                                     'Assign the header text and Field tag from the configuration data
-                                    objColumn.Tag = udtConfig.udtColumns(intRow).intField
-                                    objColumn.HeaderText = FieldToText(udtConfig.udtColumns(intRow).intField)
+                                    objColumn.Tag = udtConfig.udtColumns(intColumn).intField
+                                    objColumn.HeaderText = FieldToText(udtConfig.udtColumns(intColumn).intField)
                                 Else
                                     'Outside the configuration column size range 
                                     objColumn.Tag = FIELD_NONE
@@ -756,7 +756,7 @@ Friend Class frmFileImport
                         'Add a new row and insert the parsed token array
                         intRowIndex = .Rows.Add() 'Add a new row
                         With .Rows.Item(intRowIndex)
-                            For m = 0 To intCount2 - 1
+                            For m = 0 To intTokens - 1
                                 .Cells.Item(m).Value = strTokens(m)
                             Next m
                         End With
@@ -765,7 +765,7 @@ Friend Class frmFileImport
 
                 End If
 
-            Next Lines
+            Next intLine
 
             'If the new count of columns exceeds the configuration, update
             'the configuration

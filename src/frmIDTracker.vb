@@ -343,7 +343,7 @@ Friend Class frmIDTracker
         Dim strModel As String
         Dim intIndex As Integer
         Dim intCX As Integer
-        Dim intCY As Integer
+        Dim intIndicator As Integer
         Dim intCYAdd As Integer
         Dim intCXAdd As Integer
 
@@ -394,8 +394,8 @@ Friend Class frmIDTracker
             intCXAdd = CInt((rect.Width - (18 + intCX * 10)) / 2)
             For intRow = 0 To 9
                 For intIndex = 0 To 9
-                    intCY = intRow * 10 + intIndex
-                    ctrlTemp = CType(Me.Controls.Item(udtSysIndicators(intCY).intCtrlIndex), PictureBox)
+                    intIndicator = intRow * 10 + intIndex
+                    ctrlTemp = CType(Me.Controls.Item(udtSysIndicators(intIndicator).intCtrlIndex), PictureBox)
                     With ctrlTemp
                         .Height = SYSIND_HEIGHT
                         .Width = intCX
@@ -963,8 +963,8 @@ Friend Class frmIDTracker
         Dim intX As Integer
         Dim intTopX As Integer
         Dim intBotX As Integer
-        Dim sngFactor As Double
-        Dim sngDelta As Double
+        Dim dblFactor As Double
+        Dim dblDelta As Double
         Dim clrBar As Color
 
         Dim intWidth As Integer
@@ -1022,16 +1022,16 @@ Friend Class frmIDTracker
                 ' the 12-pixel box the diameters are 11, 9, 7, 5, 3 and 1, with factors from 1.25
                 ' down to about 1.04. The loop ends when the diameter reaches -1.
                 If intMode = 1 Then
-                    sngFactor = 1.25
-                    sngDelta = 0.25 / (intWidth / 2)
+                    dblFactor = 1.25
+                    dblDelta = 0.25 / (intWidth / 2)
 
                     Do
-                        clrBar = DarkenColor(ActiveColor, sngFactor)
+                        clrBar = DarkenColor(ActiveColor, dblFactor)
                         brushFill = New SolidBrush(clrBar)
                         graphPaint.FillEllipse(brushFill, rectFill)
                         intTopX += 1
                         intBotX -= 2
-                        sngFactor -= sngDelta
+                        dblFactor -= dblDelta
 
                         With rectFill
                             .X = intTopX
@@ -1838,7 +1838,7 @@ Friend Class frmIDTracker
 
         Dim strSystem As String
         Dim intPosition As Integer
-        Dim intKey As Integer
+        Dim intSystem As Integer
 
         strSystem = mnuSystem.Text
         ' The menu text may carry a site suffix. "Metro Site: North" is cut to "Metro" before the
@@ -1849,10 +1849,10 @@ Friend Class frmIDTracker
             strSystem = Trim(Microsoft.VisualBasic.Left(strSystem, intPosition))
         End If
 
-        intKey = SysToIndex(strSystem)
+        intSystem = SysToIndex(strSystem)
 
-        If intKey >= 0 Then
-            SetSystemEdit(intKey, 0, 0)
+        If intSystem >= 0 Then
+            SetSystemEdit(intSystem, 0, 0)
         End If
 
     End Sub
