@@ -423,17 +423,14 @@ Friend Class frmFileImport
     End Function
 
     Private Sub frmFileImport_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        Dim picTemp As Form
         If Me.WindowState = System.Windows.Forms.FormWindowState.Minimized Then Exit Sub
-
-        picTemp = Me
 
         With grdImport
 
             ' The grid fills the client area, keeping its Left offset as the margin on the right
             ' and below. Example: client 650 x 397 with Left 4 and Top 108 gives 642 x 285.
-            .Width = picTemp.ClientRectangle.Width - 2 * .Left
-            .Height = picTemp.ClientRectangle.Height - (.Top + .Left)
+            .Width = Me.ClientRectangle.Width - 2 * .Left
+            .Height = Me.ClientRectangle.Height - (.Top + .Left)
 
         End With
 
@@ -526,7 +523,6 @@ Friend Class frmFileImport
         Dim strItem As String
         Dim intChar As Integer
 
-        Dim strSelectComma As String
         Dim intCommas As Integer
         Dim strFields() As String = Nothing
 
@@ -576,8 +572,7 @@ Friend Class frmFileImport
             strBuffer = ReadIniString(strFile, iSecSettings, "Column" & i + 1, "0,0", 32)
 
             'See if the comma delimited string has at least one comma
-            strSelectComma = ","
-            intCommas = ParseLine(strBuffer, strFields, strSelectComma, False, False)
+            intCommas = ParseLine(strBuffer, strFields, ",", False, False)
             ' Field and width are taken only when the value splits into more than one part.
             ' Otherwise the column keeps FIELD_NONE and width 0 from the ReDim above.
             If intCommas > 1 Then

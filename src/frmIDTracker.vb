@@ -336,7 +336,6 @@ Friend Class frmIDTracker
         Dim blnError As Boolean
         Dim blnCommandIni As Boolean = False
         Dim strProcess As String = ""
-        Dim strResult As String
 
         Dim ctrlChild As Control
         Dim ctrlTemp As PictureBox
@@ -555,8 +554,7 @@ Friend Class frmIDTracker
 
             'Set Device Defaults
             strProcess = "Initialization"
-            strResult = "Initializing ..."
-            DisplayStatus(strResult)
+            DisplayStatus(msgInitializing)
             intPortID = 0
 
             'Allocate Timers
@@ -659,8 +657,7 @@ Friend Class frmIDTracker
                     .SetActive(False)
                     .lblInfo.Text = Format(Now, strTimeFmt) & " - Stopped"
                 End With
-                strResult = "Ready"
-                DisplayStatus(strResult)
+                DisplayStatus(msgReady)
             End If
 
             'Set volume level
@@ -1129,12 +1126,8 @@ Friend Class frmIDTracker
 
         'Return key given index to the indicator array
 
-        Dim intKey As Integer
-
         ' There is no range check; intIndex must be 0 to 99.
-        intKey = udtSysIndicators(intIndex).intKey
-
-        IndexToKey = intKey
+        IndexToKey = udtSysIndicators(intIndex).intKey
 
     End Function
 
@@ -2045,12 +2038,9 @@ Friend Class frmIDTracker
         Dim intItem As Integer
         Dim mnuTmp As New ToolStripMenuItem
         Dim strName As String
-        Dim ctrlParent As ToolStripMenuItem
 
         'Delete existing system menu items
-        ctrlParent = mnuSystems
-
-        With ctrlParent
+        With mnuSystems
             ' Items are removed from the end so the remaining indexes do not shift.
             For intIndex = .DropDownItems.Count - 1 To 0 Step -1
                 .DropDownItems.RemoveAt(intIndex)
