@@ -62,7 +62,7 @@ Partial Friend Class frmPlayer
 
             udtCurrSegments(grdIndex.SelectedRows(0).Tag).strComment = strComments
 
-            grdIndex.SelectedRows(0).Cells(2).Value = FormatUnitIDs(intLoadedSystem, strUnitIDs, True)
+            grdIndex.SelectedRows(0).Cells(COL_COMMENTS).Value = FormatUnitIDs(intLoadedSystem, strUnitIDs, True)
 
             ' Unit IDs are added to the system only when a file row is selected. Only then does
             ' the refresh below run.
@@ -141,7 +141,7 @@ Partial Friend Class frmPlayer
             StopWAV()
 
             If udtIndexSelect.intSelectCount = 1 Then
-                k = MsgBox("Remove segment " & grdIndex.Rows(udtIndexSelect.intSelectedRows(0)).Cells(0).Value & " ?", MsgBoxStyle.YesNo, Me.Text)
+                k = MsgBox("Remove segment " & grdIndex.Rows(udtIndexSelect.intSelectedRows(0)).Cells(COL_TIMESTAMP).Value & " ?", MsgBoxStyle.YesNo, Me.Text)
                 If k <> MsgBoxResult.Yes Then
                     Exit Sub
                 End If
@@ -606,7 +606,7 @@ Partial Friend Class frmPlayer
             .RowsDefaultCellStyle.BackColor = BackgroundColor
 
             'Set the column fonts and Alignment
-            For i = 0 To 6
+            For i = 0 To PB_COLUMNS - 1
                 .Columns(i).Width = intPBColumns(i)
                 ' Choose is 1-based, hence i + 1.
                 .Columns(i).DefaultCellStyle.Alignment = Choose(i + 1, DataGridViewContentAlignment.MiddleLeft, _
@@ -624,7 +624,7 @@ Partial Friend Class frmPlayer
 
         With grdSearch
 
-            For i = 0 To 4
+            For i = 0 To PS_COLUMNS - 1
                 'Set grid defaults
                 .RowsDefaultCellStyle.ForeColor = ForegroundColor
                 .RowsDefaultCellStyle.BackColor = BackgroundColor

@@ -23,7 +23,7 @@ Partial Friend Class frmPlayer
         With grdWavFiles
             ' Widths and visibility (1 or 0) of the seven file columns are kept for the next
             ' session.
-            For intCol = 0 To 6
+            For intCol = 0 To PB_COLUMNS - 1
                 intPBColumns(intCol) = .Columns(intCol).Width
                 intPBDisplay(intCol) = IIf(.Columns(intCol).Visible, 1, 0)
             Next
@@ -33,7 +33,7 @@ Partial Friend Class frmPlayer
         ' update DataGrid Properties
         With grdSearch
             ' Only widths are kept for the five search columns.
-            For intCol = 0 To 4
+            For intCol = 0 To PS_COLUMNS - 1
                 intPSColumns(intCol) = .Columns(intCol).Width
             Next
         End With
@@ -214,13 +214,13 @@ Partial Friend Class frmPlayer
                         End If
                         If (udtFiles(intFiles).intID = 0) Then
                             .Rows(intRow).Cells(1).Value = "All"
-                        ElseIf (udtSystems(intSystem).intSystemType <= 2) Then
+                        ElseIf (udtSystems(intSystem).intSystemType <= SYS_CUSTOM) Then
                             .Rows(intRow).Cells(1).Value = FormatFrequency(udtChannel.intID, False)
                         Else
                             .Rows(intRow).Cells(1).Value = FormatID(udtSystems(intSystem).intSystemType, udtChannel.intID)
                         End If
                         ' Bit 1 of the flags marks an unidentified channel.
-                        If (udtChannel.intFlags And 1) Then
+                        If (udtChannel.intFlags And FLAG_UNIDENTIFIED) Then
                             .Rows(intRow).Cells(1).Style.ForeColor = UnidentifiedColor
                         Else
                             .Rows(intRow).Cells(1).Style.ForeColor = ForegroundColor
@@ -545,7 +545,7 @@ LoadWAV_Error:
                         intID = 0
                         intChannel = -1
                     Else
-                        If .intSystemType <= 2 Then
+                        If .intSystemType <= SYS_CUSTOM Then
                             ' For frequency systems an optional "!" suffix carries the squelch
                             ' code, and the rest is MHz; "154.25" becomes 154250000.
                             intTemp = InStr(1, strIDNum, "!")
@@ -553,7 +553,7 @@ LoadWAV_Error:
                                 intSquelchCode = SquelchToCode(Mid(strIDNum, intTemp + 1))
                                 strIDNum = Strings.Left(strIDNum, intTemp - 1)
                             End If
-                            intID = CUInt(Val(strIDNum) * 1000000)
+                            intID = CUInt(Val(strIDNum) * MHZ)
                         Else
                             intID = ConvertID(.intSystemType, strIDNum)
                         End If
@@ -688,14 +688,14 @@ LoadWAV_Error:
             intRow = GridAddRow(grdIndex, strFmt)
             grdIndex.Rows(intRow).Tag = intRow
             If String.IsNullOrEmpty(strTGList) Then
-                grdIndex.Rows(intRow).Cells(2).ToolTipText = ""
+                grdIndex.Rows(intRow).Cells(COL_COMMENTS).ToolTipText = ""
             Else
-                grdIndex.Rows(intRow).Cells(2).ToolTipText = strTGList
+                grdIndex.Rows(intRow).Cells(COL_COMMENTS).ToolTipText = strTGList
             End If
 
             ' Segments marked played get a light green time cell.
             If udtCurrSegments(intSeg).blnPlayed Then
-                grdIndex.Rows(intRow).Cells(0).Style.BackColor = Color.LightGreen
+                grdIndex.Rows(intRow).Cells(COL_TIMESTAMP).Style.BackColor = Color.LightGreen
             End If
         Next
 
@@ -757,7 +757,7 @@ L1:
                             strLength = strLineItems(2)
                             ' A trailing "*" on the length marks the segment as already played; it
                             ' is stripped before the numeric check.
-                            If (Strings.Right(strLength, 1) = "*") Then
+                            If (Strings.Right(strLength, 1) = PLAYED) Then
                                 blnPlayed = True
                                 strLength = Strings.Left(strLength, Len(strLength) - 1)
                             Else

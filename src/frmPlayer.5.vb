@@ -178,7 +178,7 @@ Static blnActive As Boolean
         intCurrentSegment = intSegment
         ' Grid row i and udtCurrSegments(i) are treated as the same segment here and in the loop
         ' below, so row order must match the array.
-        If (intCurrentSegment >= 0) Then lblSegmentComment.Text = grdIndex.Rows(intCurrentSegment).Cells(2).Value
+        If (intCurrentSegment >= 0) Then lblSegmentComment.Text = grdIndex.Rows(intCurrentSegment).Cells(COL_COMMENTS).Value
 
         ' Update grid with the current segment in blue.
         With grdIndex
@@ -195,29 +195,29 @@ Static blnActive As Boolean
                         udtCurrSegments(intI).blnPlayed = True
                     End If
 
-                    If .Rows(intI).Cells(0).Style.BackColor <> Color.LightBlue Then   ' Do nothing if segment already colored.
+                    If .Rows(intI).Cells(COL_TIMESTAMP).Style.BackColor <> Color.LightBlue Then   ' Do nothing if segment already colored.
                         ' A selected row shows its SelectionBackColor, so the current-segment blue
                         ' goes there. Otherwise it goes to BackColor.
                         If .Rows(intI).Selected Then
-                            .Rows(intI).Cells(0).Style.SelectionBackColor = Color.LightBlue
-                            .Rows(intI).Cells(0).Style.SelectionForeColor = SystemColors.ControlText
+                            .Rows(intI).Cells(COL_TIMESTAMP).Style.SelectionBackColor = Color.LightBlue
+                            .Rows(intI).Cells(COL_TIMESTAMP).Style.SelectionForeColor = SystemColors.ControlText
                         Else
-                            .Rows(intI).Cells(0).Style.BackColor = Color.LightBlue
+                            .Rows(intI).Cells(COL_TIMESTAMP).Style.BackColor = Color.LightBlue
                         End If
                     End If
                 Else
                     ' Rows that are no longer current get the default selection colours back,
                     ' undoing the blue set while they were current.
-                    If .Rows(intI).Cells(0).Style.SelectionBackColor <> SystemColors.Highlight Then
-                        .Rows(intI).Cells(0).Style.SelectionBackColor = SystemColors.Highlight
-                        .Rows(intI).Cells(0).Style.SelectionForeColor = SystemColors.HighlightText
+                    If .Rows(intI).Cells(COL_TIMESTAMP).Style.SelectionBackColor <> SystemColors.Highlight Then
+                        .Rows(intI).Cells(COL_TIMESTAMP).Style.SelectionBackColor = SystemColors.Highlight
+                        .Rows(intI).Cells(COL_TIMESTAMP).Style.SelectionForeColor = SystemColors.HighlightText
                     End If
 
                     If udtCurrSegments(intI).blnPlayed Then
                         ' Indexed Segment has been played since last save
-                        If .Rows(intI).Cells(0).Style.BackColor <> Color.LightGreen Then   ' Do nothing if segment already colored.
+                        If .Rows(intI).Cells(COL_TIMESTAMP).Style.BackColor <> Color.LightGreen Then   ' Do nothing if segment already colored.
                             ' Set color
-                            .Rows(intI).Cells(0).Style.BackColor = Color.LightGreen
+                            .Rows(intI).Cells(COL_TIMESTAMP).Style.BackColor = Color.LightGreen
                             ' Set foreground color of matching search item, if there is one.
                             Dim intFound As Integer = -1
 
@@ -246,9 +246,9 @@ Static blnActive As Boolean
 
                         End If
                     Else
-                        If .Rows(intI).Cells(0).Style.BackColor <> SystemColors.Window Then ' Do nothing if segment already colored.
+                        If .Rows(intI).Cells(COL_TIMESTAMP).Style.BackColor <> SystemColors.Window Then ' Do nothing if segment already colored.
                             ' Set color
-                            .Rows(intI).Cells(0).Style.BackColor = SystemColors.Window
+                            .Rows(intI).Cells(COL_TIMESTAMP).Style.BackColor = SystemColors.Window
                         End If
                     End If
 

@@ -189,7 +189,7 @@ Partial Class frmPlayer
             For i = 0 To grdIndex.SelectedRows.Count() - 1
 
                 ' segment status
-                strStatus = grdIndex.SelectedRows(i).Cells(2).Value
+                strStatus = grdIndex.SelectedRows(i).Cells(COL_COMMENTS).Value
                 ' Only selected rows with a non-empty status in column 2 are copied. Each ID from
                 ' that row's comment goes on its own tab-indented line, followed by its alias when
                 ' one exists.
