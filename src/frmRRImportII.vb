@@ -173,7 +173,7 @@ Friend Class frmRRImportII
 								With .udtIDs(intID)
 									
 									strID = strIDNode & "-" & .intID.ToString()
-									If udtRRImport.intSystemType <= 2 Then
+									If udtRRImport.intSystemType <= SYS_CUSTOM Then
 										strText = FormatFrequency(.intID, False) & " - " & .strDescription
 									Else
 										strText = FormatID(udtRRImport.intSystemType, .intID) & " - " & .strDescription
@@ -197,31 +197,31 @@ Friend Class frmRRImportII
 		
 		Dim intIDType As Integer
 		
-		intIDType = 100
+		intIDType = SYS_UNKNOWN
 		
 		Select Case intType
 			
 			Case 1
 				Select Case intFlavor
 					Case 1
-						intIDType = 3
+						intIDType = SYS_TYPE1
 					Case Else
-						intIDType = 4
+						intIDType = SYS_TYPE2
 				End Select
 				
 			Case 2
 				Select Case intFlavor
 					Case 2
-						intIDType = 7
+						intIDType = SYS_EDC_SCAT
 					Case Else
-						intIDType = 5
+						intIDType = SYS_EDACS
 				End Select
 				
 			Case 3
-				intIDType = 6
+				intIDType = SYS_LTR
 				
 			Case 8
-				intIDType = 8
+				intIDType = SYS_MP25
 				
 		End Select
 		
@@ -516,7 +516,7 @@ GetOut:
 				For Each xmlNodes In xmlFreq.ChildNodes
 					
 					If StrComp(xmlNodes.Name, "out", CompareMethod.Text) = 0 Then
-						uintFreq = Val(xmlNodes.InnerText) * 1000000
+						uintFreq = Val(xmlNodes.InnerText) * MHZ
 					End If
 					
 					If StrComp(xmlNodes.Name, "scid", CompareMethod.Text) = 0 Then

@@ -42,7 +42,7 @@ Friend Class frmReference
         FormRestorePosition(Me, True)
 
         'initialize reference list
-        If intRadioClass = 2 Then
+        If intRadioClass = GRE Then
             ' An intRadioClass of 2 selects one reference text; any other value selects the other.
             txtReference.Text = My.Resources.QuickRefGRE
         Else
