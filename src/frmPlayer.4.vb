@@ -192,7 +192,7 @@ Partial Friend Class frmPlayer
                         .strFileName = strFile
                         .strBaseName = strDescription
                         ' Integer division: 1536 bytes show as 1K.
-                        .intFileSize = CInt(intSize \ 1024)
+                        .intFileSize = intSize \ 1024
                         .intSystem = intSystem
                         .intChannel = intChannel
                         .intID = intID
@@ -641,7 +641,7 @@ LoadWAV_Error:
         ' swapped for the new step below. Net Maximum is length \ scale + intMin - 1; 200000 ms at
         ' scale 10 gives 20099, with 20000 reachable.
         hsbTime.Maximum = (intWAVLength \ intScale) + hsbTime.LargeChange - 1
-        hsbTime.SmallChange = CInt(intCount)
+        hsbTime.SmallChange = intCount
         ' intMin is at most 1000 here, so it fits in a Short.
         intType = CShort(intMin)
         hsbTime.Maximum = hsbTime.Maximum + intType - hsbTime.LargeChange

@@ -821,11 +821,8 @@ End Sub
 Private Sub grdWavFiles_SortCompare(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewSortCompareEventArgs) Handles grdWavFiles.SortCompare
 	
 	Dim intSize1, intSize2 As Integer
-	Dim strCol As String
 
-	strCol = e.Column.Name
-
-	Select Case strCol
+	Select Case e.Column.Name
 		
 		Case "colSystem"
 			
