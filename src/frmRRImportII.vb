@@ -92,8 +92,8 @@ Friend Class frmRRImportII
 		Dim vntSubNode As System.Windows.Forms.TreeNode
 		Dim strID As String
 		Dim strText As String
-		Dim strIDNode As String
-		Dim strSubNode As String
+		Dim strSubcatKey As String
+		Dim strCatKey As String
 		Dim udtListC As modImport.CAT
 		Dim udtListID As modImport.RR_ID
 		Dim udtListSC As modImport.SUBCAT
@@ -158,21 +158,21 @@ Friend Class frmRRImportII
 				With udtRRImport.udtCATs(intC)
 					
 					'  Add the Category
-					strSubNode = .intCID.ToString()
-					vntNode = tvwImport.Nodes.Add(strSubNode, .strName & "  (" & .intSUBCATs.ToString() & " Groups)")
+					strCatKey = .intCID.ToString()
+					vntNode = tvwImport.Nodes.Add(strCatKey, .strName & "  (" & .intSUBCATs.ToString() & " Groups)")
 					
 					'  Add the Subcats
 					For intSC = 0 To .intSUBCATs - 1
 						With .udtSUBCATs(intSC)
 							
-							strIDNode = strSubNode & "-" & .intSCID.ToString()
-							vntSubNode = vntNode.Nodes.Add(strIDNode, .strName & "  (" & .intIDs.ToString() & " Entries)")
+							strSubcatKey = strCatKey & "-" & .intSCID.ToString()
+							vntSubNode = vntNode.Nodes.Add(strSubcatKey, .strName & "  (" & .intIDs.ToString() & " Entries)")
 							
 							'  Load the entries
 							For intID = 0 To .intIDs - 1
 								With .udtIDs(intID)
 									
-									strID = strIDNode & "-" & .intID.ToString()
+									strID = strSubcatKey & "-" & .intID.ToString()
 									If udtRRImport.intSystemType <= SYS_CUSTOM Then
 										strText = FormatFrequency(.intID, False) & " - " & .strDescription
 									Else
@@ -195,37 +195,37 @@ Friend Class frmRRImportII
 	
 	Public Function ConvertSystemType(ByVal intType As Integer, ByVal intFlavor As Integer) As Integer
 		
-		Dim intIDType As Integer
+		Dim intSystemType As Integer
 		
-		intIDType = SYS_UNKNOWN
+		intSystemType = SYS_UNKNOWN
 		
 		Select Case intType
 			
 			Case 1
 				Select Case intFlavor
 					Case 1
-						intIDType = SYS_TYPE1
+						intSystemType = SYS_TYPE1
 					Case Else
-						intIDType = SYS_TYPE2
+						intSystemType = SYS_TYPE2
 				End Select
 				
 			Case 2
 				Select Case intFlavor
 					Case 2
-						intIDType = SYS_EDC_SCAT
+						intSystemType = SYS_EDC_SCAT
 					Case Else
-						intIDType = SYS_EDACS
+						intSystemType = SYS_EDACS
 				End Select
 				
 			Case 3
-				intIDType = SYS_LTR
+				intSystemType = SYS_LTR
 				
 			Case 8
-				intIDType = SYS_MP25
+				intSystemType = SYS_MP25
 				
 		End Select
 		
-		ConvertSystemType = intIDType
+		ConvertSystemType = intSystemType
 		
 	End Function
 	
@@ -494,7 +494,7 @@ GetOut:
 		Dim strDesc As String
 		Dim strMsg As String
 		
-		Const strXPathTG As String = "//item[@xsi:type='tns:freq']"
+		Const strXPathFreq As String = "//item[@xsi:type='tns:freq']"
 		Dim rrDoc As New Xml.XmlDocument
 		Dim rrNSMgr As Xml.XmlNamespaceManager = Nothing
 		
@@ -506,7 +506,7 @@ GetOut:
 			SetNameSpace(rrDoc, rrNSMgr)
 			
 			' Parse the Frequency Nodes
-			For Each xmlFreq In rrDoc.SelectNodes(strXPathTG, rrNSMgr)
+			For Each xmlFreq In rrDoc.SelectNodes(strXPathFreq, rrNSMgr)
 				
 				' Init
 				uintFreq = 0
@@ -964,7 +964,7 @@ GetOut:
 		Dim intIndex As Integer
 		Dim strMsg As String
 		Dim strUsername As String
-		Dim strUserID As String
+		Dim strPassword As String
 		Dim strXML As String
 		Dim strXPath As String
 		Dim xmlDoc As New Xml.XmlDocument
@@ -973,7 +973,7 @@ GetOut:
 		'  Initalize variables
 		strMsg = ""
 		strUsername = ""
-		strUserID = ""
+		strPassword = ""
 		strXML = ""
 		strXPath = "//item[@xsi:type='tns:Country']"
 		
@@ -982,12 +982,12 @@ GetOut:
 		Try
 			
 			'  Get the user info
-			If GetUserInfo(strUsername, strUserID) = False Then GoTo GetOut
+			If GetUserInfo(strUsername, strPassword) = False Then GoTo GetOut
 			
 			'  Get Countries
 			udtCmdArgs(0).SetData("", "", 0)
 			
-			If RequestData(strUsername, strUserID, "getCountryList", udtCmdArgs, strXML, "Country List", "", strMsg) <> 0 Then
+			If RequestData(strUsername, strPassword, "getCountryList", udtCmdArgs, strXML, "Country List", "", strMsg) <> 0 Then
 				MsgBox(strMsg, MsgBoxStyle.OkOnly, strAppTitle)
 				GoTo GetOut
 			End If
@@ -1029,7 +1029,7 @@ GetOut:
 		Dim strCoID As String
 		Dim strMsg As String
 		Dim strUsername As String
-		Dim strUserID As String
+		Dim strPassword As String
 		Dim intIndex As Integer
 		Dim strXML As String
 		Dim strXPath As String
@@ -1041,7 +1041,7 @@ GetOut:
 		strCoID = ""
 		strMsg = ""
 		strUsername = ""
-		strUserID = ""
+		strPassword = ""
 		strXML = ""
 		strXPath = "//item[@xsi:type='tns:State']"
 		
@@ -1052,14 +1052,14 @@ GetOut:
 		Try
 			
 			'  Get the user info
-			If GetUserInfo(strUsername, strUserID) = False Then GoTo GetOut
+			If GetUserInfo(strUsername, strPassword) = False Then GoTo GetOut
 			
 			'  Get States
 			strCoID = CType(cboCountry.Items.Item(cboCountry.SelectedIndex), ItemDataText).Data
 			If String.IsNullOrEmpty(strCoID) Then GoTo GetOut
 			udtCmdArgs(0).SetData("coid", strCoID, 3)
 			
-			If RequestData(strUsername, strUserID, "getCountryInfo", udtCmdArgs, strXML, "Country Info", "", strMsg) <> 0 Then
+			If RequestData(strUsername, strPassword, "getCountryInfo", udtCmdArgs, strXML, "Country Info", "", strMsg) <> 0 Then
 				MsgBox(strMsg, MsgBoxStyle.OkOnly, strAppTitle)
 				GoTo GetOut
 			End If
@@ -1103,7 +1103,7 @@ GetOut:
         Dim strMsg As String
         Dim strStID As String
         Dim strUsername As String
-        Dim strUserID As String
+        Dim strPassword As String
         Dim strXML As String
         Dim strXPath As String
         Dim udtCmdArgs(0) As CMD_ARG
@@ -1114,7 +1114,7 @@ GetOut:
         strMsg = ""
         strStID = ""
         strUsername = ""
-        strUserID = ""
+        strPassword = ""
         strXML = ""
         strXPath = ""
 
@@ -1125,7 +1125,7 @@ GetOut:
         Try
 
             '  Get the user info
-            If GetUserInfo(strUsername, strUserID) = False Then GoTo GetOut
+            If GetUserInfo(strUsername, strPassword) = False Then GoTo GetOut
 
             '  Clear out the Entities
             cboEntity.Items.Clear()
@@ -1136,7 +1136,7 @@ GetOut:
             strStID = CType(cboState.Items.Item(cboState.SelectedIndex), ItemDataText).Data
             udtCmdArgs(0).SetData("stid", strStID, 3)
 
-            If RequestData(strUsername, strUserID, "getStateInfo", udtCmdArgs, strXML, "State / Province Info", "", strMsg) <> 0 Then
+            If RequestData(strUsername, strPassword, "getStateInfo", udtCmdArgs, strXML, "State / Province Info", "", strMsg) <> 0 Then
                 MsgBox(strMsg, MsgBoxStyle.OkOnly, strAppTitle)
                 GoTo GetOut
             End If
@@ -1180,7 +1180,7 @@ GetOut:
 		Dim strMsg As String
 		Dim strCtID As String
 		Dim strUsername As String
-		Dim strUserID As String
+		Dim strPassword As String
 		Dim strXML As String
 		Dim strXPath As String
 		Dim udtCmdArgs(0) As CMD_ARG
@@ -1191,7 +1191,7 @@ GetOut:
 		strMsg = ""
 		strCtID = ""
 		strUsername = ""
-		strUserID = ""
+		strPassword = ""
 		strXML = ""
 		strXPath = ""
 		
@@ -1202,7 +1202,7 @@ GetOut:
 		Try
 			
 			'  Get the user info
-			If GetUserInfo(strUsername, strUserID) = False Then GoTo GetOut
+			If GetUserInfo(strUsername, strPassword) = False Then GoTo GetOut
 			
 			'  Get County Info
 			strCtID = CType(cboCounty.Items.Item(cboCounty.SelectedIndex), ItemDataText).Data
@@ -1212,7 +1212,7 @@ GetOut:
 			End If
 			udtCmdArgs(0).SetData("ctid", strCtID, 3)
 			
-			If RequestData(strUsername, strUserID, "getCountyInfo", udtCmdArgs, strXML, "County Info", "", strMsg) <> 0 Then
+			If RequestData(strUsername, strPassword, "getCountyInfo", udtCmdArgs, strXML, "County Info", "", strMsg) <> 0 Then
 				MsgBox(strMsg, MsgBoxStyle.OkOnly, strAppTitle)
 				GoTo GetOut
 			End If
@@ -1619,7 +1619,7 @@ GetOut:
 
     End Sub
 
-    Private Sub frmIDImport_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRRImportII_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         ' Set the caption bar text of the form.   
         SetFormCaption(Me)
@@ -1640,7 +1640,7 @@ GetOut:
 
     End Sub
 
-	Private Sub frmIDImport_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+	Private Sub frmRRImportII_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
 		Dim strPassword As String
 		Dim strUsername As String
