@@ -87,8 +87,8 @@ Public Class frmScannerMap
         Dim intSite1 As Integer   ' Lowest site key for site set
         Dim intSite2 As Integer
         Dim strLine As String
-        Dim strSpacer As String
-        Dim intMaxSites As Integer
+        Dim strGroupCells As String
+        Dim intLowestKey As Integer
         Dim intSplashTimeout As Integer
 
         udtCopyOfMap = New SYSTEM_MAP
@@ -131,26 +131,26 @@ Public Class frmScannerMap
                 With udtSystemMaps(intSystem)
                     ' Keys of -1 are skipped, so a system with no other site key ranks as 1000 and
                     ' sorts after systems with lower keys.
-                    intMaxSites = 100 * 10
+                    intLowestKey = 100 * 10
 
                     For intSubSite = 0 To .intSites - 1
                         If .udtSites(intSubSite).intKey <> -1 Then
-                            If .udtSites(intSubSite).intKey < intMaxSites Then intMaxSites = .udtSites(intSubSite).intKey
+                            If .udtSites(intSubSite).intKey < intLowestKey Then intLowestKey = .udtSites(intSubSite).intKey
                         End If
                     Next
 
-                    intSite1 = intMaxSites
+                    intSite1 = intLowestKey
 
                     With udtSystemMaps(intSystem + 1)
-                        intMaxSites = 100 * 10
+                        intLowestKey = 100 * 10
 
                         For intSubSite = 0 To .intSites - 1
                             If .udtSites(intSubSite).intKey <> -1 Then
-                                If .udtSites(intSubSite).intKey < intMaxSites Then intMaxSites = .udtSites(intSubSite).intKey
+                                If .udtSites(intSubSite).intKey < intLowestKey Then intLowestKey = .udtSites(intSubSite).intKey
                             End If
                         Next
 
-                        intSite2 = intMaxSites
+                        intSite2 = intLowestKey
                     End With
 
                     If intSite2 = intSite1 Then
@@ -185,7 +185,7 @@ Public Class frmScannerMap
                 Do While ((intSubSite < .intSites) Or (intSite < .intGroups))
 
                     strLine = ""
-                    strSpacer = ""
+                    strGroupCells = ""
 
                     If intSubSite < .intSites Then
                         ' Cells are tab separated. A key of -1 is shown blank.
@@ -197,12 +197,12 @@ Public Class frmScannerMap
                     If intSite < .intGroups Then
                         ' With no site on this row, two tabs fill the Site and Key cells so the
                         ' group still lands in the Group column.
-                        If strLine.Length = 0 Then strSpacer = vbTab & vbTab
-                        strSpacer = strSpacer & "" & vbTab & .udtGroups(intSite).strName & vbTab & _
+                        If strLine.Length = 0 Then strGroupCells = vbTab & vbTab
+                        strGroupCells = strGroupCells & "" & vbTab & .udtGroups(intSite).strName & vbTab & _
                                     IIf(.udtGroups(intSite).intKey = -1, "", .udtGroups(intSite).intKey.ToString)
                         intSite = intSite + 1
                     End If
-                    GridAddRow(grdMap, .strName & strLine & strSpacer)
+                    GridAddRow(grdMap, .strName & strLine & strGroupCells)
                 Loop
             End With
         Next
