@@ -15,7 +15,7 @@ Partial Friend Class frmPlayer
         Dim lngUnitCount As Integer
 
         Dim i As Integer
-        Dim j As Integer
+        Dim intFirstRow As Integer
         Dim k As Integer
         Dim strUnitIDs As String = ""
         Dim strComments As String = ""
@@ -92,7 +92,7 @@ Partial Friend Class frmPlayer
                 With grdIndex
                     ' Captures the scroll row before LoadIndexList rebuilds the grid, so the view
                     ' can be restored afterwards.
-                    j = .FirstDisplayedScrollingRowIndex
+                    intFirstRow = .FirstDisplayedScrollingRowIndex
                     k = .SelectedRows(0).Tag
                 End With
 
@@ -113,7 +113,7 @@ Partial Friend Class frmPlayer
                 If blnWAVLoaded Then
                     Call LoadIndexList()
                     With grdIndex
-                        .FirstDisplayedScrollingRowIndex = j
+                        .FirstDisplayedScrollingRowIndex = intFirstRow
                     End With
                 End If
             End If
@@ -128,7 +128,7 @@ Partial Friend Class frmPlayer
 
         Dim i As Integer
         Dim j As Integer
-        Dim k As Short
+        Dim intResponse As Short
 
         Try
 
@@ -141,13 +141,13 @@ Partial Friend Class frmPlayer
             StopWAV()
 
             If udtIndexSelect.intSelectCount = 1 Then
-                k = MsgBox("Remove segment " & grdIndex.Rows(udtIndexSelect.intSelectedRows(0)).Cells(COL_TIMESTAMP).Value & " ?", MsgBoxStyle.YesNo, Me.Text)
-                If k <> MsgBoxResult.Yes Then
+                intResponse = MsgBox("Remove segment " & grdIndex.Rows(udtIndexSelect.intSelectedRows(0)).Cells(COL_TIMESTAMP).Value & " ?", MsgBoxStyle.YesNo, Me.Text)
+                If intResponse <> MsgBoxResult.Yes Then
                     Exit Sub
                 End If
             Else
-                k = MsgBox("Remove selected segments?", MsgBoxStyle.YesNo, Me.Text)
-                If k <> MsgBoxResult.Yes Then
+                intResponse = MsgBox("Remove selected segments?", MsgBoxStyle.YesNo, Me.Text)
+                If intResponse <> MsgBoxResult.Yes Then
                     Exit Sub
                 End If
             End If

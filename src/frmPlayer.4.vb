@@ -112,7 +112,7 @@ Partial Friend Class frmPlayer
 
         Dim blnOK As Boolean
         Dim intSize As Integer
-        Dim strDescription As String
+        Dim strBaseName As String
 
         Dim intSystem As Integer
         Dim intChannel As Integer
@@ -159,7 +159,7 @@ Partial Friend Class frmPlayer
             While (Not String.IsNullOrEmpty(strFile))
                 intSize = CInt(FileLen(strPlayBackPath & strFile))
                 ' Drops the ".wav" extension.
-                strDescription = Strings.Left(strFile, Len(strFile) - 4)
+                strBaseName = Strings.Left(strFile, Len(strFile) - 4)
 
                 ' get file info
                 blnOK = ParseFile(strFile, intSystem, intChannel, intID, intSquelchCode, dtmTimeStamp)
@@ -190,7 +190,7 @@ Partial Friend Class frmPlayer
                     ReDim Preserve udtFiles(intFiles)
                     With udtFiles(intFiles)
                         .strFileName = strFile
-                        .strBaseName = strDescription
+                        .strBaseName = strBaseName
                         ' Integer division: 1536 bytes show as 1K.
                         .intFileSize = intSize \ 1024
                         .intSystem = intSystem
@@ -273,7 +273,7 @@ Partial Friend Class frmPlayer
         Dim strTime As String
         Dim intMin As Integer
         Dim intSec As Integer
-        Dim intMSec As Integer
+        Dim intHundredths As Integer
 
         ' Milliseconds to "mm:ss.cc", hundredths truncated. 125678 gives "02:05.67"; minutes do
         ' not roll into hours, so one hour shows "60:00.00".
@@ -281,10 +281,10 @@ Partial Friend Class frmPlayer
         intTime = intTime - intMin * 60000
         intSec = intTime \ 1000
         intTime = intTime - intSec * 1000
-        intMSec = intTime \ 10
+        intHundredths = intTime \ 10
 
         strTime = Format(intMin, "00:") & Format(intSec, "00") & "." & _
-                  Format(intMSec, "00")
+                  Format(intHundredths, "00")
 
         FormatTime = strTime
 
@@ -454,14 +454,14 @@ LoadWAV_Error:
 
         Dim strBaseName As String
         Dim strPath As String
-        Dim strExt As String
+        Dim strFileName As String
 
         Dim strSystemNum As String
         Dim strIDNum As String
 
         Dim intTemp As Integer
         Dim intPos As Integer
-        Dim strName As String
+        Dim strExtension As String
         Dim strDate As String
 
         Dim intYear As Integer
@@ -472,8 +472,8 @@ LoadWAV_Error:
         Dim intSec As Integer
 
         strPath = ""
-        strExt = ""
-        strName = ""
+        strFileName = ""
+        strExtension = ""
 
         ' These defaults stand when the name is "AllSystems" or parsing stops early.
         intSystem = -1
@@ -482,16 +482,16 @@ LoadWAV_Error:
         intSquelchCode = 0
 
         ' parse filename
-        SplitPath(strFile, strPath, strExt, strName)
+        SplitPath(strFile, strPath, strFileName, strExtension)
 
         Try
 
             ' check sep
-            intPos = InStr(1, strExt, "#")
+            intPos = InStr(1, strFileName, "#")
             If (intPos > 0) Then
                 ' should have timestamp here
-                strDate = Mid(strExt, intPos + 1)
-                strBaseName = Strings.Left(strExt, intPos - 1)
+                strDate = Mid(strFileName, intPos + 1)
+                strBaseName = Strings.Left(strFileName, intPos - 1)
                 intYear = CInt(Val(Strings.Left(strDate, 4)))
                 intMonth = CInt(Val(Mid(strDate, 5, 2)))
                 intDay = CInt(Val(Mid(strDate, 7, 2)))
@@ -502,8 +502,8 @@ LoadWAV_Error:
                                      TimeSerial(intHour, intMin, intSec).ToOADate())
             Else
                 ' should be no timestamp
-                dtmTimeStamp = GetAudioFileDate(strPlayBackPath, strExt)
-                strBaseName = strExt
+                dtmTimeStamp = GetAudioFileDate(strPlayBackPath, strFileName)
+                strBaseName = strFileName
             End If
 
             ' parse basename
@@ -594,7 +594,7 @@ LoadWAV_Error:
         Dim intMin As Integer
         Dim intCount As Integer
         Dim intType As Short
-        Dim strTemp As String
+        Dim strUIDs As String
         Dim strTGList As String
         Dim strCodes() As String
         Dim intCode As Integer
@@ -654,10 +654,10 @@ LoadWAV_Error:
         For intSeg = 0 To intCurrSegments - 1     ' currently formatted
             With udtCurrSegments(intSeg)
 
-                ParseComment(.strComment, strComment, strTemp)
+                ParseComment(.strComment, strComment, strUIDs)
                 ' The UID part is ";" separated; UIDs unknown to the loaded system are left out of
                 ' the tooltip, which shows one line per UID as "UID - TG,TG".
-                intCount = ParseLine(strTemp, strCodes, ";", False, False)
+                intCount = ParseLine(strUIDs, strCodes, ";", False, False)
                 strTGList = ""
                 For intCode = 0 To intCount - 1
                     intUID = CInt(Val(strCodes(intCode)))
@@ -679,7 +679,7 @@ LoadWAV_Error:
                 Next
 
                 strUnits = strComment
-                If Not String.IsNullOrEmpty(strTemp) Then strUnits = strUnits & " UID:" & FormatUnitIDs(intLoadedSystem, strTemp, True)
+                If Not String.IsNullOrEmpty(strUIDs) Then strUnits = strUnits & " UID:" & FormatUnitIDs(intLoadedSystem, strUIDs, True)
 
                 strFmt = .strTime & vbTab & .strLength & vbTab & strUnits
             End With
@@ -721,7 +721,7 @@ L1:
         Dim intNextBeg As Integer
         Dim strTemp As String
         Dim strFmt As String
-        Dim strTime As String
+        Dim strComment As String
         Dim strLength As String
         Dim blnPlayed As Boolean
         Dim intCount As Integer
@@ -764,14 +764,14 @@ L1:
                                 blnPlayed = False
                             End If
                             If (IsDate(strFmt) And IsNumeric(strLength)) Then
-                                strTime = ""
+                                strComment = ""
                                 ' The upper bound is fixed before intCount is reused as the loop
                                 ' variable, so this joins every field from the fourth onward into
                                 ' the comment text.
                                 For intCount = 3 To intCount - 1
-                                    strTime = Trim(strTime & " " & strLineItems(intCount))
+                                    strComment = Trim(strComment & " " & strLineItems(intCount))
                                 Next
-                                strTime = Replace(strTime, "RadioID:", "UID:")
+                                strComment = Replace(strComment, "RadioID:", "UID:")
                                 ReDim Preserve udtSegments(intSeg)
                                 With udtSegments(intSeg)
                                     .dtmTime = CDate(strFmt)
@@ -782,7 +782,7 @@ L1:
                                     .intEnd = CInt(intNextBeg + Val(strLength) * 1000)
                                     .strTime = strFmt
                                     .strLength = strLength
-                                    .strComment = strTime
+                                    .strComment = strComment
                                     .blnPlayed = blnPlayed
                                     intNextBeg = .intEnd
                                 End With

@@ -144,7 +144,7 @@ Partial Class frmPlayer
 
     End Sub
 
-    Private Sub mnuSearchHere_Click(sender As Object, e As System.EventArgs) Handles mnuTimeSearch.Click
+    Private Sub mnuTimeSearch_Click(sender As Object, e As System.EventArgs) Handles mnuTimeSearch.Click
 
         ' check that index is loaded
         If grdIndex.SelectedRows.Count = 0 Then
@@ -440,8 +440,8 @@ Partial Class frmPlayer
         Dim blnPlayed As Boolean
 
         Dim j As Integer
-        Dim intFilterNew As Integer
-        Dim intFilterOld As Integer
+        Dim intTG As Integer
+        Dim intDashPos As Integer
         Dim blnFound As Boolean
         Dim blnSegmentFound As Boolean
         Dim blnUnitFound As Boolean
@@ -471,10 +471,10 @@ Partial Class frmPlayer
         Dim intTGFilterCount As Integer = 0
 
         Dim strAllUnitIDs() As String = Nothing
-        Dim intArchiveCode As Integer
-        Dim intArchiveID As Integer
-        Dim intFileSize As Integer
-        Dim intExtensionType As Integer
+        Dim intFileSystem As Integer
+        Dim intFileID As Integer
+        Dim intFileChannel As Integer
+        Dim intFileSquelch As Integer
         Dim blnCRCCheck As Boolean
 
         Dim strPath As String
@@ -597,15 +597,15 @@ Partial Class frmPlayer
                     ' 1950
                     ' 1100-1115
                     ' get index of possible dash
-                    intFilterOld = InStr(strAllUnitIDs(j), "-")
+                    intDashPos = InStr(strAllUnitIDs(j), "-")
 
                     ' got dash
-                    If intFilterOld > 0 Then
+                    If intDashPos > 0 Then
 
                         ' 1100-1115
                         ' get talkgroups for range
-                        intTG_Low = Val(Strings.Left(strAllUnitIDs(j), intFilterOld - 1))
-                        intTG_High = Val(Mid(strAllUnitIDs(j), intFilterOld + 1))
+                        intTG_Low = Val(Strings.Left(strAllUnitIDs(j), intDashPos - 1))
+                        intTG_High = Val(Mid(strAllUnitIDs(j), intDashPos + 1))
 
                         ' check that valid range
                         If intTG_Low = 0 And intTG_High = 0 Or intTG_Low > intTG_High Then
@@ -616,25 +616,25 @@ Partial Class frmPlayer
 
                         ' expand range to TG array
                         ' 1100,1101,1102,1103,1104 ... 1115
-                        For intFilterNew = intTG_Low To intTG_High
+                        For intTG = intTG_Low To intTG_High
                             ReDim Preserve intTGFilterIDs(0 To intTGFilterCount)
-                            intTGFilterIDs(intTGFilterCount) = intFilterNew
+                            intTGFilterIDs(intTGFilterCount) = intTG
                             intTGFilterCount = intTGFilterCount + 1
                         Next
 
                     Else
 
                         ' single talkgroup into array
-                        intFilterNew = Val(strAllUnitIDs(j))
+                        intTG = Val(strAllUnitIDs(j))
                         ' Val yields zero for text without a leading number, so zero is refused as
                         ' a single talkgroup. "12abc" is accepted as 12.
-                        If intFilterNew = 0 Then
+                        If intTG = 0 Then
                             MsgBox("Invalid talkgroup filter: " & strAllUnitIDs(j) & vbNewLine & vbNewLine & _
                                 "Examples: '1265' '1601,1615' '1000-2000'", vbOKOnly, strAppTitle)
                             GoTo Cleanup
                         End If
                         ReDim Preserve intTGFilterIDs(0 To intTGFilterCount)
-                        intTGFilterIDs(intTGFilterCount) = intFilterNew
+                        intTGFilterIDs(intTGFilterCount) = intTG
                         intTGFilterCount = intTGFilterCount + 1
 
                     End If
@@ -668,9 +668,9 @@ Partial Class frmPlayer
                     blnFound = False
 
                     ' parse out archive ID and check against talkgroup filters
-                    ParseFile(strPath, intArchiveCode, intFileSize, intArchiveID, intExtensionType, dtmTimeStamp)
+                    ParseFile(strPath, intFileSystem, intFileChannel, intFileID, intFileSquelch, dtmTimeStamp)
                     For j = 0 To intTGFilterCount - 1
-                        If intArchiveID = intTGFilterIDs(j) Then
+                        If intFileID = intTGFilterIDs(j) Then
                             blnFound = True
                             Exit For
                         End If
