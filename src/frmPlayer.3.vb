@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Windows.Forms
 Imports Microsoft.Win32
 Imports System.IO
 Imports System.Runtime.InteropServices
