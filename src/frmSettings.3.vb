@@ -151,8 +151,8 @@ Partial Friend Class frmSettings
         Const SUB_NAME As String = "frmSettings_Load"
         Dim i As Integer
         Dim intSample As Integer
-        Dim intFiledValue As Integer
-        Dim strFieldLine As String
+        Dim intItemData As Integer
+        Dim strItemText As String
 
         'Give the form a caption and save its size
         SetFormCaption(Me)
@@ -224,40 +224,40 @@ Partial Friend Class frmSettings
         'Add the title bar formats
         With cboTitleBar
             For i = 1 To 2
-                strFieldLine = CStr(Choose(i, "Standard", "User Format"))
+                strItemText = CStr(Choose(i, "Standard", "User Format"))
                 ' Item data 0 and 1 are the values matched against intTitleBarStyle.
-                intFiledValue = CInt(Choose(i, 0, 1))
-                .Items.Add(New ListItem(strFieldLine, intFiledValue))
+                intItemData = CInt(Choose(i, 0, 1))
+                .Items.Add(New ListItem(strItemText, intItemData))
             Next i
         End With
 
         'Add the five title bar items which may be included in the bar
         With lstFormatItems
             For i = 1 To 5
-                strFieldLine = CStr(Choose(i, "ID", "Frequency", "Description", "System", "Time"))
+                strItemText = CStr(Choose(i, "ID", "Frequency", "Description", "System", "Time"))
                 ' The data values 1 to 5 are the field codes stored in intTitleBarFormat.
-                intFiledValue = CInt(Choose(i, 1, 2, 3, 4, 5))
-                .Items.Add(New ListItem(strFieldLine, intFiledValue))
+                intItemData = CInt(Choose(i, 1, 2, 3, 4, 5))
+                .Items.Add(New ListItem(strItemText, intItemData))
             Next i
         End With
 
         'Add time formats
         With cboListTime
             For i = 0 To intTimeFormats - 1
-                strFieldLine = udtTimeFormats(i).strDisplay
+                strItemText = udtTimeFormats(i).strDisplay
                 ' The item data is the position in udtTimeFormats, matched against intListTime.
-                intFiledValue = i
-                .Items.Add(New ListItem(strFieldLine, intFiledValue))
+                intItemData = i
+                .Items.Add(New ListItem(strItemText, intItemData))
             Next i
         End With
 
         'Add EDACS IDs
         With cboEDACS
             For i = 1 To 3
-                strFieldLine = CStr(Choose(i, "AFS", "Hex", "Dec"))
+                strItemText = CStr(Choose(i, "AFS", "Hex", "Dec"))
                 ' Item data 0 to 2 are the values matched against intEDACSDisplay.
-                intFiledValue = CInt(Choose(i, 0, 1, 2))
-                .Items.Add(New ListItem(strFieldLine, intFiledValue))
+                intItemData = CInt(Choose(i, 0, 1, 2))
+                .Items.Add(New ListItem(strItemText, intItemData))
             Next i
         End With
 
@@ -267,8 +267,8 @@ Partial Friend Class frmSettings
                 intSample = CInt(Choose(i, 8000, 11025, 22050, 44100))
                 ' Size per minute is rate * 60 / 1024, rounded to a whole number. For example,
                 ' 8000 Hz gives 468.75, shown as 469; 44100 Hz gives 2583.98, shown as 2584.
-                strFieldLine = intSample & " Hz - " & CStr(Format(intSample * 60 / 1024, "0")) & " KBytes/Min."
-                .Items.Add(New ListItem(strFieldLine, intSample))
+                strItemText = intSample & " Hz - " & CStr(Format(intSample * 60 / 1024, "0")) & " KBytes/Min."
+                .Items.Add(New ListItem(strItemText, intSample))
             Next i
         End With
 
@@ -297,13 +297,13 @@ Partial Friend Class frmSettings
         'Title Bar formatting list
         lstTitleBarFormat.Items.Clear()
         For i = 0 To intTitleBarFields - 1
-            intFiledValue = intTitleBarFormat(i)
+            intItemData = intTitleBarFormat(i)
             For intSample = 0 To lstFormatItems.Items.Count - 1
                 ' Match each stored field code against the 1-5 data values of lstFormatItems. A
                 ' stored code with no match is dropped silently. lstFormatItems must therefore be
                 ' filled before this loop.
-                If intFiledValue = CType(lstFormatItems.Items(intSample), ListItem).Data Then
-                    lstTitleBarFormat.Items.Add(New ListItem(CType(lstFormatItems.Items(intSample), ListItem).ToString, intFiledValue))
+                If intItemData = CType(lstFormatItems.Items(intSample), ListItem).Data Then
+                    lstTitleBarFormat.Items.Add(New ListItem(CType(lstFormatItems.Items(intSample), ListItem).ToString, intItemData))
                     Exit For
                 End If
             Next intSample

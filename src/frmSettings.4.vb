@@ -10,22 +10,22 @@ Partial Class frmSettings
         Dim intChannel As Integer
         Dim intColor As Integer
         Dim intNewColor As Integer
-        Dim blnBool As Boolean
+        Dim blnUserDefined As Boolean
         Dim strTmp As String
-        Dim strKey As String
+        Dim strNewPath As String
         Dim strTitle As String
 
         ' Set User Data Path
         strTmp = cboDataPath.Text
         ' The normalized path is what is compared and stored. If the folder cannot be created,
         ' nothing on the dialog is saved and it stays open.
-        strKey = NormalizePath(strTmp)
-        If CreateFolder(strKey) = True Then
+        strNewPath = NormalizePath(strTmp)
+        If CreateFolder(strNewPath) = True Then
 
             ' Only a change of data path re-derives the image file and audio folder and clears the
             ' ID grid. Saving with the same path keeps the loaded IDs.
-            If StrIComp(strKey, strUserDataPath) = False Then
-                strUserDataPath = strKey
+            If StrIComp(strNewPath, strUserDataPath) = False Then
+                strUserDataPath = strNewPath
                 strImageFile = strUserDataPath & "PSR500.bin"
                 strAudioPath = strUserDataPath & "Audio\"
                 CreateFolder(strAudioPath)
@@ -212,11 +212,11 @@ Partial Class frmSettings
                     ' Column 0 is the udtKeyMap index, column 1 the user-defined flag and column 2
                     ' the title. The title is kept only for user-defined keys.
                     intSite = CInt(.Rows(intRow).Cells(0).Value)
-                    blnBool = CBool(.Rows(intRow).Cells(1).Value)
+                    blnUserDefined = CBool(.Rows(intRow).Cells(1).Value)
                     strTitle = CStr(.Rows(intRow).Cells(2).Value)
                     With udtKeyMap(intSite)
-                        .blnUserDefined = blnBool
-                        If blnBool = True Then
+                        .blnUserDefined = blnUserDefined
+                        If blnUserDefined = True Then
                             .strTitle = strTitle
                         Else
                             .strTitle = ""
@@ -402,12 +402,12 @@ Partial Class frmSettings
         Dim strSiteName As String
         Dim cboSite As ComboBox = Nothing
         Dim intIndex As Integer
-        Dim intSite As Integer
+        Dim intBank As Integer
 
-        For intSite = 0 To 9
+        For intBank = 0 To 9
             intIndex = -1
 
-            Dim strCboCtrl As String = "cboSystem" & (intSite + 1).ToString
+            Dim strCboCtrl As String = "cboSystem" & (intBank + 1).ToString
 
             For Each ctlCurrent As Control In Me.fraBankMapping.Controls
                 If ctlCurrent.Name = strCboCtrl Then
@@ -419,7 +419,7 @@ Partial Class frmSettings
             ' An empty combo falls back to the bank's tag as the system name.
             strSiteName = Trim$(cboSite.Text)
             If String.IsNullOrEmpty(strSiteName) = True Then
-                strSiteName = udtBanks(intSite).strTag
+                strSiteName = udtBanks(intBank).strTag
                 intIndex = GetSiteIndex(strSiteName, 0)
             Else
                 intIndex = GetSiteIndex(strSiteName, 0)
@@ -437,14 +437,14 @@ Partial Class frmSettings
                     .blnModified = True
                     .strSystemName = strSiteName
                     .strSystemFile = FixSystemName(strSiteName)
-                    .intSystemType = udtBanks(intSite).intType
+                    .intSystemType = udtBanks(intBank).intType
                 End With
                 intSystems += 1
             End If
 
-            udtBanks(intSite).strSystemName = strSiteName
-            udtBanks(intSite).intSystemIndex = intIndex
-        Next intSite
+            udtBanks(intBank).strSystemName = strSiteName
+            udtBanks(intBank).intSystemIndex = intIndex
+        Next intBank
 
     End Sub
 
