@@ -197,34 +197,34 @@ Partial Friend Class frmSystemEdit
     Private Sub cmdBrowse_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBrowse.Click
         Dim lngResult As Integer
         Dim strFilename As String
-        Dim strFileTitle As String
+        Dim strFileSpec As String
         Dim strFilters As String
-        Dim strDir As String = ""
+        Dim strLogName As String = ""
         Dim strExt As String
         Dim strPath As String = ""
 
-        strDir = ""
+        strLogName = ""
         strExt = ""
-        SplitPath(udtEditSys.strLogFile, strPath, strDir, strExt)
+        SplitPath(udtEditSys.strLogFile, strPath, strLogName, strExt)
         ' With no folder in the current log file path, the browse starts in the user data folder.
         If String.IsNullOrEmpty(strPath) Then strPath = strUserDataPath
         ' With no file name in the current log file, the suggested name is built from the system
         ' name with a .log extension.
-        If String.IsNullOrEmpty(strDir) Then
-            strFileTitle = FixSystemName(udtEditSys.strSystemName) & ".log"
-            strDir = FixSystemName(udtEditSys.strSystemName) & ".log"
+        If String.IsNullOrEmpty(strLogName) Then
+            strFileSpec = FixSystemName(udtEditSys.strSystemName) & ".log"
+            strLogName = FixSystemName(udtEditSys.strSystemName) & ".log"
         Else
-            strFileTitle = strDir & "." & strExt
-            strDir = strDir & "." & strExt
+            strFileSpec = strLogName & "." & strExt
+            strLogName = strLogName & "." & strExt
         End If
 
         strFilters = "Log Files (*.log)|*.log|All(*.*)|*.*"
-        lngResult = GetOpenFilename("Locate Log File", strFilters, 0, strDir, strPath, ".log", strFileTitle)
+        lngResult = GetOpenFilename("Locate Log File", strFilters, 0, strLogName, strPath, ".log", strFileSpec)
 
         ' Only the file title is put in the text box, not the folder.
-        If Not String.IsNullOrEmpty(strFileTitle) Then
+        If Not String.IsNullOrEmpty(strFileSpec) Then
             SetModified()
-            txtLogFile.Text = strFileTitle
+            txtLogFile.Text = strFileSpec
         End If
 
     End Sub

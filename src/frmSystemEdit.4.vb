@@ -329,7 +329,7 @@ Partial Friend Class frmSystemEdit
         SetModified()
 	End Sub
 	
-    Private u As Boolean
+    Private blnInCellChange As Boolean
 
     Private Sub grdChannels_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grdChannels.CellValueChanged
         Dim intRow, intCol As Integer
@@ -338,14 +338,14 @@ Partial Friend Class frmSystemEdit
         Dim strID As String
         Dim intSquelch As Integer
 
-        ' Writing a cell value below raises CellValueChanged again. The u flag makes those nested
+        ' Writing a cell value below raises CellValueChanged again. The blnInCellChange flag makes those nested
         ' calls return at once, and blnLoadingIDs skips the handler while the grid is filled.
-        If blnLoadingIDs = True Or u = True Then Exit Sub
+        If blnLoadingIDs = True Or blnInCellChange = True Then Exit Sub
         intRow = e.RowIndex
         intCol = e.ColumnIndex
         If intRow < 0 Or intCol < 0 Then Exit Sub
 
-        u = True
+        blnInCellChange = True
 
         SetModified()
 
@@ -385,10 +385,10 @@ Partial Friend Class frmSystemEdit
             grdChannels.Rows(intRow).Cells(1).Style.ForeColor = ForegroundColor
         End If
 
-        ' DoEvents runs while u is still True, so cell changes processed during it are ignored.
+        ' DoEvents runs while blnInCellChange is still True, so cell changes processed during it are ignored.
         Call DoEvents()
 
-        u = False
+        blnInCellChange = False
     End Sub
 	
     Private Sub grdChannels_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles grdChannels.SelectionChanged
@@ -396,7 +396,7 @@ Partial Friend Class frmSystemEdit
         Dim i, intID, intColor As Integer
         Dim mixed As Boolean
         Dim intIdentified, intPriority As Integer
-        Dim udtChannel As UInteger
+        Dim intChannelID As UInteger
         Dim intChanRef As Integer
         Dim intSiteCode As Integer
         Dim intSiteValue As Integer
@@ -446,9 +446,9 @@ Partial Friend Class frmSystemEdit
             If udtChanSelect.intSelectCount = 1 Then
                 intChanRef = -1
                 'find channel reference
-                udtChannel = ConvertID(intSystemType, grdChannels.Rows(udtChanSelect.intSelectedRows(0)).Cells(0).Value)
+                intChannelID = ConvertID(intSystemType, grdChannels.Rows(udtChanSelect.intSelectedRows(0)).Cells(0).Value)
                 For intID = 0 To udtEditSys.intChannels - 1
-                    If udtEditSys.udtChannels(intID).intID = udtChannel Then
+                    If udtEditSys.udtChannels(intID).intID = intChannelID Then
                         intChanRef = intID
                         Exit For
                     End If

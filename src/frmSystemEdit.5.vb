@@ -183,7 +183,7 @@ Partial Friend Class frmSystemEdit
         Dim intCAT As Integer
         Dim intSUBCAT As Integer
         Dim intIDItem As Integer
-        Dim blnAppend As Boolean
+        Dim blnOverwrite As Boolean
         Dim intAdded As Integer
 
         intAdded = 0
@@ -194,9 +194,9 @@ Partial Friend Class frmSystemEdit
         If frmRRImportII.Display() <> 1 Then Exit Sub
 
         If udtRRImport.intImportMode = 0 Then
-            blnAppend = False
+            blnOverwrite = False
         Else
-            blnAppend = True
+            blnOverwrite = True
         End If
 
         For intCAT = 0 To udtRRImport.intCATs - 1
@@ -206,7 +206,7 @@ Partial Friend Class frmSystemEdit
                         For intIDItem = 0 To .intIDs - 1
                             If .udtIDs(intIDItem).blnSelected = True Then
 
-                                intAdded = intAdded + AddImportEntry(.udtIDs(intIDItem).intID, .udtIDs(intIDItem).strDescription, .strName, blnAppend)
+                                intAdded = intAdded + AddImportEntry(.udtIDs(intIDItem).intID, .udtIDs(intIDItem).strDescription, .strName, blnOverwrite)
                             End If
                         Next intIDItem
                     End With
