@@ -93,18 +93,18 @@ Friend Class frmSpectrumColors
     End Sub
 
     Private Sub cmdSetColor_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSetColor.Click
-        Dim lngColorPrev As Color
+        Dim clrPicked As Color
         Dim blnOk As Boolean
         Dim intCount As Integer
 
         If udtSysSelect.intSelectCount = 0 Then Exit Sub
-        lngColorPrev = ColorPicker(Me.cmdSetColor.BackColor, blnOk)
+        clrPicked = ColorPicker(Me.cmdSetColor.BackColor, blnOk)
         If blnOk = False Then Exit Sub
-        Me.cmdSetColor.BackColor = lngColorPrev
+        Me.cmdSetColor.BackColor = clrPicked
         With Me.grdSystems
             For intCount = 0 To udtSysSelect.intSelectCount - 1
                 ' Only the grid changes here; udtSystems is untouched until Ok.
-                .Rows(udtSysSelect.intSelectedRows(intCount)).Cells(0).Style.ForeColor = lngColorPrev
+                .Rows(udtSysSelect.intSelectedRows(intCount)).Cells(0).Style.ForeColor = clrPicked
             Next intCount
         End With
     End Sub

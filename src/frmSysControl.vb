@@ -170,7 +170,7 @@ Public Class frmSysControl
 
     Private Sub DrawSysIndicator(ByVal intIndex As Integer, ByVal intMode As Integer)
         Dim blnGradient As Boolean = False
-        Dim blnUndress As Boolean = False
+        Dim blnRecordMark As Boolean = False
         Dim cmdSysInd As Button
         Dim color1 As Drawing.Color
         Dim color2 As Drawing.Color
@@ -204,7 +204,7 @@ Public Class frmSysControl
         End If
         '//Check if record mode is enabled
         If ((intSysIndex >= 0) And (intSysIndex < intSystems)) Then
-            blnUndress = IIf(udtSystems(intSysIndex).intRecordMode <> 0, True, False)
+            blnRecordMark = IIf(udtSystems(intSysIndex).intRecordMode <> 0, True, False)
         End If
         '//Get the correct Button instance
         cmdSysInd = DirectCast(Me.Controls.Item(udtSysIndicators(intIndex).intCtrlIndex), System.Windows.Forms.Button)
@@ -216,7 +216,7 @@ Public Class frmSysControl
         If Not ((intMode And 4) = 0) Then
             ' Active outranks selected, which outranks loaded. Only the bit-2 branch keeps the
             ' recording corner mark.
-            blnUndress = False
+            blnRecordMark = False
             blnGradient = True
             color2 = ActiveColor
             cmdSysInd.ForeColor = Me.ForeColor
@@ -225,11 +225,11 @@ Public Class frmSysControl
             color2 = EnabledColor
             cmdSysInd.ForeColor = Me.ForeColor
         ElseIf Not ((intMode And 1) = 0) Then
-            blnUndress = False
+            blnRecordMark = False
             color2 = LoadedColor
             cmdSysInd.ForeColor = Me.ForeColor
         Else
-            blnUndress = False
+            blnRecordMark = False
             color2 = BackgroundColor
             cmdSysInd.ForeColor = ForegroundColor
         End If
@@ -254,7 +254,7 @@ Public Class frmSysControl
             brush.Dispose()
         End If
         ' 8 by 8 square in the top right corner.
-        If (blnUndress) Then
+        If (blnRecordMark) Then
             brush = New Drawing.SolidBrush(ActiveColor)
             gr.FillRectangle(brush, intWidth - 8, 0, 8, 8)
             brush.Dispose()
@@ -345,7 +345,7 @@ Public Class frmSysControl
         Dim intSystem As Integer
         Dim strBuffer As String = ""
         Dim strData As String
-        Dim intTemp As Integer
+        Dim intIndicator As Integer
         Dim intCount As Integer
         Dim intNumber As Integer
         Dim intCmdValue As Integer
@@ -359,8 +359,8 @@ Public Class frmSysControl
         cmdSysInd = CType(sender, Button)
 
         ' Get the key number.
-        intTemp = CInt(Microsoft.VisualBasic.Right(cmdSysInd.Name, 2))
-        intKey = udtSysIndicators(intTemp).intKey
+        intIndicator = CInt(Microsoft.VisualBasic.Right(cmdSysInd.Name, 2))
+        intKey = udtSysIndicators(intIndicator).intKey
 
         ' Return if unassigned.
         If (intRadioClass <> 2) Then
