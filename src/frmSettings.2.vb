@@ -86,7 +86,7 @@ Partial Friend Class frmSettings
         If cboRadio.SelectedIndex < 0 Then Exit Sub
 
         ' Each item must be a ListItem whose Data converts to Integer, or CType throws here.
-        intType = CType(CType(cboRadio.SelectedItem, ListItem).Data, Integer)
+        intType = CType(cboRadio.SelectedItem, ListItem).Data
         intClass = GetRadioClass(intType)
 
         ' Class 3 is the only branch that enables bank mapping, and it disables system control.

@@ -267,7 +267,7 @@ Partial Friend Class frmSettings
                 intSample = CInt(Choose(i, 8000, 11025, 22050, 44100))
                 ' Size per minute is rate * 60 / 1024, rounded to a whole number. For example,
                 ' 8000 Hz gives 468.75, shown as 469; 44100 Hz gives 2583.98, shown as 2584.
-                strItemText = intSample & " Hz - " & CStr(Format(intSample * 60 / 1024, "0")) & " KBytes/Min."
+                strItemText = intSample & " Hz - " & Format(intSample * 60 / 1024, "0") & " KBytes/Min."
                 .Items.Add(New ListItem(strItemText, intSample))
             Next i
         End With
