@@ -41,7 +41,7 @@ Public Class frmSysControl
             .Left = 0
             .Visible = False
         End With
-        Me.Controls.Add(DirectCast(cmd, System.Windows.Forms.Control))
+        Me.Controls.Add(cmd)
         AddHandler cmd.Click, AddressOf SysIndicatorClick
         AddSysIndicator = lngIndex
     End Function
@@ -77,9 +77,7 @@ Public Class frmSysControl
     ''' No range check: intIndex must be 0 to 99.
     ''' </summary>
     Public Function IndexToKey(ByVal intIndex As Integer) As Integer
-        Dim intKey As Integer
-        intKey = udtSysIndicators(intIndex).intKey
-        IndexToKey = intKey
+        IndexToKey = udtSysIndicators(intIndex).intKey
     End Function
 
     ''' <summary>
@@ -246,7 +244,7 @@ Public Class frmSysControl
             color1 = DarkenColor(color2, 1.8)
             brush1 = New LinearGradientBrush(point1, point2, color1, color2)
             brush1.SetBlendTriangularShape(0.5!)
-            gr.FillRectangle(DirectCast(brush1, Drawing.Brush), 0, 0, intWidth - 1, intHeight - 1)
+            gr.FillRectangle(brush1, 0, 0, intWidth - 1, intHeight - 1)
             brush1.Dispose()
         Else
             brush = New Drawing.SolidBrush(color2)
@@ -366,7 +364,7 @@ Public Class frmSysControl
         If (intRadioClass <> 2) Then
             ' Keys with no systems mapped fall through and still send their keystroke.
             If (udtKeyMap(intKey).intSystems > 0) Then
-                intSystem = CInt(udtKeyMap(intKey).udtSystems(0).intSystem)
+                intSystem = udtKeyMap(intKey).udtSystems(0).intSystem
                 If ((intSystem < 0) Or (intSystem >= intSystems)) Then Exit Sub
             End If
         End If
