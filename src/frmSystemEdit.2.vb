@@ -108,7 +108,6 @@ Partial Friend Class frmSystemEdit
         ' Display the channels currently in the system into the channels grid.
 
         Dim lngLoop As Integer
-        Dim udtChan As CHANNEL
 
         ' Don't respond to cell change events.
         blnLoadingIDs = True
@@ -122,8 +121,7 @@ Partial Friend Class frmSystemEdit
 
         ' Add each channel.
         For lngLoop = 0 To udtEditSys.intChannels - 1
-            udtChan = udtEditSys.udtChannels(lngLoop)
-            AddChannelEntry(udtChan)
+            AddChannelEntry(udtEditSys.udtChannels(lngLoop))
         Next
 
         ' DoEvents lets queued grid events run while blnLoadingIDs is still True, so they are

@@ -30,7 +30,6 @@ Partial Friend Class frmSystemEdit
         Dim strName As String
         Dim blnOK As Boolean
         Dim intSiteNum As Integer
-        Dim rowThis As DataGridViewRow
         Dim strID As String
         Dim intRecordMode As Integer
         Dim intLogMode As Integer
@@ -155,8 +154,7 @@ Partial Friend Class frmSystemEdit
         ' Refreshes the main ID list for this system only; the row Tag holds the system index. Rows
         ' with no matching channel keep their old text.
         For Each row In frmIDs.grdIDs.Rows
-            rowThis = row
-            ParseSystemIndex(rowThis.Tag, intSysType, lngID, intSquelch)
+            ParseSystemIndex(row.Tag, intSysType, lngID, intSquelch)
             If intSysType = intEditSystem Then ' the edit system
                 intIndex = -1
                     For intThisRecord = 0 To udtEditSys.intChannels - 1
@@ -172,11 +170,11 @@ Partial Friend Class frmSystemEdit
 
                 If intIndex >= 0 Then
                     ' change the channel description
-                    rowThis.Cells(3).Value = udtEditSys.udtChannels(intIndex).strDescription
+                    row.Cells(3).Value = udtEditSys.udtChannels(intIndex).strDescription
 
                     ' fix the IDs per hour
-                    rowThis.Cells(5).Value = CStr(intHits)
-                    rowThis.Cells(3).Style.ForeColor = IntToColor(intColor)
+                    row.Cells(5).Value = CStr(intHits)
+                    row.Cells(3).Style.ForeColor = IntToColor(intColor)
 
                 End If
             End If
