@@ -70,12 +70,9 @@ Friend Class frmSpectrum
 		'*****************************************************************
 		
 		Dim dblFreq As Double
-		Dim strResult As String
 		
 		dblFreq = intFrequency / 1000000.0#
-		strResult = Format(dblFreq, "0.000")
-		
-		FormatLabel = strResult
+		FormatLabel = Format(dblFreq, "0.000")
 	End Function
 	
 	
