@@ -90,10 +90,10 @@ Partial Friend Class frmSettings
         intClass = GetRadioClass(intType)
 
         ' Class 3 is the only branch that enables bank mapping, and it disables system control.
-        If intClass = 3 Then
+        If intClass = UNIDEN_III Then
             fraBankMapping.Enabled = True
             fraSystemControl.Enabled = False
-        ElseIf intClass = 2 Then 'AOR/BCD
+        ElseIf intClass = GRE Then 'AOR/BCD
 
             ' For class 2, flow control is forced on and then locked so the user cannot turn it
             ' off.
@@ -115,7 +115,7 @@ Partial Friend Class frmSettings
             End If
             fraBankMapping.Enabled = False ' Aug 7, 2015 - Users request to hide banks which are not applicable for certain types of scanner !!
             fraSystemControl.Enabled = True
-        ElseIf intClass = 1 Then 'icom standard
+        ElseIf intClass = UNIDEN_IV Then 'icom standard
             chkRecordLevel.Enabled = True
             ' The record level handler is called directly to bring the label, text box and
             ' button in line with the box's current state after the baseline disabled them.
@@ -125,7 +125,7 @@ Partial Friend Class frmSettings
 
             ' Disable CC can be turned on only for types 13 and 15 within class 1; every other
             ' type keeps the baseline disabled state.
-            If intType = 13 Or intType = 15 Then 'pro 96/97
+            If intType = BCD396XT Or intType = BCD996XT Then 'pro 96/97
                 chkDisableCC.Enabled = True
             End If
 

@@ -84,7 +84,7 @@ Partial Friend Class frmSettings
         Try
 
             'Only applicable with Unipro II+, so check!
-            If intRadioClass <> 1 Then Return
+            If intRadioClass <> UNIDEN_IV Then Return
 
             'Connect to the radio
             If Not ConnectScanner(True) Then Exit Try
@@ -403,7 +403,7 @@ Partial Friend Class frmSettings
 
         'If a BCD396XT, map the System Indexes, as this is no longer done in
         'LoadBankMapping
-        If intRadioClass = 3 Then
+        If intRadioClass = UNIDEN_III Then
             ' For class 3, each of the ten banks gets its system index by looking up its system
             ' name. LoadBankMapping must run first so the names are in place.
             For i = 0 To 9
@@ -471,7 +471,7 @@ Partial Friend Class frmSettings
                     With grdSystems.Rows(intRow).Cells(0)
                         ' For radio class 3 every system name is drawn normally. For other
                         ' classes, names of systems not in the scanner are drawn in red.
-                        If intRadioClass = 3 Then
+                        If intRadioClass = UNIDEN_III Then
                             .Style.ForeColor = System.Drawing.SystemColors.WindowText
                         Else
                             .Style.ForeColor = IIf(udtSystems(i).blnInScanner, System.Drawing.SystemColors.WindowText, Color.Red)

@@ -226,10 +226,10 @@ Partial Class frmSettings
             End With
 
             ' Reclassify row numbers
-            If intRadioClass = 2 Then
+            If intRadioClass = GRE Then
                 If intIndicatorRows > 2 Then intIndicatorRows = 2
                 If intSysControlRows > 2 Then intSysControlRows = 2
-            ElseIf intRadioClass = 3 Then
+            ElseIf intRadioClass = UNIDEN_III Then
                 If intIndicatorRows > 1 Then intIndicatorRows = 1
                 intSysControlRows = 1
             End If

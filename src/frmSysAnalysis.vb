@@ -25,7 +25,7 @@ Public Class frmSysAnalysis
         If ConnectScanner(False) = True Then
 
             'Set this radio to Talkback mode for command debugging
-            If (intRadioType = 13 Or intRadioType = 15) Then
+            If (intRadioType = BCD396XT Or intRadioType = BCD996XT) Then
                 ' Talkback is used only for radio types 13 and 15; other types skip the read loop.
                 If SetCCOutput(2) = True Then
 

@@ -187,7 +187,7 @@ Public Class frmSysControl
         '//Save text as we need to redraw it
         strText = udtSysIndicators(intIndex).strText
         '//Translate control index to the corresponding system index
-        If (intRadioClass = 3) Then
+        If (intRadioClass = UNIDEN_III) Then
             '//Bank grouping
             If ((intIndex >= 0) And (intIndex <= 19)) Then
                 ' With bank grouping only the first 20 buttons map to banks.
@@ -361,7 +361,7 @@ Public Class frmSysControl
         intKey = udtSysIndicators(intIndicator).intKey
 
         ' Return if unassigned.
-        If (intRadioClass <> 2) Then
+        If (intRadioClass <> GRE) Then
             ' Keys with no systems mapped fall through and still send their keystroke.
             If (udtKeyMap(intKey).intSystems > 0) Then
                 intSystem = udtKeyMap(intKey).udtSystems(0).intSystem
@@ -369,7 +369,7 @@ Public Class frmSysControl
             End If
         End If
 
-        If (intRadioClass = 2) Then
+        If (intRadioClass = GRE) Then
             ' Covers keys 0 to 19: 0 to 9 are sent plain, and 10 to 19 are sent as shift code 104
             ' followed by the digit.
             If (intKey < 10) Then
@@ -400,7 +400,7 @@ Public Class frmSysControl
             ' Send keystroke.
             intCmdCount = 1
             AddCmdCode(intNumber, intCmdCount)
-        ElseIf (intRadioClass = 3) Then
+        ElseIf (intRadioClass = UNIDEN_III) Then
             If (intKey = 0) Then
                 intNumber = 10
             Else
@@ -409,7 +409,7 @@ Public Class frmSysControl
             ' Send keystroke.
             intCmdCount = 1
             AddCmdCode(intNumber, intCmdCount)
-        ElseIf (intRadioClass = 1) Then
+        ElseIf (intRadioClass = UNIDEN_IV) Then
             intSystem = -1
             ' The first system with a site whose quick key matches is used. With no match nothing
             ' is sent.

@@ -371,7 +371,7 @@ Partial Friend Class frmSystemEdit
 
         'enable mark conventional systems option based on
         'radio class and system type
-        If intRadioClass = 3 And (udtEditSys.intSystemType = 0 Or udtEditSys.intSystemType > 2) Then
+        If intRadioClass = UNIDEN_III And (udtEditSys.intSystemType = 0 Or udtEditSys.intSystemType > 2) Then
             Me.chkConventional.Visible = True
         Else
             Me.chkConventional.Visible = False

@@ -50,7 +50,7 @@ Partial Friend Class frmSystemEdit
 		
         ' Only radio class 3 offers the conventional option. Checking it forces system type 0, and
         ' intSystemType follows so later formatting uses the new type.
-        If intRadioClass = 3 Then
+        If intRadioClass = UNIDEN_III Then
             udtEditSys.blnConventional = GetCheckedState(chkConventional)
             If udtEditSys.blnConventional = True Then udtEditSys.intSystemType = 0
             intSystemType = udtEditSys.intSystemType
