@@ -468,7 +468,7 @@ Partial Friend Class frmSettings
                     .Rows(intRow).Tag = i
 
                     'Do colour coding first based on support by the radio
-                    With grdSystems.Rows(intRow).Cells(0)
+                    With grdSystems.Rows(intRow).Cells(CS_SYSTEM)
                         ' For radio class 3 every system name is drawn normally. For other
                         ' classes, names of systems not in the scanner are drawn in red.
                         If intRadioClass = UNIDEN_III Then
@@ -479,13 +479,13 @@ Partial Friend Class frmSettings
                     End With
 
                     'Now show the system's selection status (checkbox)
-                    grdSystems.Rows(intRow).Cells(3).Value = udtSystems(i).blnSelected
+                    grdSystems.Rows(intRow).Cells(CS_SELECTED).Value = udtSystems(i).blnSelected
 
                 End If
             Next i
 
             'Sort the grid
-            .Sort(.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
+            .Sort(.Columns(CS_SYSTEM), System.ComponentModel.ListSortDirection.Ascending)
 
             'Restore the scroll offset
             If (intScroll > 0) And (intScroll < .Rows.Count) Then

@@ -265,7 +265,7 @@ Partial Class frmSettings
         If blnLoadingSystems Or intRow < 0 Or intColumn < 0 Then Exit Sub
 
         ' View systems
-        If intColumn = 3 Then
+        If intColumn = CS_SELECTED Then
             With grdSystems
                 Dim intSite As Integer = CInt(.Rows(intRow).Tag)
                 udtSystems(intSite).blnModified = True
