@@ -41,16 +41,16 @@ Partial Friend Class frmSystemEdit
 
             ' IIf evaluates both arguments, so FormatFrequency and FormatID are both called for
             ' every row whichever result is used.
-            .Cells(0).Value = IIf(intSystemType <= 2, FormatFrequency(udtEntry.intID, True), FormatID(intSystemType, udtEntry.intID))
-            .Cells(1).Value = udtEntry.strDescription
-            .Cells(1).Style.ForeColor = IntToColor(udtEntry.intColor)
+            .Cells(CS_ID).Value = IIf(intSystemType <= 2, FormatFrequency(udtEntry.intID, True), FormatID(intSystemType, udtEntry.intID))
+            .Cells(CS_DESCRIPTION).Value = udtEntry.strDescription
+            .Cells(CS_DESCRIPTION).Style.ForeColor = IntToColor(udtEntry.intColor)
             ' Bit 2 of intFlags drives the Identified column and bit 4 drives Priority.
             ' ReadChannels writes these same bits back.
-            .Cells(2).Value = IIf(udtEntry.intFlags And 2, CheckState.Checked, CheckState.Unchecked)
-            .Cells(3).Value = IIf(udtEntry.intFlags And 4, CheckState.Checked, CheckState.Unchecked)
-            .Cells(4).Value = CodeToSquelch(udtEntry.intSquelchCode)
-            .Cells(5).Value = udtEntry.strComments
-            .Cells(6).Value = udtEntry.intSites
+            .Cells(CS_IDENTIFY).Value = IIf(udtEntry.intFlags And 2, CheckState.Checked, CheckState.Unchecked)
+            .Cells(CS_PRIORITY).Value = IIf(udtEntry.intFlags And 4, CheckState.Checked, CheckState.Unchecked)
+            .Cells(CS_SQUELCH).Value = CodeToSquelch(udtEntry.intSquelchCode)
+            .Cells(CS_COMMENTS).Value = udtEntry.strComments
+            .Cells(CS_SITES).Value = udtEntry.intSites
 
         End With
     End Sub
@@ -278,9 +278,9 @@ Partial Friend Class frmSystemEdit
                 ' Read the row into the channel array.
 
                 ' Get ID value.
-                udtID = ConvertID(intSystemType, grdRow.Cells(0).Value)
-                strDescription = Trim(grdRow.Cells(1).Value)
-                intSquelchCode = SquelchToCode(grdRow.Cells(4).Value)
+                udtID = ConvertID(intSystemType, grdRow.Cells(CS_ID).Value)
+                strDescription = Trim(grdRow.Cells(CS_DESCRIPTION).Value)
+                intSquelchCode = SquelchToCode(grdRow.Cells(CS_SQUELCH).Value)
 
                 ' Test if a zero ID was given.
                 If udtID = 0 And Not String.IsNullOrEmpty(strDescription) Then
@@ -294,11 +294,11 @@ Partial Friend Class frmSystemEdit
                     udtChannels(lngActual).strDescription = strDescription
 
                     ' Read the flags.
-                    udtChannels(lngActual).intFlags = IIf(grdRow.Cells(2).Value, 2, 1) + IIf(grdRow.Cells(3).Value, 4, 0)
+                    udtChannels(lngActual).intFlags = IIf(grdRow.Cells(CS_IDENTIFY).Value, 2, 1) + IIf(grdRow.Cells(CS_PRIORITY).Value, 4, 0)
 
                     udtChannels(lngActual).intSquelchCode = intSquelchCode
-                    udtChannels(lngActual).strComments = grdRow.Cells(5).Value
-                    udtChannels(lngActual).intColor = grdRow.Cells(1).Style.ForeColor.ToArgb
+                    udtChannels(lngActual).strComments = grdRow.Cells(CS_COMMENTS).Value
+                    udtChannels(lngActual).intColor = grdRow.Cells(CS_DESCRIPTION).Style.ForeColor.ToArgb
                     ' An unset cell ForeColor is Color.Empty, whose ARGB value is 0. The form
                     ' foreground color is stored in its place.
                     If udtChannels(lngActual).intColor = 0 Then

@@ -168,7 +168,7 @@ Partial Friend Class frmSystemEdit
                     With grdChannels
                         Dim i As Integer
                         For i = 0 To .Rows.Count - 1
-                            .Rows(i).Cells(1).Style.ForeColor = ForegroundColor
+                            .Rows(i).Cells(CS_DESCRIPTION).Style.ForeColor = ForegroundColor
                         Next i
                     End With
                 Case MsgBoxResult.No
@@ -176,7 +176,7 @@ Partial Friend Class frmSystemEdit
                         With grdChannels
                             Dim i As Integer
                             For i = 0 To udtChanSelect.intSelectCount - 1
-                                .Rows(udtChanSelect.intSelectedRows(i)).Cells(1).Style.ForeColor = ForegroundColor
+                                .Rows(udtChanSelect.intSelectedRows(i)).Cells(CS_DESCRIPTION).Style.ForeColor = ForegroundColor
                             Next i
                         End With
                     End If
@@ -443,7 +443,7 @@ Partial Friend Class frmSystemEdit
                     ' Rows are deselected only up to the matching row. Rows after the match keep
                     ' their selection state.
                     .Rows(i).Selected = False
-                    If strKey = .Rows(i).Cells(0).Value Then
+                    If strKey = .Rows(i).Cells(CS_ID).Value Then
                         .FirstDisplayedScrollingRowIndex = i
                         .Rows(i).Selected = True
                         Exit For

@@ -170,11 +170,11 @@ Partial Friend Class frmSystemEdit
 
                 If intIndex >= 0 Then
                     ' change the channel description
-                    row.Cells(3).Value = udtEditSys.udtChannels(intIndex).strDescription
+                    row.Cells(LIST_DESC).Value = udtEditSys.udtChannels(intIndex).strDescription
 
                     ' fix the IDs per hour
-                    row.Cells(5).Value = CStr(intHits)
-                    row.Cells(3).Style.ForeColor = IntToColor(intColor)
+                    row.Cells(LIST_HITS).Value = CStr(intHits)
+                    row.Cells(LIST_DESC).Style.ForeColor = IntToColor(intColor)
 
                 End If
             End If
@@ -321,7 +321,7 @@ Partial Friend Class frmSystemEdit
 
         With grdChannels
             For i = 0 To udtChanSelect.intSelectCount - 1
-                .Rows(udtChanSelect.intSelectedRows(i)).Cells(1).Style.ForeColor = clrID
+                .Rows(udtChanSelect.intSelectedRows(i)).Cells(CS_DESCRIPTION).Style.ForeColor = clrID
             Next i
         End With
         SetModified()
@@ -350,7 +350,7 @@ Partial Friend Class frmSystemEdit
         ' For system types 0 to 2, column 0 holds a frequency in MHz. Otherwise it holds an ID.
         ' The text is parsed and rewritten in the standard format. A row the grid still marks new
         ' reads as empty here, so its typed text is kept and converted when the system is saved.
-        If intCol = 0 And Not grdChannels.Rows(intRow).IsNewRow Then ' a new frequency
+        If intCol = CS_ID And Not grdChannels.Rows(intRow).IsNewRow Then ' a new frequency
             If intSystemType <= 2 Then
                 ' convert value to string
                 dblFrequency = Val(grdChannels.Rows(intRow).Cells(intCol).Value)
@@ -363,7 +363,7 @@ Partial Friend Class frmSystemEdit
                 grdChannels.Rows(intRow).Cells(intCol).Value = FormatID(intSystemType, frq)
             End If
 
-        ElseIf intCol = 4 Then ' a new squelch code
+        ElseIf intCol = CS_SQUELCH Then ' a new squelch code
 
             ' get squelch as a function output
             With grdChannels.Rows(intRow).Cells(intCol)
@@ -378,9 +378,9 @@ Partial Friend Class frmSystemEdit
         End If
 
         ' set identified color if unassigned
-        If grdChannels.Rows(intRow).Cells(1).Style.ForeColor.ToArgb = 0 Then
+        If grdChannels.Rows(intRow).Cells(CS_DESCRIPTION).Style.ForeColor.ToArgb = 0 Then
             lblIDColor.ForeColor = ForegroundColor
-            grdChannels.Rows(intRow).Cells(1).Style.ForeColor = ForegroundColor
+            grdChannels.Rows(intRow).Cells(CS_DESCRIPTION).Style.ForeColor = ForegroundColor
         End If
 
         ' DoEvents runs while blnInCellChange is still True, so cell changes processed during it are ignored.
@@ -417,24 +417,24 @@ Partial Friend Class frmSystemEdit
             mixed = False
 
             ' set flags for multiple settings
-            intIdentified = grdChannels.Rows(udtChanSelect.intSelectedRows(0)).Cells(2).Value
-            intPriority = grdChannels.Rows(udtChanSelect.intSelectedRows(0)).Cells(3).Value
-            intColor = grdChannels.Rows(udtChanSelect.intSelectedRows(0)).Cells(1).Style.ForeColor.ToArgb
+            intIdentified = grdChannels.Rows(udtChanSelect.intSelectedRows(0)).Cells(CS_IDENTIFY).Value
+            intPriority = grdChannels.Rows(udtChanSelect.intSelectedRows(0)).Cells(CS_PRIORITY).Value
+            intColor = grdChannels.Rows(udtChanSelect.intSelectedRows(0)).Cells(CS_DESCRIPTION).Style.ForeColor.ToArgb
 
             ' Cells 2 and 3 become 2 (CheckState.Indeterminate) when the selected rows disagree.
             ' The first colour mismatch sets mixed and ends the loop.
             For i = 1 To udtChanSelect.intSelectCount - 1
                 ' set mixed identified
-                If intIdentified <> grdChannels.Rows(udtChanSelect.intSelectedRows(i)).Cells(2).Value Then
+                If intIdentified <> grdChannels.Rows(udtChanSelect.intSelectedRows(i)).Cells(CS_IDENTIFY).Value Then
                     intIdentified = 2
                 End If
                 ' set mixed priority
-                If intPriority <> grdChannels.Rows(udtChanSelect.intSelectedRows(i)).Cells(3).Value Then
+                If intPriority <> grdChannels.Rows(udtChanSelect.intSelectedRows(i)).Cells(CS_PRIORITY).Value Then
                     intPriority = 2
                 End If
 
                 ' check color
-                If intColor <> ColorToInt(grdChannels.Rows(udtChanSelect.intSelectedRows(i)).Cells(1).Style.ForeColor) Then
+                If intColor <> ColorToInt(grdChannels.Rows(udtChanSelect.intSelectedRows(i)).Cells(CS_DESCRIPTION).Style.ForeColor) Then
                     mixed = True
                     Exit For
                 End If
@@ -444,7 +444,7 @@ Partial Friend Class frmSystemEdit
             If udtChanSelect.intSelectCount = 1 Then
                 intChanRef = -1
                 'find channel reference
-                intChannelID = ConvertID(intSystemType, grdChannels.Rows(udtChanSelect.intSelectedRows(0)).Cells(0).Value)
+                intChannelID = ConvertID(intSystemType, grdChannels.Rows(udtChanSelect.intSelectedRows(0)).Cells(CS_ID).Value)
                 For intID = 0 To udtEditSys.intChannels - 1
                     If udtEditSys.udtChannels(intID).intID = intChannelID Then
                         intChanRef = intID
@@ -487,10 +487,10 @@ Partial Friend Class frmSystemEdit
         ' new unassigned channel added to grid
         intRow = e.Row.Index
         ' convert values as required
-        frq = CUInt(Val(grdChannels.Rows(intRow).Cells(0).Value))
+        frq = CUInt(Val(grdChannels.Rows(intRow).Cells(CS_ID).Value))
         ' The value is formatted as a frequency for system types 0 to 2 and as an ID otherwise,
         ' matching the rule used when editing column 0.
-        grdChannels.Rows(intRow).Cells(0).Value = IIf(intSystemType <= 2, FormatFrequency(frq, True), FormatID(intSystemType, frq))
+        grdChannels.Rows(intRow).Cells(CS_ID).Value = IIf(intSystemType <= 2, FormatFrequency(frq, True), FormatID(intSystemType, frq))
 
     End Sub
 	
@@ -658,7 +658,7 @@ Partial Friend Class frmSystemEdit
 
         With grdChannels
             For intChan = 0 To udtChanSelect.intSelectCount - 1
-                .Rows(udtChanSelect.intSelectedRows(intChan)).Cells(2).Value = intState
+                .Rows(udtChanSelect.intSelectedRows(intChan)).Cells(CS_IDENTIFY).Value = intState
             Next intChan
         End With
     End Sub
@@ -680,7 +680,7 @@ Partial Friend Class frmSystemEdit
 
         With grdChannels
             For intChan = 0 To udtChanSelect.intSelectCount - 1
-                .Rows(udtChanSelect.intSelectedRows(intChan)).Cells(3).Value = intState
+                .Rows(udtChanSelect.intSelectedRows(intChan)).Cells(CS_PRIORITY).Value = intState
             Next intChan
         End With
     End Sub
