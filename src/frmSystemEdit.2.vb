@@ -21,7 +21,7 @@ Partial Friend Class frmSystemEdit
 
         ' In this form, types 2 and below are shown and checked as frequencies; higher types use
         ' IDs and also show the trunking tab.
-        If udtSystems(intEditSystem).intSystemType <= 2 Then
+        If udtSystems(intEditSystem).intSystemType <= SYS_CUSTOM Then
             tabTrunking.Hide()
         Else
             tabTrunking.Show()
@@ -41,13 +41,13 @@ Partial Friend Class frmSystemEdit
 
             ' IIf evaluates both arguments, so FormatFrequency and FormatID are both called for
             ' every row whichever result is used.
-            .Cells(CS_ID).Value = IIf(intSystemType <= 2, FormatFrequency(udtEntry.intID, True), FormatID(intSystemType, udtEntry.intID))
+            .Cells(CS_ID).Value = IIf(intSystemType <= SYS_CUSTOM, FormatFrequency(udtEntry.intID, True), FormatID(intSystemType, udtEntry.intID))
             .Cells(CS_DESCRIPTION).Value = udtEntry.strDescription
             .Cells(CS_DESCRIPTION).Style.ForeColor = IntToColor(udtEntry.intColor)
             ' Bit 2 of intFlags drives the Identified column and bit 4 drives Priority.
             ' ReadChannels writes these same bits back.
-            .Cells(CS_IDENTIFY).Value = IIf(udtEntry.intFlags And 2, CheckState.Checked, CheckState.Unchecked)
-            .Cells(CS_PRIORITY).Value = IIf(udtEntry.intFlags And 4, CheckState.Checked, CheckState.Unchecked)
+            .Cells(CS_IDENTIFY).Value = IIf(udtEntry.intFlags And FLAG_IDENTIFIED, CheckState.Checked, CheckState.Unchecked)
+            .Cells(CS_PRIORITY).Value = IIf(udtEntry.intFlags And FLAG_PRIORITY, CheckState.Checked, CheckState.Unchecked)
             .Cells(CS_SQUELCH).Value = CodeToSquelch(udtEntry.intSquelchCode)
             .Cells(CS_COMMENTS).Value = udtEntry.strComments
             .Cells(CS_SITES).Value = udtEntry.intSites
@@ -294,7 +294,7 @@ Partial Friend Class frmSystemEdit
                     udtChannels(lngActual).strDescription = strDescription
 
                     ' Read the flags.
-                    udtChannels(lngActual).intFlags = IIf(grdRow.Cells(CS_IDENTIFY).Value, 2, 1) + IIf(grdRow.Cells(CS_PRIORITY).Value, 4, 0)
+                    udtChannels(lngActual).intFlags = IIf(grdRow.Cells(CS_IDENTIFY).Value, FLAG_IDENTIFIED, FLAG_UNIDENTIFIED) + IIf(grdRow.Cells(CS_PRIORITY).Value, FLAG_PRIORITY, 0)
 
                     udtChannels(lngActual).intSquelchCode = intSquelchCode
                     udtChannels(lngActual).strComments = grdRow.Cells(CS_COMMENTS).Value
@@ -334,7 +334,7 @@ Partial Friend Class frmSystemEdit
                         ' sides, so two equal rows add two messages and three equal rows add six.
                         If udtID = udtChannels(lngLoop2).intID And intSquelchCode = udtChannels(lngLoop2).intSquelchCode Then
                             blnValid = False
-                            If intSystemType <= 2 Then
+                            If intSystemType <= SYS_CUSTOM Then
                                 frmItemList.lstItems.Items.Add("Duplicate Frequency: " & FormatFrequency(udtChannels(lngLoop).intID, False) & " - " & udtChannels(lngLoop).strDescription & IIf(intSquelchCode <> 0, " " & CodeToSquelch(intSquelchCode), ""))
                             Else
                                 frmItemList.lstItems.Items.Add("Duplicate ID: " & FormatID(intSystemType, udtChannels(lngLoop).intID) & " - " & udtChannels(lngLoop).strDescription & IIf(intSquelchCode <> 0, " " & CodeToSquelch(intSquelchCode), ""))
@@ -405,7 +405,7 @@ Partial Friend Class frmSystemEdit
             Next
 
             udtID = udtEditSys.udtLockouts(lngLoop).intID
-            If intSystemType <= 2 Then
+            If intSystemType <= SYS_CUSTOM Then
                 strID = FormatFrequency(udtID, False)
             Else
                 strID = FormatID(intSystemType, udtID)

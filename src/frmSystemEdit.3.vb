@@ -371,14 +371,14 @@ Partial Friend Class frmSystemEdit
 
         'enable mark conventional systems option based on
         'radio class and system type
-        If intRadioClass = UNIDEN_III And (udtEditSys.intSystemType = 0 Or udtEditSys.intSystemType > 2) Then
+        If intRadioClass = UNIDEN_III And (udtEditSys.intSystemType = SYS_CONV Or udtEditSys.intSystemType > SYS_CUSTOM) Then
             Me.chkConventional.Visible = True
         Else
             Me.chkConventional.Visible = False
         End If
 
         'set screen options based on system type and radio class
-        If intSystemType <= 2 Then
+        If intSystemType <= SYS_CUSTOM Then
 
             'set list type
             '1 = integer
@@ -433,7 +433,7 @@ Partial Friend Class frmSystemEdit
 
             'based on the associated listview
             'convert frequency to float format to match listview
-            Dim strKey As String = CStr(IIf(intSystemType <= 2, _
+            Dim strKey As String = CStr(IIf(intSystemType <= SYS_CUSTOM, _
                     FormatFrequency(intEditID, True), _
                     FormatID(intSystemType, intEditID)))
 

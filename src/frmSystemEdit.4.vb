@@ -52,7 +52,7 @@ Partial Friend Class frmSystemEdit
         ' intSystemType follows so later formatting uses the new type.
         If intRadioClass = UNIDEN_III Then
             udtEditSys.blnConventional = GetCheckedState(chkConventional)
-            If udtEditSys.blnConventional = True Then udtEditSys.intSystemType = 0
+            If udtEditSys.blnConventional = True Then udtEditSys.intSystemType = SYS_CONV
             intSystemType = udtEditSys.intSystemType
         End If
 		
@@ -351,7 +351,7 @@ Partial Friend Class frmSystemEdit
         ' The text is parsed and rewritten in the standard format. A row the grid still marks new
         ' reads as empty here, so its typed text is kept and converted when the system is saved.
         If intCol = CS_ID And Not grdChannels.Rows(intRow).IsNewRow Then ' a new frequency
-            If intSystemType <= 2 Then
+            If intSystemType <= SYS_CUSTOM Then
                 ' convert value to string
                 dblFrequency = Val(grdChannels.Rows(intRow).Cells(intCol).Value)
                 frq = CUInt(dblFrequency * 1000000.0#)
@@ -490,7 +490,7 @@ Partial Friend Class frmSystemEdit
         frq = CUInt(Val(grdChannels.Rows(intRow).Cells(CS_ID).Value))
         ' The value is formatted as a frequency for system types 0 to 2 and as an ID otherwise,
         ' matching the rule used when editing column 0.
-        grdChannels.Rows(intRow).Cells(CS_ID).Value = IIf(intSystemType <= 2, FormatFrequency(frq, True), FormatID(intSystemType, frq))
+        grdChannels.Rows(intRow).Cells(CS_ID).Value = IIf(intSystemType <= SYS_CUSTOM, FormatFrequency(frq, True), FormatID(intSystemType, frq))
 
     End Sub
 	
@@ -502,7 +502,7 @@ Partial Friend Class frmSystemEdit
         SetModified()
 
         ' The channel grid is redrawn only for system types 0 to 2.
-        If intSystemType <= 2 Then
+        If intSystemType <= SYS_CUSTOM Then
             DisplayChannels()
         End If
 
