@@ -202,7 +202,7 @@ Public Class frmSysControl
         End If
         '//Check if record mode is enabled
         If ((intSysIndex >= 0) And (intSysIndex < intSystems)) Then
-            blnRecordMark = IIf(udtSystems(intSysIndex).intRecordMode <> 0, True, False)
+            blnRecordMark = IIf(udtSystems(intSysIndex).intRecordMode <> RECORD_NONE, True, False)
         End If
         '//Get the correct Button instance
         cmdSysInd = DirectCast(Me.Controls.Item(udtSysIndicators(intIndex).intCtrlIndex), System.Windows.Forms.Button)
@@ -211,18 +211,18 @@ Public Class frmSysControl
         intHeight = cmdSysInd.ClientRectangle.Height
         pn = New Drawing.Pen(Drawing.Color.White)
         '//Get the proper background colour
-        If Not ((intMode And 4) = 0) Then
+        If Not ((intMode And SYSIND_ACTIVE) = 0) Then
             ' Active outranks selected, which outranks loaded. Only the bit-2 branch keeps the
             ' recording corner mark.
             blnRecordMark = False
             blnGradient = True
             color2 = ActiveColor
             cmdSysInd.ForeColor = Me.ForeColor
-        ElseIf Not ((intMode And 2) = 0) Then
+        ElseIf Not ((intMode And SYSIND_ENABLED) = 0) Then
             blnGradient = True
             color2 = EnabledColor
             cmdSysInd.ForeColor = Me.ForeColor
-        ElseIf Not ((intMode And 1) = 0) Then
+        ElseIf Not ((intMode And SYSIND_LOADED) = 0) Then
             blnRecordMark = False
             color2 = LoadedColor
             cmdSysInd.ForeColor = Me.ForeColor
