@@ -71,7 +71,7 @@ Friend Class frmSpectrum
 		
 		Dim dblFreq As Double
 		
-		dblFreq = intFrequency / 1000000.0#
+		dblFreq = intFrequency / MHZ
 		FormatLabel = Format(dblFreq, "0.000")
 	End Function
 	
@@ -215,7 +215,7 @@ Friend Class frmSpectrum
 		Dim intPos As Integer
 		
 		intGridY1 = picImage.ClientRectangle.Height
-		intGridY2 = picImage.ClientRectangle.Height - 8
+		intGridY2 = picImage.ClientRectangle.Height - TIC_LEN
 		
 		' The tic count is the form width over 1.25 label widths, rounded on assignment: 212 / (48
 		' * 1.25) = 3.53 gives 4 tics.

@@ -100,8 +100,8 @@ Partial Friend Class frmSystemEdit
         intMinLogTime = CInt(Val(Me.txtMinLogTime.Text))
         ' Out-of-range values are replaced by 200, not clamped: 50 and 20000 both become 200,
         ' while 350 is kept.
-        If intMinLogTime < 200 Or intMinLogTime > 10000 Then
-            udtEditSys.intMinLogTime = 200
+        If intMinLogTime < LOG_TIME_MIN Or intMinLogTime > LOG_TIME_MAX Then
+            udtEditSys.intMinLogTime = LOG_TIME_MIN
         Else
             udtEditSys.intMinLogTime = intMinLogTime
         End If
@@ -241,7 +241,7 @@ Partial Friend Class frmSystemEdit
             ' get site name and frequency
             strName = CStr(grdFrequencies.Rows(intThisRecord).Cells(0).Value)
             ' The grid shows MHz and storage is whole Hz: 851.0125 becomes 851012500.
-            frq = CUInt(CDbl(grdFrequencies.Rows(intThisRecord).Cells(1).Value) * 1000000.0#)
+            frq = CUInt(CDbl(grdFrequencies.Rows(intThisRecord).Cells(1).Value) * MHZ)
             ' find the site name
             For intSiteNum = 0 To udtEditSys.intSites - 1
                 With udtEditSys.udtSites(intSiteNum)
@@ -354,7 +354,7 @@ Partial Friend Class frmSystemEdit
             If intSystemType <= SYS_CUSTOM Then
                 ' convert value to string
                 dblFrequency = Val(grdChannels.Rows(intRow).Cells(intCol).Value)
-                frq = CUInt(dblFrequency * 1000000.0#)
+                frq = CUInt(dblFrequency * MHZ)
                 grdChannels.Rows(intRow).Cells(intCol).Value = FormatFrequency(frq, True)
             Else
                 ' convert ID to string
