@@ -226,7 +226,7 @@ Partial Friend Class frmSettings
             For i = 1 To 2
                 strItemText = CStr(Choose(i, "Standard", "User Format"))
                 ' Item data 0 and 1 are the values matched against intTitleBarStyle.
-                intItemData = CInt(Choose(i, 0, 1))
+                intItemData = CInt(Choose(i, TB_STD, TB_ID))
                 .Items.Add(New ListItem(strItemText, intItemData))
             Next i
         End With
@@ -236,7 +236,7 @@ Partial Friend Class frmSettings
             For i = 1 To 5
                 strItemText = CStr(Choose(i, "ID", "Frequency", "Description", "System", "Time"))
                 ' The data values 1 to 5 are the field codes stored in intTitleBarFormat.
-                intItemData = CInt(Choose(i, 1, 2, 3, 4, 5))
+                intItemData = CInt(Choose(i, TBF_ID, TBF_FREQ, TBF_DESCRIPTION, TBF_SYSTEM, TBF_TIME))
                 .Items.Add(New ListItem(strItemText, intItemData))
             Next i
         End With
@@ -256,7 +256,7 @@ Partial Friend Class frmSettings
             For i = 1 To 3
                 strItemText = CStr(Choose(i, "AFS", "Hex", "Dec"))
                 ' Item data 0 to 2 are the values matched against intEDACSDisplay.
-                intItemData = CInt(Choose(i, 0, 1, 2))
+                intItemData = CInt(Choose(i, EDACS_AFS, EDACS_HEX, EDACS_DEC))
                 .Items.Add(New ListItem(strItemText, intItemData))
             Next i
         End With
@@ -364,7 +364,7 @@ Partial Friend Class frmSettings
         SetComboByItem(cboPlayback, intWavOut)          'Playback device
 
         'New settings
-        If intIDHoldTime = -1 Then
+        If intIDHoldTime = NOT_SET Then
             txtIDHoldTime.Text = "-1"
         Else
             ' The stored value is in milliseconds and "/" divides as floating point, so 2500 shows

@@ -129,7 +129,7 @@ Partial Class frmSettings
             If intRecordLevel <= 0 Then blnSetRecordLevel = False
 
             ' Validate IDHT and PBT
-            If intIDHoldTime < 0 Or intIDHoldTime > 60000 Then intIDHoldTime = -1
+            If intIDHoldTime < 0 Or intIDHoldTime > 60000 Then intIDHoldTime = NOT_SET
             ' The playback timer is clamped to 10..1000, so blank text (0) becomes 10.
             If intPlaybackTimer < 10 Then
                 intPlaybackTimer = 10
