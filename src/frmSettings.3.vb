@@ -142,7 +142,7 @@ Partial Friend Class frmSettings
     ' 01/03/07  Shows new DQKs status in WinRX and BCD396T grids
     ' 02/03/07  Change ID hold time to seconds
     ' 14/01/06  Add audio rollover option
-    '           Bug 86: Corrected audio and data path settings
+    '           Corrected audio and data path settings
     ' 01/04/07  Add minimize controls option
     ' 01/05/08  Remember form position
     '--------------------------------------------------------------------------------
