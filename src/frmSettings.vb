@@ -1,5 +1,4 @@
 Imports System.Runtime.InteropServices
-Imports System.Collections.Generic
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Friend Class frmSettings

@@ -2,10 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
-Imports System.Drawing
-Imports System.Collections
-Imports System.Collections.Generic
-Imports System.Windows.Forms
 
 Partial Friend Class frmSystemEdit
 	Inherits System.Windows.Forms.Form
