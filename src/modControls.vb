@@ -1,7 +1,6 @@
 Option Explicit On
 
 Imports System.Text
-Imports System.Windows.Forms
 
 Module modControls
 	Private Const strModule As String = "modControls"

@@ -1,8 +1,6 @@
 Option Strict On
 Option Explicit On
 
-Imports System.Windows.Forms
-
 Module modDataGrid
 	Private Const strModule As String = "modDataGrid"
 	

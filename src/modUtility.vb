@@ -3,7 +3,6 @@ Option Explicit On
 Imports Microsoft.VisualBasic.FileIO
 Imports System.IO
 Imports System.Runtime.InteropServices
-Imports System.Windows.Forms
 
 Module modUtility
 
