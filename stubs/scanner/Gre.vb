@@ -10,9 +10,7 @@
 ' HOLD, LOCKOUT, resume (UP/DOWN), the mode keys and the scan-list digits change what it reports.
 ' Every command received is logged on the console, one line each.
 
-Imports System.Collections.Generic
 Imports System.Globalization
-Imports System.IO
 
 Module GreScanner
 
