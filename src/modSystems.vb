@@ -338,7 +338,7 @@ Module modSystems
                     strList = ""
                     ' Types up to 2 key channels by frequency and carry no site list. Higher types
                     ' key by ID and write the site names.
-                    If intType <= 2 Then
+                    If intType <= SYS_CUSTOM Then
                         strID = FormatFrequency(.udtChannels(i).intID, False)
                     Else
                         strID = FormatID(intType, .udtChannels(i).intID)
@@ -372,7 +372,7 @@ Module modSystems
                 FileClose(intFile)
 
                 ' A site file is written only for types above 2.
-                If (intType > 2) Then
+                If (intType > SYS_CUSTOM) Then
 
                     intStep = "Open Site File"
 
@@ -438,7 +438,7 @@ Module modSystems
                     With udtSystems(intSystem)
                         For i = 0 To .intLockouts - 1
                             With .udtLockouts(i)
-                                If intType <= 2 Then
+                                If intType <= SYS_CUSTOM Then
                                     strID = FormatFrequency(.intID, False)
                                 Else
                                     strID = FormatID(intType, .intID)
@@ -482,7 +482,7 @@ Module modSystems
         With udtChannel
             .intID = 0
             .intSquelchCode = 0
-            .intFlags = 1
+            .intFlags = FLAG_UNIDENTIFIED
             .intFrequency = 0
             .intSites = 0
             .intHits = 0
@@ -996,9 +996,9 @@ Module modSystems
                             ' With radio class 3, a conventional system is forced to type 0 so
                             ' that the channel lines after this header parse as frequencies. This
                             ' works because the saver writes all $ lines before any channel line.
-                            If udtSystem.blnConventional And (intRadioClass = 3) Then
-                                intNewType = 0
-                                udtSystem.intSystemType = 0
+                            If udtSystem.blnConventional And (intRadioClass = UNIDEN_III) Then
+                                intNewType = SYS_CONV
+                                udtSystem.intSystemType = SYS_CONV
                             End If
                         ElseIf StrIComp(strKeyword, "Timeout") Or
                             StrIComp(strKeyword, "TOut") Then
@@ -1036,8 +1036,8 @@ Module modSystems
                             StrIComp(strKeyword, "LogT") Then
                             udtSystem.intMinLogTime = CInt(Val(strParameter))
                             ' range check
-                            If udtSystem.intMinLogTime < 200 Then udtSystem.intMinLogTime = 2000
-                            If udtSystem.intMinLogTime > 10000 Then udtSystem.intMinLogTime = 2000
+                            If udtSystem.intMinLogTime < LOG_TIME_MIN Then udtSystem.intMinLogTime = LOG_TIME_DEFAULT
+                            If udtSystem.intMinLogTime > LOG_TIME_MAX Then udtSystem.intMinLogTime = LOG_TIME_DEFAULT
                         ElseIf StrIComp(strKeyword, "LogFile") Or
                             StrIComp(strKeyword, "LogF") Then
                             udtSystem.strLogFile = strParameter
@@ -1094,7 +1094,7 @@ Module modSystems
                         intPos = ParseLine(strINILine, strParse, ",", False, False)
 
                         If intPos >= 3 Then
-                            If intNewType <= 2 Then
+                            If intNewType <= SYS_CUSTOM Then
                                 ' The file holds frequencies in MHz and memory holds Hz, so
                                 ' "851.0125" becomes 851012500. Val always reads a period as the
                                 ' decimal point, whatever the regional settings.
@@ -1107,12 +1107,12 @@ Module modSystems
                             ' In the flag field, "I" gives 2 and "?" gives 1. A number goes
                             ' through SetIdentified, with bit 2 as the auto-rename input.
                             If strParse(1) = "I" Then
-                                intFlags = 2
+                                intFlags = FLAG_IDENTIFIED
                             ElseIf strParse(1) = "?" Then
-                                intFlags = 1
+                                intFlags = FLAG_UNIDENTIFIED
                             Else
                                 intFlags = CInt(Val(strParse(1)))
-                                If intFlags And 2 Then
+                                If intFlags And FLAG_IDENTIFIED Then
                                     blnAutoRename = True
                                     intFlags = SetIdentified(intFlags, blnAutoRename)
                                 Else
@@ -1122,7 +1122,7 @@ Module modSystems
                             End If
                             ' A result of 0 becomes 1, the same default ClearChannel sets.
                             If intFlags = 0 Then
-                                intFlags = 1
+                                intFlags = FLAG_UNIDENTIFIED
                             End If
                             intHits = CInt(Val(strParse(2)))
                         Else
@@ -1212,7 +1212,7 @@ Module modSystems
                                 udtSystem.blnModified = True
                                 ReDim Preserve strIDs(intDupCount)
                                 ReDim Preserve strChans(intDupCount)
-                                If intNewType <= 2 Then
+                                If intNewType <= SYS_CUSTOM Then
                                     strIDs(intDupCount) = FormatFrequency(intFreqID, False)
                                 Else
                                     strIDs(intDupCount) = FormatID(intNewType, intFreqID)
@@ -1333,7 +1333,7 @@ Module modSystems
                     intPos = ParseLine(strINILine, strParse, ",", False, False)
                     If intPos >= 4 Then
 
-                        If intNewType <= 2 Then
+                        If intNewType <= SYS_CUSTOM Then
                             intFreqID = CUInt(Val(strParse(0)) * 1000000)
                         Else
                             intFreqID = ConvertID(intNewType, strParse(0))
@@ -1370,8 +1370,8 @@ Module modSystems
 
             ' This check repeats after all files are read. A system file without a MinLogTime line
             ' leaves the cleared value 0, which also ends at 2000.
-            If (udtSystem.intMinLogTime < 200) Or (udtSystem.intMinLogTime > 10000) Then
-                udtSystem.intMinLogTime = 2000
+            If (udtSystem.intMinLogTime < LOG_TIME_MIN) Or (udtSystem.intMinLogTime > LOG_TIME_MAX) Then
+                udtSystem.intMinLogTime = LOG_TIME_DEFAULT
             End If
 
             ' Lists every ignored duplicate by ID and description.
