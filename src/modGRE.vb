@@ -435,19 +435,19 @@ Private Const SQUELCH_SEARCH As Short = 4
                         Case TrunkingSystemType_MOT_800_900
                             ' intSys equals intSystems in this loop, because the list starts empty
                             ' and grows by one per pass.
-                            udtSystems(intSys).intSystemType = 4
+                            udtSystems(intSys).intSystemType = SYS_TYPE2
                         Case TrunkingSystemType_MOT_VHF_UHF
-                            udtSystems(intSys).intSystemType = 4
+                            udtSystems(intSys).intSystemType = SYS_TYPE2
                         Case TrunkingSystemType_P25_MANUAL
-                            udtSystems(intSys).intSystemType = 8
+                            udtSystems(intSys).intSystemType = SYS_MP25
                         Case TrunkingSystemType_P25_AUTO
-                            udtSystems(intSys).intSystemType = 8
+                            udtSystems(intSys).intSystemType = SYS_MP25
                         Case TrunkingSystemType_EDACS_STD
-                            udtSystems(intSys).intSystemType = 5
+                            udtSystems(intSys).intSystemType = SYS_EDACS
                         Case TrunkingSystemType_EDACS_NARROW
-                            udtSystems(intSys).intSystemType = 5
+                            udtSystems(intSys).intSystemType = SYS_EDACS
                         Case TrunkingSystemType_LTR
-                            udtSystems(intSys).intSystemType = 6
+                            udtSystems(intSys).intSystemType = SYS_LTR
                     End Select
                     'Populate default site 
                     .intSites = 1
@@ -471,7 +471,7 @@ Private Const SQUELCH_SEARCH As Short = 4
                     .blnInScanner = True
                     .strSystemName = NullTrim(udtSrchObjs(intSys).udtBaseInfo.strAlphaTag)
                     .intObjectID = udtSrchObjs(intSys).intObjectID
-                    .intSystemType = 2
+                    .intSystemType = SYS_CUSTOM
                 End With
                 intSystems = intSystems + 1
             Next
@@ -489,7 +489,7 @@ Private Const SQUELCH_SEARCH As Short = 4
                     .blnInScanner = True
                     .strSystemName = NullTrim(udtSwprObjs(intSys).udtBaseInfo.strAlphaTag)
                     .intObjectID = udtSwprObjs(intSys).intObjectID
-                    .intSystemType = 2
+                    .intSystemType = SYS_CUSTOM
                 End With
                 intSystems = intSystems + 1
             Next
@@ -510,7 +510,7 @@ Private Const SQUELCH_SEARCH As Short = 4
                     'Populate channel info
                     .blnInScanner = True
                     .strSystemName = strHdg
-                    .intSystemType = 1
+                    .intSystemType = SYS_SERVICE
                 End With
                 intSystems = intSystems + 1
             Next
@@ -525,7 +525,7 @@ Private Const SQUELCH_SEARCH As Short = 4
                 'Populate channel info
                 .blnInScanner = True
                 .strSystemName = msgConventional
-                .intSystemType = 0
+                .intSystemType = SYS_CONV
             End With
             intSystems = intSystems + 1
 
@@ -592,7 +592,7 @@ Private Const SQUELCH_SEARCH As Short = 4
                                     .intID = udtConvObjs(intIdx).intFrequency
                                     .intSquelchCode = intSQC
                                     .strDescription = NullTrim(udtConvObjs(intIdx).udtBaseInfo.strAlphaTag)
-                                    .intFlags = 2
+                                    .intFlags = FLAG_IDENTIFIED
                                     .intObjectID = intOI
                                 End With
                                 .intChannels = .intChannels + 1
@@ -628,9 +628,9 @@ Private Const SQUELCH_SEARCH As Short = 4
                                 .intWildcards = .intWildcards + 1
                             Else
                                 Select Case .intSystemType
-                                    Case 3
-                                    Case 4, 8
-                                    Case 5
+                                    Case SYS_TYPE1
+                                    Case SYS_TYPE2, SYS_MP25
+                                    Case SYS_EDACS
                                 End Select
                                 For intC = 0 To .intChannels - 1
                                     ' Talkgroups are matched on ID alone.
@@ -647,7 +647,7 @@ Private Const SQUELCH_SEARCH As Short = 4
                                     With .udtChannels(.intChannels)
                                         .intID = lngFreq
                                         .strDescription = strSQC
-                                        .intFlags = 2
+                                        .intFlags = FLAG_IDENTIFIED
                                         .intObjectID = intOI
                                         .intScanList = intScanList
                                     End With
@@ -1120,7 +1120,7 @@ ErrHandler:
         End If
         ReDim bytData(intSettingsLen - 1)
         ' The settings start at offset 2, right after the 2-byte verify word at offset 0.
-        Buffer.BlockCopy(scanbytes, 2, bytData, 0, intSettingsLen)
+        Buffer.BlockCopy(scanbytes, EEPROM_GlobalsOffset, bytData, 0, intSettingsLen)
         udtRadioSettings = CopyRadioSettings(bytData, udtRadioSettings.GetType)
 
         LoadScannerImage = 0
@@ -1229,7 +1229,7 @@ ErrHandler:
                 If Not udtStatus.intFrequency = intActiveFrequency Then
                     intActiveFrequency = CInt(udtStatus.intFrequency)
                     ' The frequency is in Hz, so 155000000 shows as "155.00000".
-                    frmIDTracker.lblFrequency.Text = CStr(IIf(intActiveFrequency = 0, "", Format(intActiveFrequency / 1000000, "0.00000")))
+                    frmIDTracker.lblFrequency.Text = CStr(IIf(intActiveFrequency = 0, "", Format(intActiveFrequency / MHZ, FREQ)))
                 End If
             End If
 
@@ -1243,7 +1243,7 @@ ErrHandler:
                     DisplayStatus(udtSystems(intScannerSystem).strSystemName)
                 End If
                 'Conventional?
-                If udtSystems(intScannerSystem).intSystemType <= 2 Then udtStatus.intID = udtStatus.intFrequency
+                If udtSystems(intScannerSystem).intSystemType <= SYS_CUSTOM Then udtStatus.intID = udtStatus.intFrequency
                 'Full reset?
                 If udtStatus.intID = 0 Then
                     strCmd = "Reset ID"
@@ -1545,7 +1545,7 @@ ErrHandler:
             If TimerCheck(intPauseTimer) Then blnScannerHolding = False
 
             If intSys >= 0 Then
-                If udtSystems(intSys).intSystemType <= 2 Then
+                If udtSystems(intSys).intSystemType <= SYS_CUSTOM Then
                     ' A squelch code from the matched channel takes precedence over the one on the
                     ' display.
                     If intSQC > 0 Then
@@ -1573,7 +1573,7 @@ ErrHandler:
                                 If intPos > 0 Then
                                     intFields = ParseLine(Mid(strLine4, intPos + 4), astrFields, " ", False, False)
                                     If intFields > 0 AndAlso IsHex(astrFields(0)) Then
-                                        udtStatus.intSquelchCode = &H1000 Or CInt(Val("&H" & astrFields(0)))
+                                        udtStatus.intSquelchCode = NAC Or CInt(Val("&H" & astrFields(0)))
                                     End If
                                 End If
                             End If
@@ -1655,7 +1655,7 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         For intI = 0 To intSystems - 1
-            If udtSystems(intI).intSystemType = 0 Or udtSystems(intI).intSystemType > 2 Then
+            If udtSystems(intI).intSystemType = SYS_CONV Or udtSystems(intI).intSystemType > SYS_CUSTOM Then
                 With udtSystems(intI)
                     For intC = 0 To .intChannels - 1
                         If intObjectID = .udtChannels(intC).intObjectID Then
@@ -1813,13 +1813,13 @@ ErrHandler:
         For intI = 0 To intMaxSystemKey
             intMask = (2 ^ intI)
             If (intScanLists And intMask) <> 0 Then
-                intStatus = 4 'Active indicator 
+                intStatus = SYSIND_ACTIVE 'Active indicator 
             ElseIf (intEnabledScanLists And intMask) <> 0 Then
-                intStatus = 2 'Enabled 
+                intStatus = SYSIND_ENABLED 'Enabled 
             ElseIf (intEnabledScanLists And intMask) <> 0 Then
-                intStatus = 1 'Enabled but empty
+                intStatus = SYSIND_LOADED 'Enabled but empty
             Else
-                intStatus = 0 'Not visible
+                intStatus = SYSIND_OFF 'Not visible
             End If
             'Only update the LED when the status has changed.
             If intStatus <> intListStatus(intI) Then
