@@ -470,7 +470,7 @@ Module modRecord
                 udtDevice.nChannels = lngChannels
                 udtDevice.nSamplesPerSec = intSampleRate
                 udtDevice.wBitsPerSample = lngBitsPerSec
-                udtDevice.wFormatTag = 1 'PCM
+                udtDevice.wFormatTag = WAVE_FORMAT_PCM
                 ' Format settings are applied only to a new file. A file that already has data
                 ' keeps the format stored in its header.
                 lngStatus = mciSendCommand(udtWavIn.wDeviceID, MCI_SET, MCI_WAVE_SET_BITSPERSAMPLE Or MCI_WAVE_SET_AVGBYTESPERSEC Or MCI_WAVE_SET_BLOCKALIGN Or MCI_WAVE_SET_CHANNELS Or MCI_WAVE_SET_SAMPLESPERSEC Or MCI_WAVE_SET_FORMATTAG, udtDevice)
