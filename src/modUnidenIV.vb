@@ -84,7 +84,7 @@ Friend Module modUnidenIV
         On Error GoTo ErrHandler
         ' Type 10 shows no signal column. Its bar is used as a hit flag instead: 0 for no hit, 100
         ' for a hit.
-        If intRadioType = 10 Then
+        If intRadioType = BR330T Then
             SetSignalCol(False)
         Else
             SetSignalCol(True)
@@ -92,7 +92,7 @@ Friend Module modUnidenIV
 
         ' Volume and squelch limits per radio type. Unlisted types keep 0 for both.
         Select Case intRadioType
-            Case 12
+            Case BCD396T
                 intMaxVolume = 15
                 intMaxSquelch = 15
                 For i = 0 To 4
@@ -103,11 +103,11 @@ Friend Module modUnidenIV
 
                 Next i
 
-            Case 8, 9, 14, 15
+            Case BCT15, BCT15X, BCD996T, BCD996XT
                 intMaxVolume = 29
                 intMaxSquelch = 19
 
-            Case 11, 13
+            Case BC346XT, BCD396XT
                 intMaxVolume = 15
                 intMaxSquelch = 15
         End Select
@@ -171,16 +171,16 @@ TrunkTrackStartIV:
 
             Select Case intRadioType
 
-                Case 12
+                Case BCD396T
 
                     frmIDTracker.SetSignal(intSignal)
 
-                Case 8, 9, 14, 15
+                Case BCT15, BCT15X, BCD996T, BCD996XT
 
                     strLocation = GetLocation()
                     frmIDTracker.SetSignal(intSignal)
 
-                Case 11, 13
+                Case BC346XT, BCD396XT
 
                     frmIDTracker.SetSignal(intSignal)
 
@@ -205,7 +205,7 @@ TrunkTrackStartIV:
                     intActiveFrequency = CInt(lngFrequency)
 
                     ' Shown in MHz with five decimals, so 154430000 gives 154.43000.
-                    frmIDTracker.lblFrequency.Text = CStr(IIf(lngFrequency = 0, "", Format(lngFrequency / 1000000, "0.00000")))
+                    frmIDTracker.lblFrequency.Text = CStr(IIf(lngFrequency = 0, "", Format(lngFrequency / MHZ, FREQ)))
 
                 End If
 
@@ -236,7 +236,7 @@ TrunkTrackStartIV:
 
                 ' Types 0 to 2 need a second frequency read that matches the first. Otherwise the
                 ' hit is dropped and the ID reset.
-                If udtSystems(intSystem).intSystemType <= 2 Then
+                If udtSystems(intSystem).intSystemType <= SYS_CUSTOM Then
 
                     lngFrequency2 = lngFrequency
 
@@ -276,7 +276,7 @@ TrunkTrackStartIV:
 
                     Select Case intRadioType
 
-                        Case 10
+                        Case BR330T
 
                             frmIDTracker.SetSignal(0)
 
@@ -289,7 +289,7 @@ TrunkTrackStartIV:
 
                     Select Case intRadioType
 
-                        Case 10
+                        Case BR330T
 
                             frmIDTracker.SetSignal(100)
 
@@ -297,7 +297,7 @@ TrunkTrackStartIV:
 
                     ' Mode 8 comes from "ENC" on the status line. With skip-encrypted set,
                     ' scanning resumes and nothing is recorded.
-                    If intRadioMode = 8 And udtSystems(intScannerSystem).blnSkipEncrypted Then
+                    If intRadioMode = MODE_ENCRYPTED And udtSystems(intScannerSystem).blnSkipEncrypted Then
 
                         ResumeScan()
 
@@ -614,7 +614,7 @@ TimeOut:
                     ' which also sets intSite. The first match wins.
                     For intSystemTest = 0 To intSystems - 1
 
-                        If udtSystems(intSystemTest).intSystemType <= 2 Then
+                        If udtSystems(intSystemTest).intSystemType <= SYS_CUSTOM Then
 
                             If StrComp(strTempName, udtSystems(intSystemTest).strSystemName, 1) = 0 Then
 
@@ -627,7 +627,7 @@ TimeOut:
                                 If intSquelchCode = 0 And intLength >= 13 Then
                                     intSquelchCode = CInt(Val("&H" & strParse(12)))
                                     If intSquelchCode > 0 Then
-                                        intSquelchCode = intSquelchCode Or &H1000
+                                        intSquelchCode = intSquelchCode Or NAC
                                     End If
                                 End If
 
@@ -657,7 +657,7 @@ TimeOut:
 
                     If intSystem >= 0 Then
 
-                        If udtSystems(intSystem).intSystemType <= 2 Then
+                        If udtSystems(intSystem).intSystemType <= SYS_CUSTOM Then
 
                             If IsNumeric(strID) Then
 
@@ -665,7 +665,7 @@ TimeOut:
                                 ' "154.4300" and "01544300" both give 154430000.
                                 If InStr(1, strID, ".") > 0 Then
 
-                                    intFrequency = CUInt(Val(Trim(strID)) * 1000000)
+                                    intFrequency = CUInt(Val(Trim(strID)) * MHZ)
 
                                 Else
 
@@ -686,7 +686,7 @@ TimeOut:
 
                         End If
 
-                        If udtSystems(intSystem).intSystemType = 2 Then
+                        If udtSystems(intSystem).intSystemType = SYS_CUSTOM Then
 
                             strInfo = strParse(6)
 
@@ -1206,35 +1206,35 @@ TimeOut:
                     ' Any line containing "AM" gives 1. Reordering these tests changes the result.
                     If InStr(1, strLine0, "AM") > 0 Then
 
-                        intMode = 1
+                        intMode = MODE_AM
 
                     ElseIf InStr(1, strLine0, "NFM") > 0 Then
 
-                        intMode = 2
+                        intMode = MODE_NFM
 
                     ElseIf InStr(1, strLine0, "FMB") > 0 Then
 
-                        intMode = 3
+                        intMode = MODE_FMB
 
                     ElseIf InStr(1, strLine0, "WFM") > 0 Then
 
-                        intMode = 4
+                        intMode = MODE_WFM
 
                     ElseIf InStr(1, strLine0, "DAT") > 0 Then
 
-                        intMode = 5
+                        intMode = MODE_DATA
 
                     ElseIf InStr(1, strLine0, "LNK") > 0 Then
 
-                        intMode = 6
+                        intMode = MODE_LINK
 
                     ElseIf InStr(1, strLine0, "P25") > 0 Then
 
-                        intMode = 7
+                        intMode = MODE_P25
 
                     ElseIf InStr(1, strLine0, "ENC") > 0 Then
 
-                        intMode = 8
+                        intMode = MODE_ENCRYPTED
 
                     End If
 
@@ -1255,7 +1255,7 @@ TimeOut:
 
                 Select Case intRadioType
 
-                    Case 12
+                    Case BCD396T
 
                         intSignalLevel = 0
 
@@ -1269,7 +1269,7 @@ TimeOut:
 
                         Next intCount
 
-                    Case 8, 9, 11, 13, 14, 15
+                    Case BCT15, BCT15X, BC346XT, BCD396XT, BCD996T, BCD996XT
 
                         If Not blnUseRSSI Then
 
@@ -1314,11 +1314,11 @@ TimeOut:
 
                             If intValue = 42 Then
 
-                                udtKeyMap(intKey).intStatus = udtKeyMap(intKey).intStatus And 5
+                                udtKeyMap(intKey).intStatus = udtKeyMap(intKey).intStatus And MASK_ENABLED
 
                             ElseIf intValue >= 48 And intValue <= 57 Then
 
-                                udtKeyMap(intKey).intStatus = udtKeyMap(intKey).intStatus Or &H2
+                                udtKeyMap(intKey).intStatus = udtKeyMap(intKey).intStatus Or SYSIND_ENABLED
 
                             End If
 
@@ -1454,82 +1454,82 @@ TimeOut:
 
                             Select Case intRadioType
 
-                                Case 10, 12
+                                Case BR330T, BCD396T
 
                                     strMode = strParse(1)
 
                                     If strMode = "M81S" Or strMode = "M81P" Then
 
-                                        udtSystems(intSystem).intSystemType = 3
+                                        udtSystems(intSystem).intSystemType = SYS_TYPE1
 
                                     ElseIf strMode = "M82S" Or strMode = "M82P" Or strMode = "MV2" Or strMode = "MU2" Or strMode = "M92" Then
 
-                                        udtSystems(intSystem).intSystemType = 4
+                                        udtSystems(intSystem).intSystemType = SYS_TYPE2
 
                                     ElseIf strMode = "EDN" Or strMode = "EDW" Then
 
-                                        udtSystems(intSystem).intSystemType = 5
+                                        udtSystems(intSystem).intSystemType = SYS_EDACS
 
                                     ElseIf strMode = "EDS" Then
 
-                                        udtSystems(intSystem).intSystemType = 7
+                                        udtSystems(intSystem).intSystemType = SYS_EDC_SCAT
 
                                     ElseIf strMode = "LTR" Then
 
-                                        udtSystems(intSystem).intSystemType = 6
+                                        udtSystems(intSystem).intSystemType = SYS_LTR
 
                                     ElseIf strMode = "MP25" Then
 
-                                        udtSystems(intSystem).intSystemType = 8
+                                        udtSystems(intSystem).intSystemType = SYS_MP25
 
                                     Else
 
-                                        udtSystems(intSystem).intSystemType = 0
+                                        udtSystems(intSystem).intSystemType = SYS_CONV
 
                                     End If
 
-                                Case 8, 9, 11, 13, 14, 15
+                                Case BCT15, BCT15X, BC346XT, BCD396XT, BCD996T, BCD996XT
 
                                     strMode = strParse(1)
                                     If strMode = "CNV" Then
 
-                                        udtSystems(intSystem).intSystemType = 0
+                                        udtSystems(intSystem).intSystemType = SYS_CONV
 
                                     ElseIf strMode = "MOT" Then
 
-                                        udtSystems(intSystem).intSystemType = 4
+                                        udtSystems(intSystem).intSystemType = SYS_TYPE2
 
                                     ElseIf strMode = "MOT1" Then
 
-                                        udtSystems(intSystem).intSystemType = 3
+                                        udtSystems(intSystem).intSystemType = SYS_TYPE1
 
                                     ElseIf strMode = "MOT2" Then
 
-                                        udtSystems(intSystem).intSystemType = 4
+                                        udtSystems(intSystem).intSystemType = SYS_TYPE2
 
                                     ElseIf strMode = "EDC" Then
 
-                                        udtSystems(intSystem).intSystemType = 5
+                                        udtSystems(intSystem).intSystemType = SYS_EDACS
 
                                     ElseIf strMode = "EDS" Then
 
-                                        udtSystems(intSystem).intSystemType = 7
+                                        udtSystems(intSystem).intSystemType = SYS_EDC_SCAT
 
                                     ElseIf strMode = "LTR" Then
 
-                                        udtSystems(intSystem).intSystemType = 6
+                                        udtSystems(intSystem).intSystemType = SYS_LTR
 
                                     ElseIf strMode = "P25S" Then
 
-                                        udtSystems(intSystem).intSystemType = 8
+                                        udtSystems(intSystem).intSystemType = SYS_MP25
 
                                     ElseIf strMode = "P25F" Then
 
-                                        udtSystems(intSystem).intSystemType = 8
+                                        udtSystems(intSystem).intSystemType = SYS_MP25
 
                                     Else
 
-                                        udtSystems(intSystem).intSystemType = 0
+                                        udtSystems(intSystem).intSystemType = SYS_CONV
 
                                     End If
 
@@ -1539,7 +1539,7 @@ TimeOut:
 
                             ' Radio types 10 and 12, and all type 0 systems, get one site named
                             ' after the system and no groups read from the scanner.
-                            If intRadioType = 10 Or intRadioType = 12 Or udtSystems(intSystem).intSystemType = 0 Then
+                            If intRadioType = BR330T Or intRadioType = BCD396T Or udtSystems(intSystem).intSystemType = SYS_CONV Then
 
                                 ReDim udtSystems(intSystem).udtSites(0)
 
@@ -1587,13 +1587,13 @@ TimeOut:
 
                                                 ' A type 4 system becomes type 8 as soon as any of
                                                 ' its sites reports MP25.
-                                                If .intSystemType = 4 And strParse(1) = "MP25" Then .intSystemType = 8
+                                                If .intSystemType = SYS_TYPE2 And strParse(1) = "MP25" Then .intSystemType = SYS_MP25
 
                                                 ReDim Preserve .udtSites(.intSites)
 
                                                 ' Sites of types 6 and 7 take the system name
                                                 ' instead of their own.
-                                                If .intSystemType = 6 Or .intSystemType = 7 Then
+                                                If .intSystemType = SYS_LTR Or .intSystemType = SYS_EDC_SCAT Then
 
                                                     .udtSites(.intSites).strName = .strSystemName
 
@@ -1729,7 +1729,7 @@ GetGroups:
                                 .blnInScanner = True
 
                                 .strSystemName = Trim(strParse(1))
-                                .intSystemType = 2
+                                .intSystemType = SYS_CUSTOM
 
                             End With
 
@@ -1745,27 +1745,27 @@ GetGroups:
                 ' with its own file name. Unlisted radio types add none.
                 Select Case intRadioType
 
-                    Case 10
+                    Case BR330T
 
                         strDispFmt = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS,Racing,TV Broadcast,AM Broadcast,FM Broadcast,Special"
 
-                    Case 12
+                    Case BCD396T
 
                         strDispFmt = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS,Racing,TV Broadcast,FM Broadcast,Special"
 
-                    Case 8, 14
+                    Case BCT15, BCD996T
 
                         strDispFmt = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS,Racing,TV Broadcast,FM Broadcast,Military Air,Special"
 
-                    Case 9, 15
+                    Case BCT15X, BCD996XT
 
                         strDispFmt = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS/MURS,Racing,TV Broadcast,FM Broadcast,Military Air,Special"
 
-                    Case 11
+                    Case BC346XT
 
                         strDispFmt = "Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS/MURS,Racing,FM Broadcast,Special,Close Call"
 
-                    Case 13
+                    Case BCD396XT
 
                         strDispFmt = "Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS/MURS,Racing,FM Broadcast,Military Air,Special,Close Call"
 
@@ -1791,7 +1791,7 @@ GetGroups:
 
                         .strSystemName = strType
                         .strSystemFile = FixSystemName(strType)
-                        .intSystemType = 1
+                        .intSystemType = SYS_SERVICE
 
                     End With
 
@@ -1849,7 +1849,7 @@ HardCodedSystems:
 
                     .intSystems = 0
                     .udtSystems = Nothing
-                    .intStatus = 0
+                    .intStatus = SYSIND_OFF
 
                     For intSystem = 0 To intSystems - 1
 
@@ -2060,42 +2060,42 @@ HardCodedSystems:
 
                     Case "BR330T", "UBR330T"
 
-                        intType = 10
+                        intType = BR330T
                         strRadioType = "BR330T"
 
                     Case "BCD396T", "UBCD396T"
 
-                        intType = 12
+                        intType = BCD396T
                         strRadioType = "BCD396T"
 
                     Case "BCT15", "UBCT15"
 
-                        intType = 8
+                        intType = BCT15
                         strRadioType = "BCT15"
 
                     Case "BCT15X", "UBCT15X"
 
-                        intType = 9
+                        intType = BCT15X
                         strRadioType = "BCT15X"
 
                     Case "BCD996T", "UBCD996T"
 
-                        intType = 14
+                        intType = BCD996T
                         strRadioType = "BCD996T"
 
                     Case "BCD996XT", "UBCD996XT"
 
-                        intType = 15
+                        intType = BCD996XT
                         strRadioType = "BCD996XT"
 
                     Case "BC346XT", "UBC346XT"
 
-                        intType = 11
+                        intType = BC346XT
                         strRadioType = "BC346XT"
 
                     Case "BCD396XT", "UBCD396XT"
 
-                        intType = 13
+                        intType = BCD396XT
                         strRadioType = "BCD396XT"
 
                 End Select
@@ -2109,35 +2109,35 @@ HardCodedSystems:
 
                 Select Case intRadioEmul
 
-                    Case 8
+                    Case BCT15
 
                         strRadioType = strRadioType & " (BCT15)"
 
-                    Case 9
+                    Case BCT15X
 
                         strRadioType = strRadioType & " (BCT15X)"
 
-                    Case 10
+                    Case BR330T
 
                         strRadioType = strRadioType & " (BR330T)"
 
-                    Case 12
+                    Case BCD396T
 
                         strRadioType = strRadioType & " (BCD396T)"
 
-                    Case 14
+                    Case BCD996T
 
                         strRadioType = strRadioType & " (BCD996T)"
 
-                    Case 15
+                    Case BCD996XT
 
                         strRadioType = strRadioType & " (BCD996XT)"
 
-                    Case 11
+                    Case BC346XT
 
                         strRadioType = strRadioType & " (BC346XT)"
 
-                    Case 13
+                    Case BCD396XT
 
                         strRadioType = strRadioType & " (BCD396XT)"
 
