@@ -234,7 +234,7 @@ PROC_ERR:
         lngDisplayTime = 1000
         End If
 
-        If intRadioMode = 1 Then
+        If intRadioMode = BCT8 Then
             SetSignalCol(False)
         Else
             SetSignalCol(True)    ' show signal levels in freq column
@@ -287,7 +287,7 @@ TRACK_START:
                 Call frmIDTracker.SetSignal(intSignal)
                 If uintFrequency <> intActiveFrequency Then
                     intActiveFrequency = uintFrequency
-                    frmIDTracker.lblFrequency.Text = IIf(intActiveFrequency = 0, "", Format(intActiveFrequency / 1000000, "0.00000"))
+                    frmIDTracker.lblFrequency.Text = IIf(intActiveFrequency = 0, "", Format(intActiveFrequency / MHZ, FREQ))
                         End If
             End If
 
@@ -314,7 +314,7 @@ TRACK_START:
                         ' When blnConv is set, the ID comes from the scanner's ID notices.
                         ' Otherwise the frequency itself serves as the ID. Conventional manual
                         ' mode on a type 6 bank takes the notice path.
-                        If intMode = CONV_MANUAL And intItem = 6 Then
+                        If intMode = CONV_MANUAL And intItem = SYS_LTR Then
                             blnConv = True
                         Else
                             If intMode >= CONV_SCAN _
@@ -540,12 +540,12 @@ CHECK_SCANNER:
                 ' mode 4 instead. Unscanned banks are cleared to mode 0.
                 If (intBanks And 2 ^ intLocalBank) <> 0 Then
                     If intLocalBank = intLastBank Then
-                    Call SetIndicatorModeDirect(intLocalBank, 4)
+                    Call SetIndicatorModeDirect(intLocalBank, SYSIND_ACTIVE)
                 Else
-                    Call SetIndicatorModeDirect(intLocalBank, 2)
+                    Call SetIndicatorModeDirect(intLocalBank, SYSIND_ENABLED)
                     End If
                 Else
-                Call SetIndicatorModeDirect(intLocalBank, 0)
+                Call SetIndicatorModeDirect(intLocalBank, SYSIND_OFF)
                 End If
         Next
         End With
@@ -662,15 +662,15 @@ PROC_ERR:
             ' else is type 0.
             Select Case strKey
                 Case "TY"
-                    udtBanks(intCount).intType = 3
+                    udtBanks(intCount).intType = SYS_TYPE1
                 Case "E2"
-                    udtBanks(intCount).intType = 4
+                    udtBanks(intCount).intType = SYS_TYPE2
                 Case "ED"
-                    udtBanks(intCount).intType = 5
+                    udtBanks(intCount).intType = SYS_EDACS
                 Case "LT"
-                    udtBanks(intCount).intType = 6
+                    udtBanks(intCount).intType = SYS_LTR
                 Case Else
-                    udtBanks(intCount).intType = 0
+                    udtBanks(intCount).intType = SYS_CONV
             End Select
 
             ' Get bank tag
@@ -691,7 +691,7 @@ PROC_ERR:
                 udtBanks(intCount).strTag = strName
                 End If
 
-        udtBanks(intCount).intType = 0
+        udtBanks(intCount).intType = SYS_CONV
         Next intCount
 
         For intCount = 0 To 19
@@ -738,8 +738,8 @@ PROC_ERR:
                     ' A bank that matches an existing conventional system is forced to type 0,
                     ' along with that system.
                     If udtSystems(intSys).blnConventional Then
-                        udtBanks(intCount).intType = 0
-                    udtSystems(intSys).intSystemType = 0
+                        udtBanks(intCount).intType = SYS_CONV
+                    udtSystems(intSys).intSystemType = SYS_CONV
                         End If
                     End If
                 udtBanks(intCount).intSystemIndex = intSys
@@ -765,13 +765,13 @@ PROC_ERR:
                         .blnInScanner = True
                     .strSystemName = strSysName
                     .strSystemFile = FixSystemName(strSysName)
-                    .intSystemType = 1
+                    .intSystemType = SYS_SERVICE
                     End With
                 intSystems = intSystems + 1
             Else
                 With udtSystems(intSys)
                         .blnInScanner = True
-                    .intSystemType = 1
+                    .intSystemType = SYS_SERVICE
                     End With
                 End If
         Next intCount
@@ -1317,7 +1317,7 @@ PROC_ERR:
     Dim intPos As Integer
     Dim strFreq As String
 
-        strFreq = Format(intFrequency / 1000000, "0.00000")
+        strFreq = Format(intFrequency / MHZ, FREQ)
 
         ' find the decimal point
         intPos = InStr(1, strFreq, ".")
