@@ -114,13 +114,13 @@ Module modKeys
                 End Select
 
                 '   Convert keycodes for non-compatible scanners
-                If intRadioClass = 2 Then
+                If intRadioClass = GRE Then
                     ' This is reset on every pass. A code with no button on this class, such as
                     ' CODE_SOFTLO, CODE_DELETE or CODE_GPS, then stays 0 and nothing is sent to
                     ' the radio.
                     intKeyCode2 = 0
                     Select Case intKeyCode
-                        Case 1 To 10
+                        Case CODE_1 To CODE_0
                             ' Choose is 1-based, and CODE_0 is 10, so the digit codes 1 to 10
                             ' index the list directly. For example, CODE_1 gives 33 and CODE_0
                             ' gives 30.
@@ -186,7 +186,7 @@ Module modKeys
                     ' 2.0.3
                     If intKeyCode2 > 0 Then GRESendKey(intKeyCode2)
 
-                ElseIf intRadioClass = 3 Then
+                ElseIf intRadioClass = UNIDEN_III Then
                     ' This is cleared on every pass, so a key with no action for the current
                     ' intRadioType sends nothing. The IsNullOrEmpty check below skips the send.
                     strKeyActions = Nothing
@@ -220,68 +220,68 @@ Module modKeys
                             strKeyActions = "09"
                             blnTrackRestart = True
                         Case CODE_DOWN
-                            If intRadioType = 3 Then
+                            If intRadioType = BC296D Then
                                 strKeyActions = "16"
-                            ElseIf intRadioType <> 2 Then
+                            ElseIf intRadioType <> BC250D Then
                                 strKeyActions = "08"
                             End If
                         Case CODE_LIGHT
                             ToggleBacklightIII()
                         Case CODE_LIMIT
-                            If intRadioType = 2 Or _
-                                    intRadioType = 5 Or _
-                                    intRadioType = 7 _
+                            If intRadioType = BC250D Or _
+                                    intRadioType = BC785D Or _
+                                    intRadioType = BC898T _
                                 Then
                                 strKeyActions = "08"
                             End If
                         Case CODE_SCAN
-                            If intRadioType = 4 Then
+                            If intRadioType = BC780XLT Then
                                 strKeyActions = "00"
-                            ElseIf intRadioType <> 1 Then
+                            ElseIf intRadioType <> BCT8 Then
                                 strKeyActions = "01"
                             End If
                             blnTrackRestart = True
                         Case CODE_MANUAL
-                            If intRadioType = 2 Then
+                            If intRadioType = BC250D Then
                                 strKeyActions = "07"
-                            ElseIf intRadioType = 4 Then
+                            ElseIf intRadioType = BC780XLT Then
                                 strKeyActions = "01"
-                            ElseIf intRadioType = 7 Then
+                            ElseIf intRadioType = BC898T Then
                                 strKeyActions = "00"
                             End If
                         Case CODE_MENU
-                            If intRadioType <> 1 And intRadioType <> 7 Then
+                            If intRadioType <> BCT8 And intRadioType <> BC898T Then
                                 strKeyActions = "11"
                                 blnTrackRestart = True
                             End If
                         Case CODE_RESUME
-                            If intRadioType <> 4 And intRadioType <> 7 Then
+                            If intRadioType <> BC780XLT And intRadioType <> BC898T Then
                                 strKeyActions = "00"
                                 blnTrackRestart = True
                             End If
                         Case CODE_SELECT
-                            If intRadioType = 4 Then
+                            If intRadioType = BC780XLT Then
                                 strKeyActions = "12"
-                            ElseIf intRadioType <> 1 And intRadioType <> 7 Then
+                            ElseIf intRadioType <> BCT8 And intRadioType <> BC898T Then
                                 strKeyActions = "04"
                             End If
                         Case CODE_SERVICE
-                            If intRadioType = 4 Then
+                            If intRadioType = BC780XLT Then
                                 strKeyActions = "09H"
-                            ElseIf intRadioType <> 7 Then
+                            ElseIf intRadioType <> BC898T Then
                                 strKeyActions = "10"
                             End If
                         Case CODE_UP
-                            If intRadioType = 3 Then
+                            If intRadioType = BC296D Then
                                 strKeyActions = "15"
-                            ElseIf intRadioType <> 2 Then
+                            ElseIf intRadioType <> BC250D Then
                                 strKeyActions = "07"
                             End If
                         Case CODE_WX
-                            If intRadioType = 4 Or intRadioType = 7 Then
+                            If intRadioType = BC780XLT Or intRadioType = BC898T Then
                                 strKeyActions = "10"
                                 blnTrackRestart = True
-                            ElseIf intRadioType = 2 Then
+                            ElseIf intRadioType = BC250D Then
                                 ' On type 2, WX sends KEY10 at once. It then falls through to send
                                 ' the "02 1" digit press, so two commands go out in that order.
                                 BCSendIII("KEY10", strResponse)
@@ -293,7 +293,7 @@ Module modKeys
                         BCSendIII("KEY" & strKeyActions & strHold, strResponse)
                     End If
 
-                ElseIf intRadioClass = 1 Then
+                ElseIf intRadioClass = UNIDEN_IV Then
                     ' A long press sends ",L" and any other value sends ",P". For example, a short
                     ' CODE_4 gives "KEY,4,P".
                     strKeyActions = Nothing
@@ -307,7 +307,7 @@ Module modKeys
                             strKeyActions = "0"
                         ' Digits 1 to 9 send their own value. CODE_0 is 10 and is handled
                         ' separately as "0".
-                        Case CODE_1 To 9
+                        Case CODE_1 To CODE_9
                             strKeyActions = CStr(intKeyCode)
                         Case CODE_POINT
                             strKeyActions = "."
@@ -316,7 +316,7 @@ Module modKeys
                         Case CODE_WX
                             blnTrackRestart = True
                             Select Case intRadioType
-                                Case 9
+                                Case BCT15X
                                     ' On type 9, WX is sent as FUNC followed by G instead of a W
                                     ' key. strKeyActions stays Nothing, so no third command
                                     ' follows.
@@ -352,20 +352,20 @@ Module modKeys
                             strKeyActions = ">"
                         Case CODE_LIGHT
                             Select Case intRadioType
-                                Case 10, _
-                                        11, _
-                                        12, _
-                                        13
+                                Case BR330T, _
+                                        BC346XT, _
+                                        BCD396T, _
+                                        BCD396XT
                                     strKeyActions = "P"
                                     ' The backlight is always sent as a short press, even when a
                                     ' long press was queued.
                                     strHold = ",P"
-                                Case 9, _
-                                        14, _
-                                        15
+                                Case BCT15X, _
+                                        BCD996T, _
+                                        BCD996XT
                                     strKeyActions = "V"
                                     strHold = ",P"
-                                Case 8
+                                Case BCT15
                                     ' On type 8, the backlight is reached by a FUNC, V, FUNC
                                     ' sequence of short presses. The order of these three sends
                                     ' matters.
@@ -720,23 +720,23 @@ Module modKeys
         If blnShowControls Then
             ' Only the control form for the current radio class is shown or hidden. The menu check
             ' still changes when no class matches.
-            If intRadioClass = 2 Then
+            If intRadioClass = GRE Then
                 If Not frmControlG.Visible Then frmControlG.Show()
 
-            ElseIf intRadioClass = 3 Then
+            ElseIf intRadioClass = UNIDEN_III Then
                 If Not frmControlIII.Visible Then frmControlIII.Show()
 
-            ElseIf intRadioClass = 1 Then
+            ElseIf intRadioClass = UNIDEN_IV Then
                 If Not frmControlIV.Visible Then frmControlIV.Show()
             End If
         Else
-            If intRadioClass = 2 Then
+            If intRadioClass = GRE Then
                 If frmControlG.Visible Then frmControlG.Hide()
 
-            ElseIf intRadioClass = 3 Then
+            ElseIf intRadioClass = UNIDEN_III Then
                 If frmControlIII.Visible Then frmControlIII.Hide()
 
-            ElseIf intRadioClass = 1 Then
+            ElseIf intRadioClass = UNIDEN_IV Then
                 If frmControlIV.Visible Then frmControlIV.Hide()
             End If
 
