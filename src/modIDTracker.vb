@@ -843,7 +843,7 @@ Module modIDTracker
 
       'Start tracking
       strStep = "Start Tracking"
-      If blnGlobalRecordOn Then frmIDTracker.SetRecordIndicator(2)
+      If blnGlobalRecordOn Then frmIDTracker.SetRecordIndicator(RECORD_OFF)
       ' intRadioMode holds a radio type code here and is compared with the type constants. A type
       ' not listed runs no tracking routine.
       If intRadioMode = BCT8 Or intRadioMode = BC250D Or intRadioMode = BC296D Or intRadioMode = BC780XLT Or intRadioMode = BC785D Or intRadioMode = BC796D Or intRadioMode = BC898T Then
@@ -1089,8 +1089,8 @@ err_Exit:
       Next intIndex
     End If
     ' The system and ID columns are always shown, whatever the INI file says.
-    intIDDisplay(0) = 1
-    intIDDisplay(1) = 1
+    intIDDisplay(LIST_SYSTEM) = 1
+    intIDDisplay(LIST_ID) = 1
 
     'ID and ID Log column alignments
     If Not LoadColumnAlignments(iVarIDAlignment, ID_COLUMNS, intIDAlignment) Then
@@ -2334,11 +2334,11 @@ err_Exit:
         With objRow
           ' Each row has nine fields: quoted system, ID, squelch, quoted description, time, hits
           ' and signal, then the ID and description text colours as integers.
-          strBuf = vbQuote & .Cells(0).Value & vbQuote & "," & .Cells(1).Value & "," & .Cells(2).Value _
-                 & "," & vbQuote & .Cells(3).Value & vbQuote & "," & .Cells(4).Value & "," & .Cells(5).Value _
-                 & "," & .Cells(6).Value
-          intTextColor = ColorToInt(.Cells(1).Style.ForeColor)
-          intUnIDColor = ColorToInt(.Cells(3).Style.ForeColor)
+          strBuf = vbQuote & .Cells(LIST_SYSTEM).Value & vbQuote & "," & .Cells(LIST_ID).Value & "," & .Cells(LIST_SQUELCH).Value _
+                 & "," & vbQuote & .Cells(LIST_DESC).Value & vbQuote & "," & .Cells(LIST_TIME).Value & "," & .Cells(LIST_HITS).Value _
+                 & "," & .Cells(LIST_SIGNAL).Value
+          intTextColor = ColorToInt(.Cells(LIST_ID).Style.ForeColor)
+          intUnIDColor = ColorToInt(.Cells(LIST_DESC).Style.ForeColor)
           strBuf = strBuf & "," & CStr(intTextColor) & "," & CStr(intUnIDColor)
           PrintLine(intHandle, strBuf)
         End With
@@ -2409,7 +2409,7 @@ CloseFile:
   Public Sub SetRecordMode(ByRef blnEnabled As Boolean)
     blnGlobalRecordOn = blnEnabled
     frmIDTracker.mnuRecording.Checked = blnGlobalRecordOn
-    frmIDTracker.SetRecordIndicator(IIf(blnGlobalRecordOn, 2, 0))
+    frmIDTracker.SetRecordIndicator(IIf(blnGlobalRecordOn, RECORD_OFF, 0))
     ' This takes effect mid-call: turning recording on starts it for the active channel, and
     ' turning it off stops it.
     If (intActiveSystem >= 0) And (CLng(udtActiveChannel.intID) <> 0) Then
@@ -2441,10 +2441,10 @@ CloseFile:
       blnIDListSaved = True
       With frmIDs.grdIDs
         For intRow = 0 To (.Rows.Count - 1)
-          intSystem = SysToIndex(.Rows(intRow).Cells(0).Value)
+          intSystem = SysToIndex(.Rows(intRow).Cells(LIST_SYSTEM).Value)
           If (intSystem >= 0) Then
-            intID = ConvertID(udtSystems(intSystem).intSystemType, .Rows(intRow).Cells(1).Value.ToString)
-            intSquelch = SquelchToCode(.Rows(intRow).Cells(2).Value.ToString)
+            intID = ConvertID(udtSystems(intSystem).intSystemType, .Rows(intRow).Cells(LIST_ID).Value.ToString)
+            intSquelch = SquelchToCode(.Rows(intRow).Cells(LIST_SQUELCH).Value.ToString)
             ' Row Tags are rebuilt from the visible system, ID and squelch text, so LogID can find
             ' rows that were loaded from a file.
             strIndex = FormatSystemIndex(intSystem, CUInt(intID), intSquelch)
@@ -2967,14 +2967,14 @@ CloseFile:
           Return CInt(CDbl(Mid(strBuf, 2)) * 10)
         ElseIf (Left(strBuf, 1) = "D") Then
           ' &H2000 flags a D code, so D23 gives &H2017.
-          Return (&H2000 Or CInt(Mid(strBuf, 2)))
+          Return (DCS Or CInt(Mid(strBuf, 2)))
         ElseIf (Left(strBuf, 1) = "N") Then
           ' &H1000 flags an N code whose digits are hex, so N293 gives &H1293.
-          Return (&H1000 Or CInt(Val("&H" & Mid(strBuf, 2))))
+          Return (NAC Or CInt(Val("&H" & Mid(strBuf, 2))))
         End If
       ElseIf intRadioClass = UNIDEN_IV Then
         If (Left(strBuf, 1) = "N") Then
-          Return (&H1000 Or CInt(Val("&H" & Mid(strBuf, 2))))
+          Return (NAC Or CInt(Val("&H" & Mid(strBuf, 2))))
         End If
         ' A Uniden code is the index of its text in the table loaded by LoadSquelchCodes. No match
         ' returns 0.
@@ -3003,13 +3003,13 @@ CloseFile:
     Dim strHex As String
     If intRadioClass = GRE Then
       If intSquelch > 0 Then
-        If CInt(intSquelch And &H1000) Then
+        If CInt(intSquelch And NAC) Then
           ' This is the inverse of SquelchToCode for GRE. N codes are padded to three hex digits,
           ' so &H1293 gives N293.
-          strHex = Hex(intSquelch And &HFFF)
+          strHex = Hex(intSquelch And NAC_MASK)
           strDecode = "N" & New String("0"c, 3 - strHex.Length) & strHex
-        ElseIf CInt(intSquelch And &H2000) Then
-          strDecode = "D" & CStr(intSquelch And &HFFF)
+        ElseIf CInt(intSquelch And DCS) Then
+          strDecode = "D" & CStr(intSquelch And DCS_MASK)
         Else
           ' The division yields a Double, so 885 prints as C88.5 and 1000 as C100.
           strDecode = "C" & CStr(intSquelch / 10)
@@ -3714,9 +3714,9 @@ CloseFile:
     Call SystemEdit(intSysEditIndex, intSysEditID, intSysEditSquelch)
     ' The edit request is cleared afterwards so it runs only once, and the last system is
     ' forgotten.
-    intLastSystem = -1
+    intLastSystem = NOT_SET
     intSysEditID = 0
-    intSysEditIndex = -1
+    intSysEditIndex = NOT_SET
     intSysEditSquelch = -1
     frmIDs.RefreshIDs()
     DisplayStatus(msgTracking)
