@@ -264,14 +264,14 @@ Module modSystems
         Dim strFileL As String
         Dim strFileU As String
         Dim strList As String
-        Dim intStep As String
+        Dim strStep As String
         Dim strFixName As String
 
         intFile = 0
         strFile = ""
 
-        ' intStep holds the step name shown in the error report.
-        intStep = "Initialize"
+        ' strStep holds the step name shown in the error report.
+        strStep = "Initialize"
 
         Try
 
@@ -282,12 +282,12 @@ Module modSystems
             strFileU = strUserDataPath & strFixName & ".uid"
             strFileL = strUserDataPath & strFixName & ".lo"
 
-            intStep = "Open System File"
+            strStep = "Open System File"
 
             intFile = FreeFile()
             FileOpen(intFile, strFile, OpenMode.Output)
 
-            intStep = "Write System File Header"
+            strStep = "Write System File Header"
 
             With udtSystems(intSystem)
 
@@ -331,7 +331,7 @@ Module modSystems
                 ' as a channel.
                 PrintLine(intFile, "!id,flags,hits,description,comments,color,site,CTCSS/DCS")
 
-                intStep = "Write System Data"
+                strStep = "Write System Data"
 
                 intType = .intSystemType
                 For i = 0 To .intChannels - 1
@@ -367,19 +367,19 @@ Module modSystems
                                        CodeToSquelch(.udtChannels(i).intSquelchCode))
                 Next i
 
-                intStep = "Close System File"
+                strStep = "Close System File"
 
                 FileClose(intFile)
 
                 ' A site file is written only for types above 2.
                 If (intType > SYS_CUSTOM) Then
 
-                    intStep = "Open Site File"
+                    strStep = "Open Site File"
 
                     intFile = FreeFile()
                     FileOpen(intFile, strFileS, OpenMode.Output)
 
-                    intStep = "Write Site File"
+                    strStep = "Write Site File"
 
                     With udtSystems(intSystem)
                         For i = 0 To .intSites - 1
@@ -391,7 +391,7 @@ Module modSystems
                         Next i
                     End With
 
-                    intStep = "Close Site File"
+                    strStep = "Close Site File"
 
                     FileClose(intFile)
 
@@ -399,12 +399,12 @@ Module modSystems
 
                 If udtSystems(intSystem).intUIDs <> 0 Then
 
-                    intStep = "Open Unit ID File"
+                    strStep = "Open Unit ID File"
 
                     intFile = FreeFile()
                     FileOpen(intFile, strFileU, OpenMode.Output)
 
-                    intStep = "Write Unit ID File"
+                    strStep = "Write Unit ID File"
 
                     With udtSystems(intSystem)
                         For i = 0 To .intUIDs - 1
@@ -422,18 +422,18 @@ Module modSystems
                 Else
                     ' With no unit IDs the old file is deleted; otherwise the next load would
                     ' bring the old entries back.
-                    intStep = "Kill Unit ID File"
+                    strStep = "Kill Unit ID File"
                     If FileExists(strFileU) Then Kill(strFileU)
                 End If
 
                 If udtSystems(intSystem).intLockouts <> 0 Then
 
-                    intStep = "Open Lockout File"
+                    strStep = "Open Lockout File"
 
                     intFile = FreeFile()
                     FileOpen(intFile, strFileL, OpenMode.Output)
 
-                    intStep = "Write Lockout File"
+                    strStep = "Write Lockout File"
 
                     With udtSystems(intSystem)
                         For i = 0 To .intLockouts - 1
@@ -455,7 +455,7 @@ Module modSystems
                     FileClose(intFile)
                 Else
                     ' With no lockouts the old file is deleted, for the same reason.
-                    intStep = "Kill Lockout File"
+                    strStep = "Kill Lockout File"
                     If FileExists(strFileL) Then Kill(strFileL)
                 End If
 
@@ -463,7 +463,7 @@ Module modSystems
 
         Catch ex As Exception
 
-            frmError.Display(strAppTitle, "Save Data Error - Step: " & intStep & vbCrLf &
+            frmError.Display(strAppTitle, "Save Data Error - Step: " & strStep & vbCrLf &
                              "File: " & strFile, ex, strModule, "SaveSystemFile", Nothing)
 
         End Try
@@ -797,7 +797,7 @@ Module modSystems
         Dim intFlags As Integer
         Dim intColor As Integer
         Dim intFreqID As UInteger
-        Dim intsTime As Integer
+        Dim intIndex As Integer
         Dim intSquelchCode As Integer
         Dim intHits As Integer
         Dim intFrequency As UInteger
@@ -911,12 +911,12 @@ Module modSystems
                         If (Not String.IsNullOrEmpty(strM) And (intFreqID > 0)) Then
 
                             intLimitHi = -1
-                            For intsTime = 0 To udtSystem.intSites - 1
-                                If StrComp(strM, udtSystem.udtSites(intsTime).strName, vbTextCompare) = 0 Then
-                                    intLimitHi = intsTime
+                            For intIndex = 0 To udtSystem.intSites - 1
+                                If StrComp(strM, udtSystem.udtSites(intIndex).strName, vbTextCompare) = 0 Then
+                                    intLimitHi = intIndex
                                     Exit For
                                 End If
-                            Next intsTime
+                            Next intIndex
 
                             If intLimitHi = -1 Then
                                 ReDim Preserve udtSystem.udtSites(udtSystem.intSites)
@@ -1169,12 +1169,12 @@ Module modSystems
                         ' mark the system modified, so a save rewrites the file without them.
                         If (intFreqID > 0) Then
                             intPos = -1
-                            For intsTime = 0 To udtSystem.intChannels - 1
-                                If (intFreqID = udtSystem.udtChannels(intsTime).intID) And intSquelchCode = udtSystem.udtChannels(intsTime).intSquelchCode Then
-                                    intPos = intsTime
+                            For intIndex = 0 To udtSystem.intChannels - 1
+                                If (intFreqID = udtSystem.udtChannels(intIndex).intID) And intSquelchCode = udtSystem.udtChannels(intIndex).intSquelchCode Then
+                                    intPos = intIndex
                                     Exit For
                                 End If
-                            Next intsTime
+                            Next intIndex
 
                             If intPos = -1 Then
                                 ReDim Preserve udtSystem.udtChannels(udtSystem.intChannels)
@@ -1195,16 +1195,16 @@ Module modSystems
                                 End With
 
                                 intPos = ParseLine(strSitesList, strSites, ",", False, False)
-                                For intsTime = 0 To intPos - 1
+                                For intIndex = 0 To intPos - 1
                                     For intLimitHi = 0 To udtSystem.intSites - 1
-                                        If StrComp(strSites(intsTime), udtSystem.udtSites(intLimitHi).strName, vbTextCompare) = 0 Then
+                                        If StrComp(strSites(intIndex), udtSystem.udtSites(intLimitHi).strName, vbTextCompare) = 0 Then
                                             ' Sets bit intLimitHi for each listed site whose name
                                             ' matches, ignoring case. Names with no matching site
                                             ' are dropped without notice.
                                             udtSystem.udtChannels(udtSystem.intChannels).intSites = udtSystem.udtChannels(udtSystem.intChannels).intSites Or CLng(2 ^ intLimitHi)
                                         End If
                                     Next intLimitHi
-                                Next intsTime
+                                Next intIndex
 
                                 udtSystem.intChannels = udtSystem.intChannels + 1
 
@@ -1236,13 +1236,13 @@ Module modSystems
             ' one enabled include range exists and 1 otherwise, so it has to be recomputed when
             ' ranges change.
             udtSystem.intLimitMode = 1
-            For intsTime = 0 To udtSystem.intIDLimits - 1
-                If (Not udtSystem.udtIDLimits(intsTime).blnExclude) And
-                   (udtSystem.udtIDLimits(intsTime).blnEnabled) Then
+            For intIndex = 0 To udtSystem.intIDLimits - 1
+                If (Not udtSystem.udtIDLimits(intIndex).blnExclude) And
+                   (udtSystem.udtIDLimits(intIndex).blnEnabled) Then
                     udtSystem.intLimitMode = 0
                     Exit For
                 End If
-            Next intsTime
+            Next intIndex
 
             strStep = "Open Unit ID File"
 
@@ -1283,14 +1283,14 @@ Module modSystems
 
                                 ' Fields from the third one on are talkgroups. Zero or unparsable
                                 ' values are skipped, and the list is sorted ascending.
-                                For intsTime = 2 To intPos - 1
-                                    intFreqID = CUInt(Val(strParse(intsTime)))
+                                For intIndex = 2 To intPos - 1
+                                    intFreqID = CUInt(Val(strParse(intIndex)))
                                     If intFreqID > 0 Then
                                         ReDim Preserve .intTalkGroups(.intTGCount)
                                         .intTalkGroups(.intTGCount) = CInt(intFreqID)
                                         .intTGCount = .intTGCount + 1
                                     End If
-                                Next intsTime
+                                Next intIndex
 
                                 If .intTGCount > 1 Then
                                     Array.Sort(.intTalkGroups)
@@ -1377,8 +1377,8 @@ Module modSystems
             ' Lists every ignored duplicate by ID and description.
             If intDupCount Then
                 strM = Nothing
-                For intsTime = 0 To intDupCount - 1
-                    strM = strM & strIDs(intsTime) & "  " & strChans(intsTime) & vbCrLf
+                For intIndex = 0 To intDupCount - 1
+                    strM = strM & strIDs(intIndex) & "  " & strChans(intIndex) & vbCrLf
                 Next
                 frmError.Display(strAppTitle, "Duplicate IDs Ignored." & vbCrLf &
                                  "System: " & udtSystem.strSystemName & vbCrLf &
@@ -1514,16 +1514,16 @@ Leave_Sub:
         Dim intRet As Integer
         Dim intFound As Integer = -1
         Dim strFile As String
-        Dim intChar As Integer
+        Dim intPos As Integer
 
         strFile = FixSystemName(strSystemName)
 
-        For intChar = 0 To intSystems - 1
-            If StrComp(strFile, FixSystemName(udtSystems(intChar).strSystemName), vbTextCompare) = 0 Then
-                intFound = intChar
+        For intPos = 0 To intSystems - 1
+            If StrComp(strFile, FixSystemName(udtSystems(intPos).strSystemName), vbTextCompare) = 0 Then
+                intFound = intPos
                 Exit For
             End If
-        Next intChar
+        Next intPos
 
         intRet = intFound
 
