@@ -393,7 +393,7 @@ Private Const SQUELCH_SEARCH As Short = 4
 		Dim strObjLine As String
 		Dim strHdg As String
 		Dim strWC As String
-		Dim strSQC As String
+		Dim strTag As String
 		Dim bytSQC As Byte
 		Dim intLine As Integer
 		Dim intLines As Integer
@@ -611,7 +611,7 @@ Private Const SQUELCH_SEARCH As Short = 4
                 With udtTalkObjs(intIdx)
                     lngFreq = .intID
                     intOI = .intObjectID : intScanList = .intScanList
-                    strSQC = NullTrim(.udtBaseInfo.strAlphaTag)
+                    strTag = NullTrim(.udtBaseInfo.strAlphaTag)
                     For intC = 0 To intSystems - 1
                         If udtSystems(intC).intObjectID = udtTalkObjs(intIdx).intSystem Then
                             intSys = intC : Exit For
@@ -646,7 +646,7 @@ Private Const SQUELCH_SEARCH As Short = 4
                                     ClearChannel(.udtChannels(.intChannels))
                                     With .udtChannels(.intChannels)
                                         .intID = lngFreq
-                                        .strDescription = strSQC
+                                        .strDescription = strTag
                                         .intFlags = FLAG_IDENTIFIED
                                         .intObjectID = intOI
                                         .intScanList = intScanList
@@ -921,7 +921,7 @@ ErrHandler:
         Dim scanbytes() As Byte
         Dim bytData As Byte()
         Dim bytBuf As Byte()
-        Dim udtPtr As Int16
+        Dim shtPtrWord As Int16
         Dim lngHandle As Short
         Dim intIdx As Integer
         Dim intBlock As Integer
@@ -998,15 +998,15 @@ ErrHandler:
 
         strErrStep = "Process System"
         For intIdx = 0 To EEPROM_FS_BlockCount - 1
-            intP = 0 : intBlock = intIdx : udtPtr = shtPtr(intIdx) : blnOpen = False
+            intP = 0 : intBlock = intIdx : shtPtrWord = shtPtr(intIdx) : blnOpen = False
             ' An entry of -1 (&HFFFF read as a signed 16-bit value) marks an unused block.
-            If Not udtPtr = ID_NONE Then
+            If Not shtPtrWord = ID_NONE Then
                 ' Each pointer word packs three fields. Bits 12 and up give the object type
                 ' (OBJECT_xxx), bit 11 (PTR_MASK_1ST) marks the first block of an object, and bits
                 ' 0-10 give the index of the next block. For example, &H2805 gives type 2 (trunk
                 ' system), first-block set and next block 5.
-                intMode = (udtPtr And PTR_MASK_TYPE) \ &H1000
-                intD = udtPtr And PTR_MASK_1ST : intNext = udtPtr And PTR_MASK_NEXT
+                intMode = (shtPtrWord And PTR_MASK_TYPE) \ &H1000
+                intD = shtPtrWord And PTR_MASK_1ST : intNext = shtPtrWord And PTR_MASK_NEXT
                 ' Only blocks flagged as the first block of an object start a walk. Blocks further
                 ' along a chain are reached through their predecessor and are passed over on their
                 ' own turn because their first-block bit is clear.
@@ -1027,11 +1027,11 @@ ErrHandler:
                             blnOpen = True : Exit Do
                         End If
                         intP = intP + 1
-                        udtPtr = shtPtr(intNext) : intBlock = intNext
+                        shtPtrWord = shtPtr(intNext) : intBlock = intNext
                         ' intMode is re-read on every hop, so the type bits of the chain's last
                         ' block decide which object is built.
-                        intMode = (udtPtr And PTR_MASK_TYPE) \ &H1000
-                        intD = udtPtr And PTR_MASK_1ST : intNext = udtPtr And PTR_MASK_NEXT
+                        intMode = (shtPtrWord And PTR_MASK_TYPE) \ &H1000
+                        intD = shtPtrWord And PTR_MASK_1ST : intNext = shtPtrWord And PTR_MASK_NEXT
                     Loop
                 End If
             End If
@@ -1927,14 +1927,14 @@ ErrHandler:
 	
 	Public Sub GREInitialize()
 		
-		Static blnChk As Boolean 'False
+		Static blnInitialized As Boolean 'False
         Dim intI As Integer
 
         If blnTraceMode Then frmDebug.TraceMsg("GREInitialize")
 
         ' The Static flag makes the tables and the pause timer set up only once per run, so
         ' repeated TrackGRE calls do not allocate another timer.
-        If blnChk Then Exit Sub
+        If blnInitialized Then Exit Sub
 
         intPauseTimer = AllocTimer()
 
@@ -1964,7 +1964,7 @@ ErrHandler:
             "D631", "D632", "D654", "D662", "D664", "D703", "D712", "D723", "D731", _
             "D732", "D734", "D743", "D754")
         Next
-        blnChk = True
+        blnInitialized = True
 
     End Sub
 
