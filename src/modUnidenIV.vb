@@ -573,13 +573,13 @@ TimeOut:
     ''' </summary>
     Public Function GetUnidenID(ByRef intSystem As Integer, ByRef intSite As Integer, ByRef intFrequency As UInteger, ByRef strID As String, ByRef intSquelchCode As Integer, ByRef strInfo As String) As Boolean
 
-        Dim gSiteUse As Boolean
+        Dim blnSiteUse As Boolean
         Dim strGLG As String = ""
         Dim intLength As Integer
         Dim intSystemTest As Integer
         Dim intSiteTest As Integer
         Dim blnSKIPPED As Boolean
-        Dim gRSSIOn As Boolean
+        Dim blnRSSIOn As Boolean
         Dim strParse() As String
         Dim strTempName As String
 
@@ -608,7 +608,7 @@ TimeOut:
 
                     strTempName = strParse(5)
                     blnSKIPPED = CBool(IIf(strParse(9) = "1", True, False))
-                    gRSSIOn = CBool(IIf(strParse(8) = "1", True, False))
+                    blnRSSIOn = CBool(IIf(strParse(8) = "1", True, False))
 
                     ' Types 0 to 2 are matched on the system name, and other types on a site name,
                     ' which also sets intSite. The first match wins.
@@ -653,7 +653,7 @@ TimeOut:
 
                     Next intSystemTest
 
-                    gSiteUse = False
+                    blnSiteUse = False
 
                     If intSystem >= 0 Then
 
@@ -677,12 +677,12 @@ TimeOut:
 
                             ' Frequencies below 25000000 are never counted as a hit. At or above
                             ' that, field 8 must be "1" and field 9 must not be.
-                            If intFrequency >= 25000000 Then gSiteUse = (gRSSIOn And Not blnSKIPPED)
+                            If intFrequency >= 25000000 Then blnSiteUse = (blnRSSIOn And Not blnSKIPPED)
 
                         Else
 
                             ' On the other system types, only an ID without a dot counts as a hit.
-                            If InStr(1, strID, ".") = 0 Then gSiteUse = True
+                            If InStr(1, strID, ".") = 0 Then blnSiteUse = True
 
                         End If
 
@@ -702,7 +702,7 @@ TimeOut:
 
                     ' A rejected hit resets intSystem and intFrequency, but strID, intSite,
                     ' intSquelchCode and strInfo keep what was parsed.
-                    If gSiteUse Then
+                    If blnSiteUse Then
 
                         GetUnidenID = True
 
@@ -787,7 +787,7 @@ TimeOut:
         Dim strCommand As String = ""
         Dim strResponse As String = ""
         Dim strParse() As String
-        Dim intError As Integer
+        Dim intField As Integer
         Dim intLength As Integer
 
         SetCCOutput = False
@@ -814,21 +814,21 @@ TimeOut:
 
                             ' Rebuilds the reply with a trailing comma, so "SCN,a,b,c,d" becomes
                             ' "SCN,a,b,<intMode>,d,".
-                            For intError = 0 To intLength - 1
+                            For intField = 0 To intLength - 1
 
-                                If intError > 0 Then strCommand = strCommand & ","
+                                If intField > 0 Then strCommand = strCommand & ","
 
-                                If intError = 3 Then
+                                If intField = 3 Then
 
                                     strCommand = strCommand & intMode.ToString
 
                                 Else
 
-                                    strCommand = strCommand & strParse(intError)
+                                    strCommand = strCommand & strParse(intField)
 
                                 End If
 
-                            Next intError
+                            Next intField
 
                             strCommand = strCommand & ","
 
@@ -1348,10 +1348,10 @@ TimeOut:
     ''' </summary>
     Public Function LoadUnidenIVSystems() As Boolean
 
-        Dim intError As Integer
+        Dim intIndex As Integer
         Dim intKey As Integer
         Dim strMode As String
-        Dim strDispFmt As String
+        Dim strServices As String
         Dim strResponse As String = ""
         Dim strStep As String = ""
         Dim strParse() As String
@@ -1708,9 +1708,9 @@ GetGroups:
 
                 ' Ten CSP slots are asked as 1 to 9 and then 0. Each slot that answers adds a type
                 ' 2 system after the scanner's own systems.
-                For intError = 1 To 10
+                For intIndex = 1 To 10
 
-                    strCmd = "CSP," & IIf(intError = 10, "0", CStr(intError))
+                    strCmd = "CSP," & IIf(intIndex = 10, "0", CStr(intIndex))
 
                     strStep = strCmd
 
@@ -1739,7 +1739,7 @@ GetGroups:
 
                     End If
 
-                Next intError
+                Next intIndex
 
                 ' Adds the fixed service list for this radio type, each entry as a type 1 system
                 ' with its own file name. Unlisted radio types add none.
@@ -1747,39 +1747,39 @@ GetGroups:
 
                     Case BR330T
 
-                        strDispFmt = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS,Racing,TV Broadcast,AM Broadcast,FM Broadcast,Special"
+                        strServices = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS,Racing,TV Broadcast,AM Broadcast,FM Broadcast,Special"
 
                     Case BCD396T
 
-                        strDispFmt = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS,Racing,TV Broadcast,FM Broadcast,Special"
+                        strServices = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS,Racing,TV Broadcast,FM Broadcast,Special"
 
                     Case BCT15, BCD996T
 
-                        strDispFmt = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS,Racing,TV Broadcast,FM Broadcast,Military Air,Special"
+                        strServices = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS,Racing,TV Broadcast,FM Broadcast,Military Air,Special"
 
                     Case BCT15X, BCD996XT
 
-                        strDispFmt = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS/MURS,Racing,TV Broadcast,FM Broadcast,Military Air,Special"
+                        strServices = "Quick Search,Close Call,Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS/MURS,Racing,TV Broadcast,FM Broadcast,Military Air,Special"
 
                     Case BC346XT
 
-                        strDispFmt = "Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS/MURS,Racing,FM Broadcast,Special,Close Call"
+                        strServices = "Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS/MURS,Racing,FM Broadcast,Special,Close Call"
 
                     Case BCD396XT
 
-                        strDispFmt = "Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS/MURS,Racing,FM Broadcast,Military Air,Special,Close Call"
+                        strServices = "Public Safety,News,HAM Radio,Marine,Railroad,Air,CB Radio,FRS/GMRS/MURS,Racing,FM Broadcast,Military Air,Special,Close Call"
 
                     Case Else
 
-                        strDispFmt = ""
+                        strServices = ""
 
                 End Select
 
-                intLength = ParseLine(strDispFmt, strParse, ",", False, False)
+                intLength = ParseLine(strServices, strParse, ",", False, False)
 
-                For intError = 0 To intLength - 1
+                For intIndex = 0 To intLength - 1
 
-                    strType = strParse(intError)
+                    strType = strParse(intIndex)
 
                     ReDim Preserve udtSystems(intSystems)
 
@@ -1797,7 +1797,7 @@ GetGroups:
 
                     intSystems = intSystems + 1
 
-                Next intError
+                Next intIndex
 
                 ' Leaves the program mode entered by PRG above. Its reply is not checked.
                 strCmd = "EPG"
@@ -1962,7 +1962,7 @@ HardCodedSystems:
 
         ' Holds the volume between the set and restore calls. A value of 0 means none was read, so
         ' nothing is restored.
-        Static intCmd As Integer
+        Static intSavedVolume As Integer
 
         Dim strResponse As String = ""
         Dim intLength As Integer
@@ -1974,7 +1974,7 @@ HardCodedSystems:
 
         If blnSet Then
 
-            intCmd = 0
+            intSavedVolume = 0
 
             ' The cap is written back to intRecordLevel, so a level of 20 on a radio with maximum
             ' 15 stays 15 afterwards.
@@ -1986,7 +1986,7 @@ HardCodedSystems:
 
                 If intLength >= 2 Then
 
-                    If IsNumeric(strParse(1)) Then intCmd = CInt(Val(strParse(1)))
+                    If IsNumeric(strParse(1)) Then intSavedVolume = CInt(Val(strParse(1)))
 
                 End If
 
@@ -1996,7 +1996,7 @@ HardCodedSystems:
 
         Else
 
-            If intCmd > 0 Then BCSendIV("VOL," & intCmd, strResponse)
+            If intSavedVolume > 0 Then BCSendIV("VOL," & intSavedVolume, strResponse)
 
         End If
 
