@@ -374,7 +374,7 @@ Module modRecord
         Dim lngChannels As Integer
         Dim lngBytesPerSec As Integer
         Dim lngBlockAlign As Integer
-        Dim lngBitsPerSec As Integer
+        Dim lngBitsPerSample As Integer
 		
 		'==========================================
 		blnNewFile = False
@@ -400,11 +400,11 @@ Module modRecord
 
 			'==========================================================
 
-            lngBitsPerSec = 8 ' make this a constant so we can avoid parameterising it later (besides high quality takes proc and memory).
+            lngBitsPerSample = 8 ' make this a constant so we can avoid parameterising it later (besides high quality takes proc and memory).
 			lngChannels = 1 'change me to 2 for stereo, bu there's no swapping, etc...so fer nuff :-)
             ' With 1 channel at 8 bits this gives 1 byte per block. The "/" division yields a
             ' floating value, which is converted back to Integer on assignment.
-            lngBlockAlign = lngChannels * lngBitsPerSec / 8
+            lngBlockAlign = lngChannels * lngBitsPerSample / 8
 
             ' At 1 byte per block the byte rate equals the sample rate. For example, 11025 samples
             ' per second gives 11025 bytes per second.
@@ -469,7 +469,7 @@ Module modRecord
                 udtDevice.nBlockAlign = lngBlockAlign
                 udtDevice.nChannels = lngChannels
                 udtDevice.nSamplesPerSec = intSampleRate
-                udtDevice.wBitsPerSample = lngBitsPerSec
+                udtDevice.wBitsPerSample = lngBitsPerSample
                 udtDevice.wFormatTag = WAVE_FORMAT_PCM
                 ' Format settings are applied only to a new file. A file that already has data
                 ' keeps the format stored in its header.
@@ -772,8 +772,8 @@ RS_ERROR:
             udtDetails.cbStruct = System.Runtime.InteropServices.Marshal.SizeOf(udtDetails)
             udtDetails.cbDetails = System.Runtime.InteropServices.Marshal.SizeOf(udtDetailsValue)
 			
-            Dim m_ptrDetails As IntPtr = System.Runtime.InteropServices.Marshal.AllocHGlobal(System.Runtime.InteropServices.Marshal.SizeOf(udtDetailsValue))
-            udtDetails.paDetails = m_ptrDetails
+            Dim ptrDetails As IntPtr = System.Runtime.InteropServices.Marshal.AllocHGlobal(System.Runtime.InteropServices.Marshal.SizeOf(udtDetailsValue))
+            udtDetails.paDetails = ptrDetails
             udtDetails.cChannels = 1
 
             CopyPtrFromStruct(udtDetails.paDetails, udtDetailsValue, System.Runtime.InteropServices.Marshal.SizeOf(udtDetailsValue))
@@ -788,7 +788,7 @@ RS_ERROR:
                 GetVolume = True
             End If
 			
-			System.Runtime.InteropServices.Marshal.FreeHGlobal(m_ptrDetails)
+			System.Runtime.InteropServices.Marshal.FreeHGlobal(ptrDetails)
 
         Catch ex As Exception
             frmDebug.DisplayError("Get Volume Error", "", ex, strModule, "GetVolume", False)
@@ -1274,8 +1274,8 @@ RS_ERROR:
         Dim i As Integer
         Dim objArray() As String = Nothing
         Dim strDate As String
-        Dim zWav As String
-        Dim zIdx As String
+        Dim strWAVName As String
+        Dim strIDXName As String
         Dim dtmReturn As DateTime
         Dim strLine As String
 
@@ -1283,15 +1283,15 @@ RS_ERROR:
 
         Try
 
-            zWav = strPath & strAudioName & ".wav"
-            zIdx = strPath & strAudioName & ".idx"
+            strWAVName = strPath & strAudioName & ".wav"
+            strIDXName = strPath & strAudioName & ".idx"
 
             ' Both files must exist. Otherwise DATE_ZERO is returned and NewAudioFile renames
             ' nothing.
-            If FileExists(zWav) And FileExists(zIdx) Then
+            If FileExists(strWAVName) And FileExists(strIDXName) Then
                 ' Make sure to process the IDX BEFORE the WAV in-case the WAV is NOT empty but the IDX EMPTY..
                 intFileNumber = FreeFile()
-                FileOpen(intFileNumber, zIdx, OpenMode.Input)
+                FileOpen(intFileNumber, strIDXName, OpenMode.Input)
 
                 Do While Not EOF(intFileNumber)
                     strLine = LineInput(intFileNumber) 'read line-by-line
