@@ -36,7 +36,7 @@ Module modDataGrid
 		' Parameters:   objGrid         - (Input) The grid object
 		'               intColumn       - (Input) Column to adjust
 		'*************************************************************************************************
-		Dim intGridWidth As Integer
+		Dim intCol As Integer
 		Dim intColIndex As Integer
 		Dim intToFit As Integer
 		Dim intWidth As Integer = 0
@@ -61,15 +61,15 @@ Module modDataGrid
 		Next objCtlVScroll
 		
 		With objGrid
-			For intGridWidth = 0 To .Columns.Count - 1
-				If .Columns(intGridWidth).Visible = True Then
-					If intGridWidth = intColumn Then
-						intColIndex = intGridWidth
+			For intCol = 0 To .Columns.Count - 1
+				If .Columns(intCol).Visible = True Then
+					If intCol = intColumn Then
+						intColIndex = intCol
 					Else
-						intWidth = intWidth + .Columns(intGridWidth).Width
+						intWidth = intWidth + .Columns(intCol).Width
 					End If
 				End If
-			Next intGridWidth
+			Next intCol
 			
 			' If the column is hidden or out of range, nothing changes. Example: a client width of
 			' 500, other columns of 300 and a scroll bar of 17 give 500 - (300 + 17 + 3) = 180.
@@ -89,7 +89,7 @@ Module modDataGrid
         '
         ' Parameters:   objGrid         - (Input) The grid object
         '*************************************************************************************************
-        Dim intGridWidth As Integer
+        Dim intCol As Integer
         Dim intColIndex As Integer
         Dim intToFit As Integer
         Dim intWidth As Integer = 0
@@ -114,18 +114,18 @@ Module modDataGrid
         With objGrid
             ' The last visible column by index is the one that gets stretched. Only visible
             ' columns before it are summed.
-            For intGridWidth = 0 To .Columns.Count - 1
-                If .Columns(intGridWidth).Visible = True Then
-                    intColIndex = intGridWidth
+            For intCol = 0 To .Columns.Count - 1
+                If .Columns(intCol).Visible = True Then
+                    intColIndex = intCol
                 End If
-            Next intGridWidth
+            Next intCol
 
             If intColIndex >= 0 Then
-                For intGridWidth = 0 To intColIndex - 1
-                    If .Columns(intGridWidth).Visible = True Then
-                        intWidth = intWidth + .Columns(intGridWidth).Width
+                For intCol = 0 To intColIndex - 1
+                    If .Columns(intCol).Visible = True Then
+                        intWidth = intWidth + .Columns(intCol).Width
                     End If
-                Next intGridWidth
+                Next intCol
 
                 intToFit = .ClientSize.Width - (intWidth + intVScrWidth + 3)
                 If intToFit > 0 Then .Columns(intColIndex).Width = intToFit
@@ -233,7 +233,7 @@ Module modDataGrid
 		Dim i As Integer
 		Dim j As Integer
 		Dim intInc As Integer
-		Dim intIII As Integer
+		Dim intRow As Integer
 		
 		If udtSelection.intSelectCount < 2 Then Exit Sub
 		
@@ -249,15 +249,15 @@ Module modDataGrid
 			Do 
 				intInc = intInc \ 3
 				For i = intInc To udtSelection.intSelectCount - 1
-					intIII = udtSelection.intSelectedRows(i)
+					intRow = udtSelection.intSelectedRows(i)
 					j = i
-					While udtSelection.intSelectedRows(j - intInc) > intIII
+					While udtSelection.intSelectedRows(j - intInc) > intRow
 						udtSelection.intSelectedRows(j) = udtSelection.intSelectedRows(j - intInc)
 						j = j - intInc
 						' This stops the walk before an index below zero is read.
 						If j - intInc < 0 Then Exit While
 					End While
-					udtSelection.intSelectedRows(j) = intIII
+					udtSelection.intSelectedRows(j) = intRow
 				Next i
 			Loop Until intInc = 1
 			

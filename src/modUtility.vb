@@ -87,21 +87,21 @@ Module modUtility
         ' Date       Version Reason
         ' 10/01/04   1.5.0   New for support of VB6 to VB.Net
         '
-        Dim intRed As Integer, intGreen As Integer
+        Dim intBlue As Integer, intGreen As Integer
 
         Try
-            Dim intVB As Integer
+            Dim intRed As Integer
             Dim strHex As String
 
             strHex = "000000" & Hex(intColor)
             ' Only the low 24 bits are kept, so any top byte in intColor is dropped. Hex of a
             ' negative value also reduces to six digits here.
             strHex = Right(strHex, 6)
-            intRed = CInt("&H" & Mid(strHex, 1, 2))
+            intBlue = CInt("&H" & Mid(strHex, 1, 2))
             intGreen = CInt("&H" & Mid(strHex, 3, 2))
-            intVB = CInt("&H" & Mid(strHex, 5, 2))
+            intRed = CInt("&H" & Mid(strHex, 5, 2))
             ' The sum stays within Integer. The largest result is &HFF000000 + &HFFFFFF = -1.
-            RGBToARGB = &HFF000000 + intVB * 65536 + intGreen * 256 + intRed ' Solid alpha level
+            RGBToARGB = &HFF000000 + intRed * 65536 + intGreen * 256 + intBlue ' Solid alpha level
         Catch ex As Exception
             ' Any conversion failure returns 0, which is a fully transparent black.
             RGBToARGB = 0
@@ -949,17 +949,17 @@ ListSelectDone:
         ' 09/30/08   1.1.10  Add guard routine
 
         Try
-            Dim strDefault As String
+            Dim blnDefault As Boolean
 
             If String.IsNullOrEmpty(strSoundFile) Then
-                strDefault = True
+                blnDefault = True
             ElseIf FileExists(strSoundFile) Then
-                strDefault = False
+                blnDefault = False
             Else
-                strDefault = True
+                blnDefault = True
             End If
 
-            If strDefault Then
+            If blnDefault Then
                 My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Exclamation)
             Else
                 My.Computer.Audio.Play(strSoundFile, AudioPlayMode.Background)
