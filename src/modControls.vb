@@ -58,7 +58,7 @@ Module modControls
 						Else
 							blnFirst = False
 						End If
-						sb.Append(CType(objGrid.Columns(j).HeaderText, String))
+						sb.Append(objGrid.Columns(j).HeaderText)
 					End If
 				Next
 				sb.Append(ControlChars.CrLf)

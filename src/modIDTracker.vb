@@ -2085,7 +2085,7 @@ err_Exit:
 
         'Log ID and Frequency changes
         If blnGlobalLoggingOn And _
-           (udtActiveChannel.intFlags And CInt(.intLogMode)) Then
+           (udtActiveChannel.intFlags And .intLogMode) Then
           ' A line is written only when the channel flags share a bit with the system's log mode.
           ' Example: log mode 5 (unidentified and priority) with an identified channel (flags 2)
           ' gives 0, so nothing is written.
@@ -2672,7 +2672,7 @@ CloseFile:
     Dim intFile As Integer
     Try
       If Not FileExists(strSystemFile) Then Return ""
-      intFile = CInt(FreeFile())
+      intFile = FreeFile()
       FileOpen(intFile, strSystemFile, OpenMode.Input)
       While (Not EOF(intFile))
         strLine = Trim(LineInput(intFile))
@@ -3509,11 +3509,11 @@ CloseFile:
     Try
 
       'Get last file date
-      If CBool(blnSingleAudio) Then
+      If blnSingleAudio Then
         ' The date checked depends on how the file is shared: one global file, one per system or
         ' one per channel.
         dtmLastDate = dtmSingleAudioDate
-      ElseIf CBool(udtSystems(intSystem).blnSingleAudio) Then
+      ElseIf udtSystems(intSystem).blnSingleAudio Then
         dtmLastDate = udtSystems(intSystem).dtmAudioDate
       Else
         dtmLastDate = udtChannel.dtmAudioDate
