@@ -1765,7 +1765,6 @@ ErrHandler:
     Public Function GRESendKey(ByRef intCode As Integer) As Boolean
 
         Dim bytCmd() As Byte
-		Dim blnFound As Boolean
 		
         If blnTraceMode Then frmDebug.TraceMsg("GRESendKey")
 		
@@ -1774,9 +1773,7 @@ ErrHandler:
         ' CByte raises an overflow error for codes outside 0-255. There is no handler here, so the
         ' error reaches the caller.
         bytCmd(1) = CByte(intCode)
-        blnFound = GRESendCommand(bytCmd)
-
-        GRESendKey = blnFound
+        GRESendKey = GRESendCommand(bytCmd)
 
     End Function
 	

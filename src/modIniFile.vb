@@ -28,12 +28,10 @@ Module modIniFile
 		'************************************************************************************************
 		Dim lngResult As Integer
 		Dim strBuffer As String
-		Dim strResult As String
 		
 		strBuffer = StrDup(lngSize, vbNullChar)
 		lngResult = NativeMethods.GetPrivateProfileString(strSection, strIniName, strDefault, strBuffer, lngSize, strFile)
-		strResult = NullTrim(strBuffer)
-		ReadIniString = strResult
+		ReadIniString = NullTrim(strBuffer)
 		
 	End Function
 	
@@ -51,12 +49,10 @@ Module modIniFile
 		'RETURNS:		Nothing
 		'************************************************************************************************
 		Dim lngResult As Integer
-		Dim strResult As String
 		
 		' Leading and trailing spaces are trimmed, so such values never round-trip. A Nothing
 		' value becomes an empty string, so this writes an empty value and never deletes the key.
-		strResult = Trim(strData)
-		lngResult = NativeMethods.WritePrivateProfileString(strSection, strIniName, strResult, strIniFile)
+		lngResult = NativeMethods.WritePrivateProfileString(strSection, strIniName, Trim(strData), strIniFile)
 		
 	End Sub
 	
@@ -115,11 +111,9 @@ Module modIniFile
 		'RETURNS:			Nothing
 		'************************************************************************************************
 		Dim lngResult As Integer
-		Dim strResult As String
 		
 		' Stored as "1" or "0" so that ReadIniBoolean reads it back through Val.
-		strResult = IIf(blnValue, "1", "0")
-		lngResult = NativeMethods.WritePrivateProfileString(strSection, strIniName, strResult, strFile)
+		lngResult = NativeMethods.WritePrivateProfileString(strSection, strIniName, IIf(blnValue, "1", "0"), strFile)
 		
 	End Sub
 	
@@ -137,10 +131,8 @@ Module modIniFile
 		'RETURNS:		Nothing
 		'************************************************************************************************
 		Dim lngResult As Integer
-		Dim strResult As String
 		
-		strResult = CStr(intValue)
-		lngResult = NativeMethods.WritePrivateProfileString(strSection, strIniName, strResult, strFile)
+		lngResult = NativeMethods.WritePrivateProfileString(strSection, strIniName, CStr(intValue), strFile)
 		
 	End Sub
 	
@@ -160,7 +152,6 @@ Module modIniFile
 		'************************************************************************************************
 		Dim lngResult As Integer
 		Dim intResult As Integer
-		Dim blnResult As Boolean
 		Dim strBuffer As String
 		Dim strDefault As String
 		
@@ -170,8 +161,7 @@ Module modIniFile
 		' Val reads only a leading number, so "true" or "yes" reads as 0 (False). A key that is
 		' present but not numeric gives False, not the default.
 		intResult = Val(NullTrim(strBuffer))
-		blnResult = IIf((intResult = 0), False, True)
-		ReadIniBoolean = blnResult
+		ReadIniBoolean = IIf((intResult = 0), False, True)
 		
 	End Function
 	
@@ -188,7 +178,6 @@ Module modIniFile
 		'RETURNS:		Value of the key
 		'************************************************************************************************
 		Dim lngResult As Integer
-		Dim intResult As Integer
 		Dim strBuffer As String
 		Dim strDefault As String
 		
@@ -198,8 +187,7 @@ Module modIniFile
 		' Val stops at the first character that is not part of a number: "12abc" gives 12, and
 		' "abc" gives 0 instead of the default. The Double result is rounded to Integer with
 		' banker's rounding ("2.5" gives 2, "3.5" gives 4). Values beyond the Integer range throw.
-		intResult = Val(NullTrim(strBuffer))
-		ReadIniValue = intResult
+		ReadIniValue = Val(NullTrim(strBuffer))
 		
 	End Function
 	
@@ -220,7 +208,6 @@ Module modIniFile
 		Dim lngResult As Integer
 		Dim intCount As Integer
 		Dim intValCount As Integer
-		Dim intReturnedValues As Integer
 		Dim index As Integer
 		Dim strBuffer As String
 		Dim strDefault As String
@@ -249,8 +236,7 @@ Module modIniFile
 			End If
 		Next index
 		
-		intReturnedValues = intCount
-		ReadIniValueArray = intReturnedValues
+		ReadIniValueArray = intCount
 		
 	End Function
 	

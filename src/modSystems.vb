@@ -1478,7 +1478,6 @@ Leave_Sub:
     ''' Matches the system name ignoring case, and returns -1 when none matches.
     ''' </summary>
     Public Function SysToIndex(ByRef strSystemName As String) As Integer
-        Dim intRet As Integer
         Dim intFound As Integer = -1
         Dim strFile As String
         Dim intPos As Integer
@@ -1500,9 +1499,7 @@ Leave_Sub:
             Next intPos
         End If
 
-        intRet = intFound
-
-        Return intRet
+        Return intFound
 
     End Function
 
@@ -1511,7 +1508,6 @@ Leave_Sub:
     ''' given one, even when the display names differ.
     ''' </summary>
     Public Function SysToIndexFix(ByRef strSystemName As String) As Integer
-        Dim intRet As Integer
         Dim intFound As Integer = -1
         Dim strFile As String
         Dim intPos As Integer
@@ -1525,9 +1521,7 @@ Leave_Sub:
             End If
         Next intPos
 
-        intRet = intFound
-
-        Return intRet
+        Return intFound
 
     End Function
 
