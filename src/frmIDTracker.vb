@@ -162,7 +162,7 @@ Friend Class frmIDTracker
         ' key 90. Every key from 0 to 99 appears exactly once, and KeyToIndex relies on that.
         For intIndex = 0 To 99
             With udtSysIndicators(intIndex)
-                .intMode = 0
+                .intMode = SYSIND_OFF
                 .intCtrlIndex = AddSysIndicator(intIndex)
                 .blnVisible = False
                 If intIndex Mod 10 < 9 Then
@@ -232,9 +232,9 @@ Friend Class frmIDTracker
         If intKey < 0 Or intKey >= intSystems Then Exit Sub
 
         If intRadioClass = GRE Then
-            ' For this class, keys 10 and up are sent as the &H68 code followed by the code for
-            ' the last digit. A key digit of 0 becomes code 10. For example, key 13 sends &H68
-            ' then 3, and key 10 sends &H68 then 10.
+            ' For this class, keys 10 and up are sent as CODE_FUNC followed by the code for
+            ' the last digit. A key digit of 0 becomes code 10. For example, key 13 sends CODE_FUNC
+            ' then 3, and key 10 sends CODE_FUNC then 10.
             If intQuickKey < 10 Then
                 blnOverflow = False
             Else
@@ -243,23 +243,23 @@ Friend Class frmIDTracker
             End If
             Select Case intQuickKey
                 Case 1
-                    intCode = 1
+                    intCode = CODE_1
                 Case 2
-                    intCode = 2
+                    intCode = CODE_2
                 Case 3
-                    intCode = 3
+                    intCode = CODE_3
                 Case 4
-                    intCode = 4
+                    intCode = CODE_4
                 Case 5
-                    intCode = 5
+                    intCode = CODE_5
                 Case 6
-                    intCode = 6
+                    intCode = CODE_6
                 Case 7
-                    intCode = 7
+                    intCode = CODE_7
                 Case 8
-                    intCode = 8
+                    intCode = CODE_8
                 Case 9
-                    intCode = 9
+                    intCode = CODE_9
                 Case 0
                     intCode = CODE_0
             End Select
@@ -1258,7 +1258,7 @@ Friend Class frmIDTracker
             End If
             If intSystem >= 0 And intSystem < intSystems Then
                 ' The record mark shows only when the mapped system's record mode is nonzero.
-                blnRecord = CBool(IIf(udtSystems(intSystem).intRecordMode <> 0, True, False))
+                blnRecord = CBool(IIf(udtSystems(intSystem).intRecordMode <> RECORD_NONE, True, False))
             End If
 
             With pbDraw

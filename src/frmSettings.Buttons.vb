@@ -85,7 +85,7 @@ Partial Friend Class frmSettings
         ' ahead of this check.
         If cboRadio.SelectedIndex < 0 Then Exit Sub
 
-        ' Each item must be a ListItem whose Data converts to Integer, or CType throws here.
+        ' Each item must be a ListItem, or CType throws here.
         intType = CType(cboRadio.SelectedItem, ListItem).Data
         intClass = GetRadioClass(intType)
 

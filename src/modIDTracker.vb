@@ -3003,12 +3003,12 @@ CloseFile:
     Dim strHex As String
     If intRadioClass = GRE Then
       If intSquelch > 0 Then
-        If CInt(intSquelch And NAC) Then
+        If intSquelch And NAC Then
           ' This is the inverse of SquelchToCode for GRE. N codes are padded to three hex digits,
           ' so &H1293 gives N293.
           strHex = Hex(intSquelch And NAC_MASK)
           strDecode = "N" & New String("0"c, 3 - strHex.Length) & strHex
-        ElseIf CInt(intSquelch And DCS) Then
+        ElseIf intSquelch And DCS Then
           strDecode = "D" & CStr(intSquelch And DCS_MASK)
         Else
           ' The division yields a Double, so 885 prints as C88.5 and 1000 as C100.
@@ -3018,7 +3018,7 @@ CloseFile:
     ElseIf intRadioClass = UNIDEN_IV Then
       If (intSquelch >= 0) And (intSquelch < 256) Then
         strDecode = strSQLCodes1(intSquelch)
-      ElseIf CInt(intSquelch And NAC_MASK) Then
+      ElseIf intSquelch And NAC_MASK Then
         strHex = Hex(intSquelch And NAC_MASK)
         strDecode = "N" & New String("0"c, 3 - strHex.Length) & strHex
       End If

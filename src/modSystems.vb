@@ -510,7 +510,7 @@ Module modSystems
             .blnSelected = True
             .strSystemName = ""
             .strSystemFile = ""
-            .intSystemType = 0
+            .intSystemType = SYS_CONV
             .intAlerts = 0
             .blnModified = False
             .blnAutoLockout = False
@@ -906,7 +906,7 @@ Module modSystems
                         ' Each site file line adds one frequency, given in MHz, to the named site.
                         ' A new name creates a site with quick key -1. Lines with an empty name or
                         ' a zero frequency are skipped.
-                        intFreqID = CUInt(Val(strParse(1)) * 1000000)
+                        intFreqID = CUInt(Val(strParse(1)) * MHZ)
 
                         If (Not String.IsNullOrEmpty(strM) And (intFreqID > 0)) Then
 
@@ -1098,7 +1098,7 @@ Module modSystems
                                 ' The file holds frequencies in MHz and memory holds Hz, so
                                 ' "851.0125" becomes 851012500. Val always reads a period as the
                                 ' decimal point, whatever the regional settings.
-                                intFrequency = CUInt(Val(strParse(0)) * 1000000)
+                                intFrequency = CUInt(Val(strParse(0)) * MHZ)
                                 intFreqID = intFrequency
                             Else
                                 intFreqID = ConvertID(intNewType, strParse(0))
@@ -1334,7 +1334,7 @@ Module modSystems
                     If intPos >= 4 Then
 
                         If intNewType <= SYS_CUSTOM Then
-                            intFreqID = CUInt(Val(strParse(0)) * 1000000)
+                            intFreqID = CUInt(Val(strParse(0)) * MHZ)
                         Else
                             intFreqID = ConvertID(intNewType, strParse(0))
                         End If
