@@ -883,7 +883,6 @@ GetOut:
 		strXML = strHTML
 		
 		objReader.Close()
-		objWriter.Close()
 		
 	End Function
 	
