@@ -306,9 +306,9 @@ TRACK_START:
                     intActiveBank = GetActiveBankIII(intMode)
 
                     ' Bank numbers are 1-based, and limit banks are offset by MOTO_HOLD. For
-                    ' example, limit bank A is 11 and uses udtBanks(10). Only numbers 1-19 are
+                    ' example, limit bank A is 11 and uses udtBanks(10). Only numbers 1-20 are
                     ' looked up.
-                    If intActiveBank > 0 And intActiveBank < LTR_MANUAL Then
+                    If intActiveBank > 0 And intActiveBank <= LTR_MANUAL Then
                         intOwnerIndex = udtBanks(intActiveBank - 1).intSystemIndex
                         intItem = udtBanks(intActiveBank - 1).intType
                         ' When blnConv is set, the ID comes from the scanner's ID notices.
