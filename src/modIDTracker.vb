@@ -1319,7 +1319,7 @@ err_Exit:
 
       ' When the system does not track squelch, every code collapses to 0, so all squelch variants
       ' of an ID share one channel record.
-      If Not (udtSystems(intSystem).blnTrackSquelch) Then intSquelchCode = 0
+      If intSystem >= 0 AndAlso Not (udtSystems(intSystem).blnTrackSquelch) Then intSquelchCode = 0
 
       'Catch ID set with no system. (No system defined)
       If intSystem < 0 Then
@@ -3584,8 +3584,8 @@ CloseFile:
             frmDebug.MsgWrite("Audio File Loaded for Play Back: " & strAudioName & " not recorded.", "")
           Else
             'Insert audio file/folder rollover code
-            If Not (blnAudioRollover) Then CheckAudioDate(intActiveSystem, strAudioName, udtActiveChannel)
-            ' CheckAudioDate runs only when blnAudioRollover is False, and always before the file
+            If blnAudioRollover Then CheckAudioDate(intActiveSystem, strAudioName, udtActiveChannel)
+            ' CheckAudioDate runs only when blnAudioRollover is True, and always before the file
             ' is opened.
             RecordStart(strAudioName)
           End If
