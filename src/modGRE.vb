@@ -1494,7 +1494,7 @@ ErrHandler:
                         intObjectID = CInt(Val(Mid(strLine1, 4, 4)))
                         intID = CUInt(ObjectToTrackID(intObjectID, intSys, intSQC))
                         If intID = 0 Then
-                            If Left(strLine3, 4) = "*ID:" Or Left(strLine3, 4) = "*PC:" Then
+                            If intSys >= 0 AndAlso (Left(strLine3, 4) = "*ID:" Or Left(strLine3, 4) = "*PC:") Then
                                 strID = Trim(Mid(strLine3, 6))
                                 intID = ConvertID(udtSystems(intSys).intSystemType, strID)
                                 If intID < 0 And intSys = intLastSystem Then
