@@ -933,7 +933,7 @@ GetOut:
 			End If
 			
 			'  Get Web URL
-			strURL = ReadIniString(strIniFile, iSecSettings, iVarURL, "http://api.radioreference.com/soap2/index.php", 256)
+			strURL = ReadIniString(strIniFile, iSecSettings, iVarURL, "https://api.radioreference.com/soap2/index.php", 256)
 			
 			'  Get User Info
 			txtUsername.Text = ReadIniString(strIniFile, iSecSettings, iVarUsername, "", 32)
