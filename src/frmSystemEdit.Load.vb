@@ -42,7 +42,7 @@ Partial Friend Class frmSystemEdit
                 ' range is already 0 to 0 will look marked to the compress loop below.
                 For i = 0 To .Items.Count - 1
                     If .GetSelected(i) Then
-                        Dim intKey As Integer = CType(lstIDLimits.SelectedItem, ListItem).Data
+                        Dim intKey As Integer = CType(.Items(i), ListItem).Data
                         udtEditSys.udtIDLimits(intKey).intLo = 0
                         udtEditSys.udtIDLimits(intKey).intHi = 0
                     End If
@@ -470,7 +470,7 @@ Partial Friend Class frmSystemEdit
         'save form position
         FormSavePosition(Me)
 
-        ' SaveCheck returns False only when the user picks Cancel.
+        ' SaveCheck returns False when the user picks Cancel or the save fails.
         If Not SaveCheck() Then
 
             'they do not want to save changes
@@ -503,12 +503,12 @@ Partial Friend Class frmSystemEdit
                 ' Returning here leaves blnModified set, so the next check will prompt again.
                 Return False
             ElseIf intAns = MsgBoxResult.Yes Then
-                'if yes, resave the file
-                SaveSystem()
+                'if yes, resave the file; a failed save keeps the changes and the form
+                If Not SaveSystem() Then Return False
             End If
         End If
-        ' The flag is cleared after Yes or No, so choosing No discards the pending changes for
-        ' later checks.
+        ' The flag is cleared after a saved Yes or No, so choosing No discards the pending changes
+        ' for later checks.
         blnModified = False
 
     End Function
