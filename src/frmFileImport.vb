@@ -113,6 +113,7 @@ Friend Class frmFileImport
             objColumn.HeaderText = FieldToText(FIELD_NONE)
             objColumn.Tag = FIELD_NONE
             objColumn = Nothing
+            udtConfig.udtColumns(intColumn).intField = FIELD_NONE
         Else
             ' Setting this type can only be set one column
             With grdImport
@@ -161,16 +162,10 @@ Friend Class frmFileImport
 
         Dim i As Integer
         Dim strBuffer As String
+        Dim intFileType As Integer = udtConfig.intFileType
 
         'Set the title for the configuration 
         mnuConfiguration.Text = "Configuration: " & IIf(String.IsNullOrEmpty(udtConfig.strName), "Undefined", udtConfig.strName)
-
-        'Set controls based on file type
-        If udtConfig.intFileType = FIXED Then
-            optFixed.Checked = True
-        Else
-            optDelimited.Checked = True
-        End If
 
         'Set the delimeters
         strBuffer = udtConfig.strDelimeters
@@ -193,8 +188,8 @@ Friend Class frmFileImport
 
             If InStr(strBuffer, ",") = 0 And InStr(strBuffer, ";") = 0 And InStr(strBuffer, vbTab) = 0 Then
                 'If no common delimiters, put string into the Other setting
-                chkOther.Checked = True
                 txtOther.Text = strBuffer
+                chkOther.Checked = True
             Else
                 'It is the common tokens. Enable the correct buttons
                 For i = 1 To strBuffer.Length
@@ -211,6 +206,14 @@ Friend Class frmFileImport
                 Next i
             End If
 
+        End If
+
+        ' Set controls based on file type. This comes after the delimiter boxes, because each box
+        ' change runs SetDelimiters, which selects delimited and sets udtConfig.intFileType so.
+        If intFileType = FIXED Then
+            optFixed.Checked = True
+        Else
+            optDelimited.Checked = True
         End If
 
     End Sub
@@ -825,7 +828,9 @@ Friend Class frmFileImport
                     ' block after the loop writes it again into the same slot and does the
                     ' counting. Example: widths 3 and 3 on "ABCDEF" end with "DEF" in slot 1 and a
                     ' count of 2.
-                    If strBuffer.Length <= intW Then
+                    ' A last column of width 0 takes the rest the same way, so a redraw does not
+                    ' add another column after it.
+                    If strBuffer.Length <= intW Or (intW = 0 And i = k) Then
                         strTokens(intCount) = strBuffer
                         Exit For
                     Else
@@ -994,9 +999,9 @@ Friend Class frmFileImport
         If String.IsNullOrEmpty(udtConfig.strName) Then
             mnuSaveConfigAs_Click(sender, e)
         Else
-            ' Saves into the folder held in strImportPath. Save As sets that to the folder of the
-            ' file it wrote.
-            strFile = NormalizePath(strImportPath) & udtConfig.strName & ".icf"
+            ' Saves into the folder held in strConfigPath. Open and Save As set that to the folder
+            ' of the file they read or wrote.
+            strFile = NormalizePath(strConfigPath) & udtConfig.strName & ".icf"
             SaveConfiguration(udtConfig.strName, strFile)
         End If
 
@@ -1016,9 +1021,9 @@ Friend Class frmFileImport
             Exit Sub
         End If
 
-        ' Besides splitting, this points strImportPath at the chosen folder, which the import file
-        ' dialog and a later plain Save also use.
-        SplitPath(strResult, strImportPath, strName, strFile)
+        ' Besides splitting, this points strConfigPath at the chosen folder, which the configuration
+        ' dialogs and a later plain Save also use.
+        SplitPath(strResult, strConfigPath, strName, strFile)
         SaveConfiguration(strName, strResult)
 
     End Sub
@@ -1053,8 +1058,8 @@ Friend Class frmFileImport
             udtFileImport.intChannels = 0
             udtFileImport.udtChannels = Nothing
 
-            'Set the column associations
-            For i = 0 To udtConfig.intColumns - 1
+            'Set the column associations for the columns the grid holds
+            For i = 0 To Math.Min(udtConfig.intColumns, grdImport.Columns.Count) - 1
                 Select Case udtConfig.udtColumns(i).intField
                     Case FIELD_ID
                         intID = i
