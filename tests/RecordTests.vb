@@ -231,6 +231,28 @@ Public Class RecordTests
         Assert.Equal(2, File.ReadAllLines(strFolder & "Metro Trunk-01616#20240302-080509.idx").Length)
     End Sub
 
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub ACallRecordedOnALaterDayRollsTheFileOverOnlyWithAudioFileRollover(ByVal blnRollover As Boolean)
+        WriteSilence("Metro Trunk-01616", 1)
+        File.WriteAllText(strFolder & "Metro Trunk-01616.idx", Format(New Date(2024, 3, 2, 8, 5, 9), strLogTimeFmt) & " 001.000" & vbCrLf)
+        blnAudioRollover = blnRollover
+        blnGlobalRecordOn = True
+        udtSystems(0).intRecordMode = RECORD_ALL
+        intActiveSystem = 0
+        udtActiveChannel = udtSystems(0).udtChannels(0)
+        Try
+            SetRecord()
+            Threading.Thread.Sleep(700)
+            RecordStop(0, "")
+        Finally
+            blnGlobalRecordOn = False
+            intActiveSystem = -1
+        End Try
+        Assert.Equal(blnRollover, File.Exists(strFolder & "Metro Trunk-01616#20240302-080509.wav"))
+    End Sub
+
     <Fact>
     Public Sub AMissingRecordDeviceLeavesTheRecordAliasFree()
         IDTrackerIII.My.MyProject.Forms.frmDebug.Show() ' the failure is shown there

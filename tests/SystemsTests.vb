@@ -3,9 +3,10 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Systems saved to their .sys, .sit, .uid and .lo files and loaded back, the ID List file, a CSV
-''' import, the settings in the INI, Settings' Clear, the main window's right-click menu and
-''' auto-save reaching those files, System Edit's refresh of the ID List, and the Log Viewer reading
-''' a system's log; then the look-up rules these rest on.
+''' import and an opened import configuration, the settings in the INI, Settings' Clear, the main
+''' window's right-click menu and auto-save reaching those files, System Edit's refresh of the ID
+''' List and a failed save, and the Log Viewer reading a system's log; then the look-up rules these
+''' rest on.
 ''' </summary>
 Public Class SystemsTests
     Implements IDisposable
@@ -160,6 +161,55 @@ Public Class SystemsTests
     End Sub
 
     <Fact>
+    Public Sub AnOpenedFixedWidthConfigurationKeepsItsColumnsAndFolderAndImportsFromTheColumnsTheDataHas()
+        Const FLAGS As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim objForm As frmFileImport = objForms.frmFileImport
+        Dim objType As Type = GetType(frmFileImport)
+        udtFileImport.intSystemType = SYS_TYPE2
+        strImportPath = strFolder & "data/"
+        strConfigPath = strFolder & "configs/"
+        Directory.CreateDirectory(strConfigPath)
+        objForm.Show()
+        ' As Open reads Pager.icf: fixed width, ID 4 wide, Description 13, Comment and Flags 0.
+        Dim objConfig As ValueType = objType.GetField("udtConfig", FLAGS).GetValue(objForm) ' not copied as an Object would be
+        Dim objColumnType As Type = objType.GetNestedType("COLUMN", BindingFlags.NonPublic)
+        Dim objColumns As Array = Array.CreateInstance(objColumnType, 4)
+        For i As Integer = 0 To 3
+            Dim objColumn As ValueType = Activator.CreateInstance(objColumnType)
+            objColumnType.GetField("intField").SetValue(objColumn, {1, 3, 4, 7}(i))
+            objColumnType.GetField("intWidth").SetValue(objColumn, {4, 13, 0, 0}(i))
+            objColumns.SetValue(objColumn, i)
+        Next
+        Dim objSet As Action(Of String, Object) = Sub(strField, objValue) objConfig.GetType.GetField(strField).SetValue(objConfig, objValue)
+        objSet("strName", "Pager") : objSet("intFileType", 2) : objSet("intColumns", 4) : objSet("udtColumns", objColumns)
+        objType.GetField("udtConfig", FLAGS).SetValue(objForm, objConfig)
+        objType.GetMethod("ApplySettings", FLAGS).Invoke(objForm, Nothing)
+
+        ' A redraw keeps the text after the last width in the last, zero-width column.
+        objType.GetField("strLines", FLAGS).SetValue(objForm, {"2001Fire Dispatch", "2002Fire Tac     Mutual"})
+        objType.GetField("intLines", FLAGS).SetValue(objForm, 2)
+        objType.GetMethod("DisplayData", FLAGS).Invoke(objForm, Nothing)
+        objType.GetMethod("DisplayData", FLAGS).Invoke(objForm, Nothing)
+        Assert.Equal(4, objForm.grdImport.Columns.Count)
+        Assert.Equal("Mutual", objForm.grdImport.Rows(1).Cells(3).Value)
+
+        ' Flags set to None is saved so to the folder Pager.icf came from.
+        objType.GetMethod("AssignColumn", FLAGS).Invoke(objForm, New Object() {3, 0})
+        objType.GetMethod("mnuSaveConfig_Click", FLAGS).Invoke(objForm, New Object() {Nothing, EventArgs.Empty})
+        Assert.Equal("0,0", ReadIniString(strConfigPath & "Pager.icf", "Settings", "Column4", "", 32))
+
+        ' Data narrower than the configuration: its Comment column is not in the grid.
+        objType.GetField("strLines", FLAGS).SetValue(objForm, {"2001Fire Dispatch"})
+        objType.GetField("intLines", FLAGS).SetValue(objForm, 1)
+        objType.GetMethod("DisplayData", FLAGS).Invoke(objForm, Nothing)
+        tmrAnswer.Start()
+        objForm.cmdOK.PerformClick()
+        tmrAnswer.Stop()
+        Assert.Equal(1, udtFileImport.intChannels)
+        Assert.Equal("Fire Dispatch", udtFileImport.udtChannels(0).strDescription)
+    End Sub
+
+    <Fact>
     Public Sub SettingsSaveWithNoSerialPortAndReadBack()
         intPort = 3
         objForms.frmSettings.Show()
@@ -274,6 +324,35 @@ Public Class SystemsTests
         SystemEdit(0)
         tmrAnswer.Stop()
         Assert.Equal("County Fire Dispatch", objForms.frmIDs.grdIDs.Rows(intRow).Cells(3).Value)
+    End Sub
+
+    <Fact>
+    Public Sub SystemEditStaysOpenWhenSavingOnCancelFails()
+        With udtSystems(0)
+            .intSystemType = 0
+            .intChannels = 2
+            .udtChannels = {New CHANNEL With {.intID = 154430000UI, .strDescription = "Fire Dispatch"}, New CHANNEL With {.intID = 154280000UI, .strDescription = "Fireground 1"}}
+        End With
+        Dim blnEdited As Boolean = False
+        Dim intResult As DialogResult = DialogResult.Abort
+        objEdit = Sub(objForm)
+                      If blnEdited Then Exit Sub
+                      blnEdited = True
+                      ' A duplicate channel, then Cancel and Yes to saving it, after this tick so that
+                      ' the next ones answer.
+                      Dim objValue As Object = objForm.grdChannels.Rows(1).Cells(0).Value
+                      objForm.grdChannels.Rows(1).Cells(0).Value = objForm.grdChannels.Rows(0).Cells(0).Value
+                      objForm.BeginInvoke(Sub()
+                                              objForm.cmdCancel.PerformClick()
+                                              intResult = objForm.DialogResult
+                                              objForm.grdChannels.Rows(1).Cells(0).Value = objValue
+                                              objForm.cmdSave.PerformClick()
+                                          End Sub)
+                  End Sub
+        tmrAnswer.Start()
+        SystemEdit(0)
+        tmrAnswer.Stop()
+        Assert.Equal(DialogResult.None, intResult)
     End Sub
 
     <Fact>

@@ -6,7 +6,8 @@ Imports System.Diagnostics
 ''' tracks the stand-in scanner (stubs/scanner) over a socat pty pair and writes the call to the
 ''' system's log. Then the windows of the running program: Scanner Control and main window keys,
 ''' System Control, the System Analyzer and Exit. Then the alert sounds on a call, the byte/string
-''' copies that every GRE frame passes through and the channel look-up by frequency.
+''' copies that every GRE frame passes through, the channel look-up by frequency and a call outside
+''' every system.
 ''' </summary>
 Public Class TrackingTests
 
@@ -17,6 +18,8 @@ Public Class TrackingTests
         "TIMING|3|1|SYSTEM|P25|State P25|1|SITE|Capitol|1|769.40625|GROUP|Highway Patrol|1|TG|10101|Troop A Dispatch|770.00625|7001")>
     <InlineData("BC250D", "BC250D", "Metro Trunk", 4, "01616", "", _
         "TIMING|3|1|SYSTEM|MOT2|Metro Trunk|2|TG|1616|PD Dispatch|851.2625")>
+    <InlineData("BC250D", "BC250D", "Air Band", 0, "121.90000", "", _
+        "TIMING|3|1|SYSTEM|CNV|County Fire|1|CHANNEL|154.4300|Fire Dispatch|0|SYSTEM|SEARCH|Air Band|0|CHANNEL|121.9000|Airport Ground|0")>
     <InlineData("PSR500", "PSR500/600, PRO-106/197", "Metro 800", 4, "00016", "Fire Dispatch", _
         "idle,1|list,1,Metro Fire|system,Metro 800,MOT,851.0125 851.2625|tg,16,1,Fire Dispatch|call,Metro 800,16,3,0")>
     Public Sub TrackingLogsTheStandInsCall(ByVal strModel As String, ByVal strRadio As String, ByVal strSystem As String, ByVal intType As Integer, _
@@ -200,7 +203,7 @@ Public Class TrackingTests
     End Sub
 
     <Fact>
-    Public Sub CallWithoutUnitIDFindsTheToneChannelByFrequency()
+    Public Sub CallWithoutUnitIDFindsTheToneChannelAndOneOutsideEverySystemEndsIt()
         ' A GRE conventional channel stored with its tone, in a system that does not track squelch.
         Dim intClass As Integer = intRadioClass
         InitTimers()
@@ -221,6 +224,8 @@ Public Class TrackingTests
             SetID(0, 0, 154430000UI, 154430000UI, 0, 0, 5, "", "", "")
             Assert.Equal("County FD Page", udtActiveChannel.strDescription)
             Assert.True(String.IsNullOrEmpty(udtActiveChannel.strUIDs))
+            SetID(-1, 0, 1616UI, 851262500UI, 0, 0, 5, "", "", "")
+            Assert.Equal(NOT_SET, intActiveSystem)
             udtSystems(0).blnTrackSquelch = True
             Assert.Equal(NOT_SET, GetChannelIndex(0, 154430000UI, 0))
         Finally
