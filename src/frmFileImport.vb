@@ -787,8 +787,9 @@ Friend Class frmFileImport
 
     ''' <summary>
     ''' Cuts a line into tokens by the configured widths and returns the count. Whatever is left
-    ''' after the last width becomes one more token. Example: widths 3 and 3 on "ABCDEFGH" give
-    ''' "ABC", "DEF", "GH" and return 3. A blank line returns 0 with strTokens Nothing.
+    ''' after the last width becomes one more token, unless the last width is 0. Example: widths 3
+    ''' and 3 on "ABCDEFGH" give "ABC", "DEF", "GH" and return 3; widths 3 and 0 give "ABC",
+    ''' "DEFGH" and return 2. A blank line returns 0 with strTokens Nothing.
     ''' </summary>
     Private Function BreakLine(ByRef strLine As String, ByRef strTokens() As String) As Integer
 
