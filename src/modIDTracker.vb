@@ -1317,10 +1317,6 @@ err_Exit:
       ' new channel stores it in intTrueID.
       intTrueID = CInt(intID)
 
-      ' When the system does not track squelch, every code collapses to 0, so all squelch variants
-      ' of an ID share one channel record.
-      If intSystem >= 0 AndAlso Not (udtSystems(intSystem).blnTrackSquelch) Then intSquelchCode = 0
-
       'Catch ID set with no system. (No system defined)
       If intSystem < 0 Then
         ' A negative system index means traffic outside any defined system, and it is handled like
@@ -1328,6 +1324,10 @@ err_Exit:
         ResetID(intFrequency)
         Exit Sub
       End If
+
+      ' When the system does not track squelch, every code collapses to 0, so all squelch variants
+      ' of an ID share one channel record.
+      If Not (udtSystems(intSystem).blnTrackSquelch) Then intSquelchCode = 0
 
       'Ignore status bits for old Type 2 ID's
       intType = udtSystems(intSystem).intSystemType
